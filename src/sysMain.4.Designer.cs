@@ -1,0 +1,20 @@
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using System;
+using System.Runtime.CompilerServices;
+using System.Windows.Forms;
+
+namespace الماس
+{
+	public partial class sysMain : System.Windows.Forms.Form
+	{
+		public virtual strFactor frmFactor { get; set; }
+		
+		[MethodImpl(MethodImplOptions.NoInlining)]
+		private void A5ToolStripMenuItem1_Click(object sender, EventArgs e)
+		{
+			this.frmFactor = (strFactor)this.ActiveMdiChild;
+			this.frmFactor.A5ToolStripMenuItem_Click();
+		}
+	}
+}
