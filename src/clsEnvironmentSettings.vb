@@ -91,9 +91,9 @@ Public Class clsEnvironmentSettings
 
     Public Sub SaveControls(ByVal c As Object)
         'Write parameters to file
-        Print(FileNo, c.Text & "*")
-        Print(FileNo, c.chkSelect.Enabled & "*")
-        Print(FileNo, c.chkOption.Checked & "*")
+        PrintLine(FileNo, c.Text)
+        PrintLine(FileNo, c.chkSelect.Enabled)
+        PrintLine(FileNo, c.chkOption.Checked)
 
     End Sub
 
