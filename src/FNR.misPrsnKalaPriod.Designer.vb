@@ -1,6 +1,6 @@
 Namespace الماس
 Partial Class misPrsnKalaPriod
-    Inherits Component_Library.clsForm
+    Inherits clsForm
 
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label

@@ -1,7 +1,7 @@
 Namespace الماس
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class accChecksShow
-    Inherits مالی.clsForm
+    Inherits clsForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -232,7 +232,7 @@ Partial Class accChecksShow
         '
         'cmdDelCheck
         '
-        Me.cmdDelCheck.CommandText = "aselISANADDelete"
+        Me.cmdDelCheck.CommandText = "aselISANADDelete @nSanadNo"
         Me.cmdDelCheck.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@ReturnValue", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@nSanadNo", System.Data.SqlDbType.BigInt, 4)})
         '
         'cmbField

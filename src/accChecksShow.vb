@@ -1,6 +1,6 @@
 Namespace الماس
 Public Class accChecksShow
-    Inherits مالی.clsForm
+    Inherits clsForm
 
     Private dsHdr As New DataSet
     Private dv As New DataView

@@ -44,6 +44,12 @@ Partial Public Class accSanad
         dtSanad.Columns.Add(Class_Library.XStr.CodeFromAcc30)
         dtSanad.Columns.Add(Class_Library.XStr.CodeToAcc30)
 
+        ' Added: the lines' other columns, which the handlers write into a new voucher's lines, come
+        ' from the lines of no voucher (-1), before the grid is bound to them.
+        sdaSelectITM.SelectCommand.Connection = DBYear
+        sdaSelectITM.SelectCommand.Parameters(FN.N_SanadShomare).Value = -1
+        sdaSelectITM.Fill(dtSanad)
+
         dvSanad.Table = dtSanad
         ' The grid cannot add or delete rows by itself. Rows change only through code.
         dvSanad.AllowDelete = False
@@ -60,7 +66,6 @@ Partial Public Class accSanad
         cmdDelITM.Connection = DBYear
         cmdInsITM.Connection = DBYear
         cmdSetEditSanad.Connection = DBYear
-        sdaSelectITM.SelectCommand.Connection = DBYear
 
         ' Account codes are limited to 8 characters.
         colCode.MaxLength = 8
@@ -83,7 +88,7 @@ Partial Public Class accSanad
 
 #Region " Load Form and VEnable Button "
 
-    Private Sub accSanad_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub accSanad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Cursor = Cursors.Arrow
         grdSanad.Tip = Tip
@@ -184,7 +189,8 @@ Partial Public Class accSanad
 
         ' In the recycle bin, @NSanad carries the bin row number R_No instead of the voucher
         ' number.
-        sdaSelectITM.SelectCommand.Parameters("@NSanad").Value = IIf(_IsRecycleBin, R_No, S_Sanad)
+        ' Mended: the designer's command declares the voucher number as FN.N_SanadShomare, not @NSanad.
+        sdaSelectITM.SelectCommand.Parameters(FN.N_SanadShomare).Value = IIf(_IsRecycleBin, R_No, S_Sanad)
 
         sdaSelectITM.Fill(dtSanad)
 

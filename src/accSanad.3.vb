@@ -4,9 +4,9 @@ Imports Class_Library.Functions
 
 Namespace الماس
 Partial Public Class accSanad
-    Inherits Class_Library.clsForm
+    Inherits clsForm
 
-    Private Sub PopopCode_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopopCode_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupCode.Closed
         'Close the pop-up
         If PopupCode.returnTitle <> "" Then
             ' Each level's title is derived from the picked code, so all three labels follow the
@@ -24,7 +24,7 @@ Partial Public Class accSanad
     Private WithEvents PopupCode As dlgAccMenuAcc
     Private WithEvents PopupShrh As dlgAccMenuCode
 
-    Private Sub PopopShrh_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopopShrh_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupShrh.Closed
         'Close the pop-up
         If PopupShrh.returnTitle <> "" Then
             dtSanad.Rows(grdSanad.CurrentRowIndex)("shrh") = PopupShrh.returnTitle
@@ -72,7 +72,7 @@ Partial Public Class accSanad
         Return codeACC
     End Function
 
-    Private Sub colBed_txtKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub colBed_txtKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles colBed.txtKeyPress
         ' A line carries either a debit or a credit. Typing is blocked here while the credit
         ' column already holds an amount.
         If grdSanad.CurrentItem(4) > 0 Then
@@ -86,7 +86,7 @@ Partial Public Class accSanad
         End If
     End Sub
 
-    Private Sub colBes_txtKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub colBes_txtKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles colBes.txtKeyPress
         If grdSanad.CurrentItem(3) > 0 Then
             e.Handled = True
         Else
@@ -97,7 +97,7 @@ Partial Public Class accSanad
         End If
     End Sub
 
-    Private Sub colMoney_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colMoney_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles colBed.txtLeave, colBes.txtLeave
         Try
             Dim I, mBed, mBes As Double
             For I = 0 To dtSanad.Rows.Count - 1
@@ -204,20 +204,22 @@ Partial Public Class accSanad
             End If
         End If
 
+        ' Mended: the checks read the lines as the grid and btnOK_Click have them (code, description,
+        ' debit, credit), not the CODE/ACC_CODE/ACC_MEM/ACC_NFOZ columns no typed line has.
         For I As Integer = 0 To dtSanad.Rows.Count - 1
-            If dtSanad.Rows(I).Item("CODE") Is DBNull.Value Then
+            If dtSanad.Rows(I).Item(FN.N_HesabCode) Is DBNull.Value Then
                 ShowMessage("کد حساب را انتخاب نمایید", MessageDlgType.Warning)
                 grdSanad.FocusCell(I, 1)
                 Return False
-            ElseIf dtSanad.Rows(I).Item("CODE") = "" Then
+            ElseIf dtSanad.Rows(I).Item(FN.N_HesabCode) = "" Then
                 ShowMessage("کد حساب را انتخاب نمایید", MessageDlgType.Warning)
                 grdSanad.FocusCell(I, 1)
                 Return False
-            ElseIf dtSanad.Rows(I).Item("ACC_CODE").ToString = "" Then
+            ElseIf dtSanad.Rows(I).Item("X_Sharh").ToString = "" Then
                 ShowMessage("شرح اضافی را وارد نمایید", MessageDlgType.Warning)
                 grdSanad.FocusCell(I, 1)
                 Return False
-            ElseIf dtSanad.Rows(I).Item("ACC_MEM") = 0 And dtSanad.Rows(I).Item("ACC_NFOZ") = 0 And (S_Sanad <> -5 And Not edtSanadEf) Then
+            ElseIf dtSanad.Rows(I).Item(FN.M_Bed) = 0 And dtSanad.Rows(I).Item(FN.M_Bes) = 0 And (S_Sanad <> -5 And Not edtSanadEf) Then
                 ShowMessage("مبلغ بدهی یا بستانکاری را وارد نمایید", MessageDlgType.Warning)
                 grdSanad.FocusCell(I, 3)
                 Return False
@@ -232,7 +234,7 @@ Partial Public Class accSanad
         Return True
     End Function
 
-    Private Sub accSanad_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub accSanad_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If dtSanad.Rows.Count = 0 Then Exit Sub
         ' The save prompt appears only when the form is editable and the first line has content.
         If Not grdSanad.ReadOnly And dtSanad.Rows(0).Item(1).ToString <> "" Then
@@ -271,7 +273,7 @@ Partial Public Class accSanad
         End Try
     End Sub
 
-    Private Sub btnMandeAcc_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnMandeAcc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMandeAcc.Click
         Dim acc As String = dtSanad.Rows(grdSanad.CurrentRowIndex).Item("CODE").ToString
         ' When no code has been picked, the text typed in column 1 is used.
         If acc = "" Then
@@ -305,7 +307,7 @@ Partial Public Class accSanad
         End Try
     End Sub
 
-    Private Sub colCode_txtEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colCode_txtEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles colCode.txtEnter
         ' This keeps the code the line had when the cell was entered.
         lastAcc = dtSanad.Rows(grdSanad.CurrentRowIndex).Item("CODE").ToString
     End Sub

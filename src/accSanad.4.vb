@@ -6,7 +6,7 @@ Namespace الماس
 Partial Public Class accSanad
     Inherits clsForm
 
-    Private Sub colCode_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colCode_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles colCode.txtLeave
         If kCode <> "" Then
             ' The code is padded to a length chosen by how much was typed: up to 2 characters
             ' gives LenOfCode.lenKol, up to 4 gives 4, and anything longer gives LenOfCode.Len.
@@ -42,7 +42,7 @@ Partial Public Class accSanad
         End If
     End Sub
 
-    Private Sub colShrh_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colShrh_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles colShrh.txtLeave
         dtSanad.Rows(grdSanad.CurrentRowIndex).Item("NameAcc") = colShrh.txt
     End Sub
 
@@ -113,7 +113,7 @@ Partial Public Class accSanad
         End Try
     End Sub
 
-    Private Sub btnArz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnArz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArz.Click
         Dim bed As String = IIf(dtSanad.Rows(grdSanad.CurrentRowIndex).Item("bed") Is DBNull.Value, "", dtSanad.Rows(grdSanad.CurrentRowIndex).Item("bed"))
         Dim bes As String = IIf(dtSanad.Rows(grdSanad.CurrentRowIndex).Item("bes") Is DBNull.Value, "", dtSanad.Rows(grdSanad.CurrentRowIndex).Item("bes"))
         Dim dlgHsb As New dlgAccArzKol
@@ -194,19 +194,19 @@ Partial Public Class accSanad
         End With
     End Sub
 
-    Private Sub txtSanad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSanad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSanad.KeyDown
         ' Enter is left unhandled so its default processing goes ahead.
         If e.KeyCode = Keys.Enter Then e.Handled = False
     End Sub
 
-    Private Sub grdSanad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub grdSanad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdSanad.KeyDown
         ' Ctrl+Delete deletes a row only while the row-delete button is visible.
         If e.Control And e.KeyCode = Keys.Delete And btnRowDel.Visible Then
             btnRowDel_Click(Nothing, Nothing)
         End If
     End Sub
 
-    Private Sub column_txtKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub column_txtKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles colRecordNumber.txtKeyDown, colCode.txtKeyDown, colShrh.txtKeyDown, colBed.txtKeyDown, colBes.txtKeyDown
         ' Insert adds a row when that button is visible, and only otherwise starts a new voucher.
         If e.KeyCode = Keys.Insert And btnRowNew.Visible Then
             btnRowNew_Click(Nothing, Nothing)

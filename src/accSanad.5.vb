@@ -16,7 +16,10 @@ Partial Public Class accSanad
     ''' then falls back to a new voucher. Ctrl+Delete works the same way: it deletes a row before it
     ''' deletes the whole voucher.
     ''' </summary>
-    Private Sub accSanad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub accSanad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown, txtSanad.KeyDown, txtDate.KeyDown, _
+        btnSave.KeyDown, btnEdit.KeyDown, btnDelete.KeyDown, btnRowNew.KeyDown, btnRowDel.KeyDown, _
+        btnNew.KeyDown, btnNext.KeyDown, btnPreview.KeyDown, btnCopy.KeyDown, btnMove.KeyDown, btnStatus.KeyDown, _
+        btnMandeAcc.KeyDown, btnArz.KeyDown, btnEdtChk.KeyDown, btnDelChk.KeyDown
         If e.KeyCode = Keys.Insert And btnRowNew.Visible Then
             btnRowNew_Click(Nothing, Nothing)
         ElseIf e.KeyCode = Keys.Insert And btnNew.Visible And btnNew.Enabled Then
@@ -147,7 +150,7 @@ Partial Public Class accSanad
     End Sub
 
 
-    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         If IsClosedYear() Then Exit Sub
         ' Keyboard shortcuts call this handler directly, so the button state is checked again
         ' here.

@@ -4,7 +4,7 @@ Namespace الماس
     Partial Public Class accSanad
         Inherits clsForm
 
-        Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
             If S_Sanad = -1 AndAlso Not sysAccess.U_ADD Then
                 MessageBox.ShowMessage(Resources_Messages.No_Access, MessageBox.MessageDlgType.Warning) : Exit Sub
@@ -190,7 +190,7 @@ Namespace الماس
             End Try
         End Sub
 
-        Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
             'چک باید فعال باشد
             If Not Me.btnEdit.Enabled Or Not Me.btnEdit.Visible Then Exit Sub
 
@@ -267,12 +267,12 @@ Namespace الماس
         End Sub
 
 
-        Private Sub btnEdtChk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub btnEdtChk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdtChk.Click
             If Me.grdSanad.ReadOnly Or Not Me.btnEdtChk.Enabled Then Exit Sub
             frmCheck(CStr(Me.dtSanad.Rows(Me.grdSanad.CurrentRowIndex)(FN.N_HesabCode)))
         End Sub
 
-        Private Sub btnDelChk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub btnDelChk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelChk.Click
             If MessageBox.ShowMessage(clsMessages.Question_DelRelCheck(CStr(Me.grdSanad.CurrentRowIndex + 1)), MessageBox.MessageDlgType.YesNo) = Windows.Forms.DialogResult.OK Then
                 Me.dtSanad.Rows(Me.grdSanad.CurrentRowIndex)(FN.M_ArzBed) = ""
                 Me.dtSanad.Rows(Me.grdSanad.CurrentRowIndex)(FN.N_ShenaseTafzili_DFT) = ""
@@ -282,6 +282,98 @@ Namespace الماس
                 WriteLineInfo()
             End If
         End Sub
+
+        Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
+            If Not Me.btnNew.Enabled Or Not Me.btnNew.Visible Then Exit Sub
+            If Not sysAccess.U_ADD Then MessageBox.ShowMessage(Resources_Messages.No_Access, MessageBox.MessageDlgType.Warning) : Exit Sub
+            NewSanad()
+        End Sub
+
+        Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
+            If Not Me.btnNext.Enabled Then Exit Sub
+            If Me.txtSanad.Text = "" And Me.txtSanad.Tag = "" Then Exit Sub
+            If Me.txtSanad.Text = "" Then Me.txtSanad.Text = Me.txtSanad.Tag
+
+            'شماره سند بعدی
+            Dim No As Object
+            Dim Cmd As New SqlClient.SqlCommand("SELECT MIN(NSanad) FROM Sanad WHERE NSanad > @NSanad", DBYear)
+            Cmd.Parameters.AddWithValue("@NSanad", Me.txtSanad.Text)
+            Try
+                No = Cmd.ExecuteScalar
+            Catch ex As Exception
+                Exit Sub
+            End Try
+            If No Is Nothing OrElse No Is DBNull.Value Then Exit Sub
+
+            'خروج از ویرایش یا رزرو سند جاری
+            If S_Sanad <> -1 And Not Me.grdSanad.ReadOnly Then
+                ExitFromEditSanad()
+            ElseIf S_Sanad = -1 And Not Me.grdSanad.ReadOnly Then
+                ExitFromReserv("EXECfn_ReservNumberSanad", Me.txtSanad.Tag)
+            End If
+
+            Me.inEdit = False
+            Me.S_Sanad = CInt(No)
+            Me.edtSanadEf = (sysLogin.Y_FirstSanad = Me.S_Sanad)
+            CopySanad(Me.S_Sanad)
+            EnableBtn(accSanad.FormStatus.Show)
+        End Sub
+
+        Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
+            If Not Me.btnPreview.Enabled Then Exit Sub
+            If Me.txtSanad.Text = "" And Me.txtSanad.Tag = "" Then Exit Sub
+            If Me.txtSanad.Text = "" Then Me.txtSanad.Text = Me.txtSanad.Tag
+
+            'شماره سند قبلی
+            Dim No As Object
+            Dim Cmd As New SqlClient.SqlCommand("SELECT MAX(NSanad) FROM Sanad WHERE NSanad < @NSanad", DBYear)
+            Cmd.Parameters.AddWithValue("@NSanad", Me.txtSanad.Text)
+            Try
+                No = Cmd.ExecuteScalar
+            Catch ex As Exception
+                Exit Sub
+            End Try
+            If No Is Nothing OrElse No Is DBNull.Value Then Exit Sub
+
+            'خروج از ویرایش یا رزرو سند جاری
+            If S_Sanad <> -1 And Not Me.grdSanad.ReadOnly Then
+                ExitFromEditSanad()
+            ElseIf S_Sanad = -1 And Not Me.grdSanad.ReadOnly Then
+                ExitFromReserv("EXECfn_ReservNumberSanad", Me.txtSanad.Tag)
+            End If
+
+            Me.inEdit = False
+            Me.S_Sanad = CInt(No)
+            Me.edtSanadEf = (sysLogin.Y_FirstSanad = Me.S_Sanad)
+            CopySanad(Me.S_Sanad)
+            EnableBtn(accSanad.FormStatus.Show)
+        End Sub
+
+        Private Function CheckSanads() As Boolean
+            'سند بدون سطر ثبت نمی شود
+            If Me.dtSanad.Rows.Count = 0 Then
+                MessageBox.ShowMessage("سند هیچ سطری ندارد" & vbCrLf & "سند قابل ثبت نمی باشد", MessageBox.MessageDlgType.Warning)
+                Me.grdSanad.Focus()
+                Return False
+            End If
+            Return True
+        End Function
+
+        Private Function CheckDate() As Boolean
+            'تاریخ به صورت سال/ماه/روز: شش ماه اول ۳۱ روز و شش ماه دوم ۳۰ روز
+            Dim Parts() As String = Me.txtDate.Text.Split("/"c)
+            Dim Valid As Boolean = Parts.Length = 3 AndAlso IsNumeric(Parts(0)) AndAlso IsNumeric(Parts(1)) AndAlso IsNumeric(Parts(2))
+            If Valid Then
+                Dim Mah As Integer = CInt(Parts(1))
+                Dim Roz As Integer = CInt(Parts(2))
+                Valid = Mah >= 1 AndAlso Mah <= 12 AndAlso Roz >= 1 AndAlso Roz <= IIf(Mah <= 6, 31, 30)
+            End If
+            If Not Valid Then
+                MessageBox.ShowMessage("تاریخ وارد شده غیرمجاز است", MessageBox.MessageDlgType.Warning)
+                Me.txtDate.Focus()
+            End If
+            Return Valid
+        End Function
 
     End Class
 End Namespace

@@ -159,7 +159,7 @@ Partial Class accSanad
         Me.colCode.Format = ""
         Me.colCode.FormatInfo = Nothing
         Me.colCode.HeaderText = "کد حساب"
-        Me.colCode.MappingName = "AccCode"
+        Me.colCode.MappingName = "شماره_کدحساب"
         Me.colCode.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.AccCode
         Me.colCode.MaxFixLength = 0
         Me.colCode.MaxFloatLength = 0
@@ -175,7 +175,7 @@ Partial Class accSanad
         Me.colShrh.Format = ""
         Me.colShrh.FormatInfo = Nothing
         Me.colShrh.HeaderText = "شرح"
-        Me.colShrh.MappingName = "strActDesc"
+        Me.colShrh.MappingName = "X_Sharh"
         Me.colShrh.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.None
         Me.colShrh.MaxFixLength = 0
         Me.colShrh.MaxFloatLength = 0
@@ -191,7 +191,7 @@ Partial Class accSanad
         Me.colBed.Format = ""
         Me.colBed.FormatInfo = Nothing
         Me.colBed.HeaderText = "بدهکار"
-        Me.colBed.MappingName = "Bed"
+        Me.colBed.MappingName = "بدهکار_کل"
         Me.colBed.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.Number
         Me.colBed.MaxFixLength = 0
         Me.colBed.MaxFloatLength = 0
@@ -207,7 +207,7 @@ Partial Class accSanad
         Me.colBes.Format = ""
         Me.colBes.FormatInfo = Nothing
         Me.colBes.HeaderText = "بستانکار"
-        Me.colBes.MappingName = "Bes"
+        Me.colBes.MappingName = "بستانکار_کل"
         Me.colBes.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.Number
         Me.colBes.MaxFixLength = 0
         Me.colBes.MaxFloatLength = 0

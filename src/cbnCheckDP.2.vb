@@ -12,7 +12,6 @@ Partial Public Class cbnCheckDP
 
 #Region " Code Added by the Developer "
 
-    Private WithEvents PopupCode2 As dlgAccMenuAcc
 
     Private Sub SetForm()
         Select Case mformName
@@ -98,7 +97,7 @@ Partial Public Class cbnCheckDP
         cm2 = BindingContext.Item(dv2)
     End Sub
 
-    Private Sub cbnCheckDP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbnCheckDP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AccAK()
         ' A P_No of -1 starts a new voucher. Any other value loads that payment, which inEdit then
         ' opens for editing or for viewing only.
@@ -122,7 +121,7 @@ Partial Public Class cbnCheckDP
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub cbnCheckDP_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbnCheckDP_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Setup runs only once, guarded by frmLoad. A second pass would add the same columns
         ' again, and DataTable.Columns.Add throws on a duplicate name. The wait cursor set here is
         ' reset at the end of Load.

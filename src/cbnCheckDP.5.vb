@@ -62,7 +62,7 @@ Partial Public Class cbnCheckDP
 
                 .CommandText = "update sanad_dp set radif= Flag + " & num3 & " where Flag <> 0 and (radif is null or radif =0) and s_sanad=" & num3
 
-                .CommandText += " insert into Peiroye_Sanadhi(S_Sanad,Month,Kind,Markaz,User_ID) values(" & num3 & ",@Month," & CInt(kind)
+                .CommandText += " insert into Peiroye_Sanadhi(S_Sanad,Month,Kind) values(" & num3 & ",@Month," & CInt(kind) & ")"
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@Month", txtNo.Text)
                 .ExecuteNonQuery()
@@ -105,9 +105,9 @@ Partial Public Class cbnCheckDP
 
     Private Function InsertInto(ByVal s_sanad As Integer, ByVal radif As Integer, ByVal accBed As String, ByVal accBes As String, ByVal shrh As String, ByVal mab As String, ByVal ArzMab As String, ByVal ArzType As String) As Object
         Return "insert into sanad_dp " & _
-            "(Flag,s_sanad,radif,acc,shrh,bed,kind,p_no,bed_arz,arz_kind) " & _
+            "(Flag,s_sanad,radif,acc,shrh,bed,bes,p_no,kind,bed_arz,arz_kind) " & _
             "values " & _
-            "(0," & s_sanad & "," & radif & ",@accBed,@shrh," & Money2Float(mab) & "," & P_No & "," & CInt(kind) & "," & ArzMab & IIf(ArzType = "", ",null", ",@arzKind") & ")," & _
+            "(0," & s_sanad & "," & radif & ",@accBed,@shrh," & Money2Float(mab) & ",0," & P_No & "," & CInt(kind) & "," & ArzMab & IIf(ArzType = "", ",null", ",@arzKind") & ")," & _
             "(0," & s_sanad & "," & (radif + 1) & ",@accBes,@shrh,0," & Money2Float(mab) & "," & P_No & "," & kind & "," & ArzMab & IIf(ArzType = "", ",null", ",@arzKind") & ")" & _
             vbCrLf
     End Function

@@ -266,7 +266,7 @@ Namespace الماس
         ''' checks cancels the close. Cancel returns before any lock is released. No goes on to
         ''' release them.
         ''' </summary>
-        Private Sub cbnCheckDP_Closing(sender As Object, e As CancelEventArgs)
+        Private Sub cbnCheckDP_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
             If grd2.ReadOnly = False AndAlso dt2.Rows.Count > 0 Then
                 Select Case MessageBox.ShowMessage(records.SaveDocument, MessageBox.MessageDlgType.YesNoCancel)
                     Case vbYes

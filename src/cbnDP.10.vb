@@ -4,7 +4,7 @@ Namespace الماس
 Partial Public Class cbnDP
     Inherits clsForm
 
-    Private Sub btnSanad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSanad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSanad.Click
         If IsClosedYear() Then Exit Sub
 
         Dim cmdTmp As New SqlCommand("", DBYear)
@@ -160,7 +160,7 @@ Partial Public Class cbnDP
         IIf(ArzType = "", "0", """" & Replace(ArzType, """", """""") & """") & ")"
     End Function
 
-    Private Sub grdNghdBnk_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub grdNghdBnk_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdNghdBnk.KeyDown
         If (e.Control And e.KeyCode = Keys.Delete) And btnRowDel.Visible Then
             btnRowDel_Click(Nothing, Nothing)
         End If
@@ -182,7 +182,9 @@ Partial Public Class cbnDP
             txtNo.Text = txtNo.Tag
         End If
         Dim CmdTmd As New SqlCommand("select Num from DaryaftPardakht where " & _
-            "P_No<>@P_No and Kind<@kind and No=" & CType(kind, String) & " and UCase(dateDesc)=@dateDesc", DBYear)
+            "P_No<>@P_No and Kind<@kind and No=" & CType(kind, String) & " and UPPER(dateDesc)=@dateDesc", DBYear)
+        CmdTmd.Parameters.AddWithValue("@P_No", P_No)
+        CmdTmd.Parameters.AddWithValue("@kind", kind)
         CmdTmd.Parameters.AddWithValue("@dateDesc", txtNo.Text)
         Dim dr As SqlDataReader = CmdTmd.ExecuteReader
         Try

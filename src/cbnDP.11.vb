@@ -22,7 +22,7 @@ Partial Public Class cbnDP
 
         ' The function name is built from kind, so each voucher kind has its own next-number
         ' function.
-        Dim cmd As New SqlCommand("Select .dbo.U_GetNxtCbnDPKind" & kind & ", " & "@No", DBYear)
+        Dim cmd As New SqlCommand("Select .dbo.U_GetNxtCbnDPKind" & kind & "(" & "@No)", DBYear)
         cmd.Parameters.AddWithValue("@No", txtNo.Text)
         Dim dr As SqlDataReader = cmd.ExecuteReader
         Try
@@ -57,7 +57,7 @@ Partial Public Class cbnDP
         NewSanad()
     End Sub
 
-    Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
         If txtNo.Text <> txtNo.Tag And P_No >= -1 Then
             ' Typing a number that does not exist keeps the current voucher loaded.
             If Not ExistPayment(txtNo.Text) Then Exit Sub
@@ -185,7 +185,7 @@ Partial Public Class cbnDP
     ''' Example: 100 due in 10 days and 300 due in 30 days give Sum = 100*10 + 300*30 = 10000;
     ''' dividing by the total of 400 gives 25 days.
     ''' </summary>
-    Private Sub btnRaas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRaas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRaas.Click
         ' A date that still contains "**" is rejected before ShToMi is given it.
         If InStr(txtDate.Text, "**") > 0 Then
             MessageBox.ShowMessage(r_Message(111372), MessageBox.MessageDlgType.Info)
@@ -221,7 +221,7 @@ Partial Public Class cbnDP
         End Try
     End Sub
 
-    Private Sub cmbKindC_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbKindC_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbKindC.Leave
         dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)("Kind") = cmbKindC.SelectedIndex
     End Sub
     Private Sub btnMandeAcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMandeAcc.Click

@@ -2,7 +2,7 @@ Imports Component_Library
 Imports Class_Library.MessageBox
 Namespace الماس
 Partial Public Class cbnDP
-    Inherits Class_Library.clsForm
+    Inherits clsForm
 
 #Region "Variables for Sanad and Bank"
     Private Enum FormStatus
@@ -32,11 +32,11 @@ Partial Public Class cbnDP
                 Exit Sub
             End If
             Dim mes_DS As String = clsGeneralModule.sysLogin.CompanyName & " اقدامات مالي شما" & IIf(mformName = frmName.Daryaft, " دريافت ", "پرداخت") & "به شماره سند " & txtNo.Text & " و مبلغ " & lblSum.Text & " و تاريخ " & txtDate.Text & " به شماره پیگیری " & acc_DS.Tables(0).Rows(0)("DataPacketInfo") & " به مبلغ " & MandeHesab(txtMoshtari.Tag, txtDate.Text)
-            Dim CMD As New SqlClient.SqlCommand("INSERT INTO SMS(CUSID,StateUnreaded,StateSend,SmsDate1,Body,Date1,Time1,UserID,StateReaded)VALUES(0,1,0,@SmsDate1,@Body,@Date1,@Time1,@UserID)", DBYear)
+            Dim CMD As New SqlClient.SqlCommand("INSERT INTO SMS(CUSID,StateUnreaded,StateSend,SmsDate1,Body,Date1,Time1,UserID,StateReaded)VALUES(0,1,0,@SmsDate1,@Body,@Date1,@Time1,@UserID,0)", DBYear)
             ' Throws if today is shorter than 10 characters.
             CMD.Parameters.AddWithValue("@SmsDate1", clsGeneralModule.sysInfo.today.Substring(0, 10))
             ' Hour and minute are not zero-padded, so 9:05 gives "95".
-            CMD.Parameters.AddWithValue("@Body", Date.Now.Hour & "" & DateTime.Now.Minute)
+            CMD.Parameters.AddWithValue("@Body", Date.Now.Hour & "" & Date.Now.Minute)
             CMD.Parameters.AddWithValue("@Date1", acc_DS.Tables(1).Rows(0)(0).ToString)
             ' The dates are compared as strings. "0" marks a date after today only while both use
             ' one fixed-width format.

@@ -504,7 +504,7 @@ Partial Public Class cbnDP
         Me.colCode.Format = ""
         Me.colCode.FormatInfo = Nothing
         Me.colCode.HeaderText = "بانک"
-        Me.colCode.MappingName = "No"
+        Me.colCode.MappingName = "KSTNo"
         Me.colCode.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.Int
         Me.colCode.MaxFixLength = 0
         Me.colCode.MaxFloatLength = 0
@@ -842,7 +842,7 @@ Partial Public Class cbnDP
         '
         Me.cmdSetEditPayment.CommandText = "spc_Invoice_EDIT_V1"
         Me.cmdSetEditPayment.CommandType = System.Data.CommandType.StoredProcedure
-        Me.cmdSetEditPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Return_Value", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@PayInvoice_ID", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@InvoiceType_Symbol", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@USER_ID", System.Data.SqlDbType.Int, 4)})
+        Me.cmdSetEditPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Return_Value", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@PK", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@kind", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@UserID", System.Data.SqlDbType.Int, 4)})
         '
         'cmdInsITM
         '
@@ -854,7 +854,7 @@ Partial Public Class cbnDP
         '
         Me.cmdDelPayment.CommandText = "spc_Payment_UpdateN"
         Me.cmdDelPayment.CommandType = System.Data.CommandType.StoredProcedure
-        Me.cmdDelPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Return_Value", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@PayInvoice_ID", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@InvoiceType_Symbol", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@USER_ID", System.Data.SqlDbType.Int, 4)})
+        Me.cmdDelPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Return_Value", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@PK", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@kind", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@UserID", System.Data.SqlDbType.Int, 4)})
         '
         'cmdInsHdr
         '
@@ -1002,7 +1002,7 @@ Partial Public Class cbnDP
         '
         Me.cmdExportSanad.CommandText = "asp_DP_ExportToPayment"
         Me.cmdExportSanad.CommandType = System.Data.CommandType.StoredProcedure
-        Me.cmdExportSanad.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Return_Value", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@PayInvoice_ID", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@DP_ID", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@InvoiceType_Symbol", System.Data.SqlDbType.TinyInt, 4), New System.Data.SqlClient.SqlParameter("@invoice_date", System.Data.SqlDbType.VarChar, 10), New System.Data.SqlClient.SqlParameter("@Invoice_number", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@USER_ID", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@IsCredit", System.Data.SqlDbType.Bit)})
+        Me.cmdExportSanad.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Return_Value", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@PayInvoice_ID", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@P_No", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@kind", System.Data.SqlDbType.TinyInt, 4), New System.Data.SqlClient.SqlParameter("@tarikh", System.Data.SqlDbType.VarChar, 10), New System.Data.SqlClient.SqlParameter("@Markaz", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@UserID", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@OpName", System.Data.SqlDbType.NVarChar, 50)})
         '
         'SqlCommand1
         '

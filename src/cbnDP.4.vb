@@ -98,9 +98,9 @@ Partial Public Class cbnDP
         dtNghdBnk.Columns.Add("code")
         dtNghdBnk.Columns.Add("Name")
         dtNghdBnk.Columns.Add("Mab")
-        dtNghdBnk.Columns.Add("Column9")
-        dtNghdBnk.Columns.Add("Column10")
-        dtNghdBnk.Columns.Add("Column11")
+        dtNghdBnk.Columns.Add("Type").DefaultValue = 0
+        dtNghdBnk.Columns.Add("EssTypeName").DefaultValue = ""
+        dtNghdBnk.Columns.Add("EtebarTypeID").DefaultValue = 0
         dtNghdBnk.Columns.Add("Column12")
         dtNghdBnk.Columns.Add("Column13")
         dtNghdBnk.Columns.Add("Column14")
@@ -114,6 +114,8 @@ Partial Public Class cbnDP
         dtNghdBnk.Columns.Add("Column22")
         dtNghdBnk.Columns.Add("Column23")
         dtNghdBnk.Columns.Add("Column24")
+        ' The other line columns come from the database.
+        Call New SqlDataAdapter("SELECT * FROM daryaft_nghd_bank WHERE 1 = 0", DBYear).Fill(dtNghdBnk)
 
         dvNghdBnk.Table = dtNghdBnk
         ' Rows cannot be added or removed through the grid itself. Row changes must be made by
@@ -153,7 +155,7 @@ Partial Public Class cbnDP
 
 #Region "Load"
 
-    Private Sub cbnDaryaft_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbnDaryaft_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Cursor = Cursors.WaitCursor
 

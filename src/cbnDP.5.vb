@@ -153,7 +153,7 @@ Partial Public Class cbnDP
     End Sub
 
 
-    Private Sub btnRowNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRowNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRowNew.Click
         ' A hidden button also blocks the Insert shortcut, which calls this handler directly.
         If btnRowNew.Visible = False Then Exit Sub
         If dtNghdBnk.Rows.Count > 0 Then
@@ -205,7 +205,7 @@ Partial Public Class cbnDP
         colKindDP.cmbList.SelectedIndex = 0
     End Sub
 
-    Private Sub btnRowDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRowDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRowDel.Click
         If btnRowDel.Visible = False Then Exit Sub
         If dtNghdBnk.Rows.Count = 0 Then Exit Sub
         Dim row As Integer

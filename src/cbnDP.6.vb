@@ -6,7 +6,7 @@ Partial Public Class cbnDP
     Public WithEvents txtNo As Component_Library.MaskTextBox
 
 
-    Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         If IsClosedYear() Then Exit Sub
         If btnEdit.Enabled = False Or btnEdit.Visible = False Then Exit Sub
 
@@ -48,7 +48,7 @@ Partial Public Class cbnDP
 
     End Sub
 
-    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
         If IsClosedYear() Then Exit Sub
         If btnDelete.Enabled = False Or btnDelete.Visible = False Then Exit Sub

@@ -3,7 +3,7 @@ Namespace الماس
 Partial Public Class cbnDP
     Inherits clsForm
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If P_No = -1 AndAlso Not sysAccess.U_ADD Then
             MessageBox.ShowMessage(فاقد_اعتباری_برای_اضافه, MessageBox.MessageDlgType.Warning)
             Exit Sub

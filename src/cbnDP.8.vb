@@ -14,7 +14,7 @@ Partial Public Class cbnDP
         Call txtMabD_leave(Nothing, Nothing)
         Call grdNghdBnk_CurrentRowChange(Nothing)
 
-        If InStr(txtDate.Text, "*") > 0 Or InStr(txtDate.Text, "/") > 0 Then
+        If InStr(txtDate.Text, "**") > 0 Or InStr(txtDate.Text, "//") > 0 Then
             ShowMessage(57003, Class_Library.MessageBox.MessageDlgType.Critical)
             txtDate.Focus()
             Return False
@@ -80,7 +80,7 @@ Partial Public Class cbnDP
                 grdNghdBnk.FocusCell(i, nCheck)
                 Return False
             End If
-            If dtNghdBnk.Rows(i)("Mab").ToString = _Zero Or dtNghdBnk.Rows(i)("Mab").ToString = "" Then
+            If dtNghdBnk.Rows(i)("Mablagh").ToString = _Zero Or dtNghdBnk.Rows(i)("Mablagh").ToString = "" Then
                 ShowMessage(43004, Class_Library.MessageBox.MessageDlgType.Critical)
                 grdNghdBnk.FocusCell(i, nMab)
                 Return False
@@ -91,7 +91,7 @@ Partial Public Class cbnDP
 
     End Function
 
-    Private Sub cbnDP_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cbnDP_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The prompt appears only for an editable grid whose first row has a code. A read-only or
         ' empty form closes silently.
         If grdNghdBnk.ReadOnly = False AndAlso grdNghdBnk(0, nCode).ToString <> "" Then

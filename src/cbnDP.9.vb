@@ -29,7 +29,7 @@ Partial Public Class cbnDP
                     ' The same cheque number in another document (NoDaftar differs from P_No)
                     ' locks the dialog's fields. Query errors are ignored and leave the dialog
                     ' editable.
-                    Dim adp As New SqlDataAdapter("select *  from qrytChequ where ((NoCheck = @NoCheck) and (NoDaftar <> @NoDaftar))", DBYear)
+                    Dim adp As New SqlDataAdapter("select *  from qrytChequ where (([NoCheck] = @NoCheck) and (NoDaftar <> @NoDaftar))", DBYear)
                     adp.SelectCommand.Parameters.AddWithValue("@NoCheck", rowView.Item("NoCheck").ToString)
                     adp.SelectCommand.Parameters.AddWithValue("@NoDaftar", P_No)
                     Dim dt As New DataTable
@@ -87,7 +87,7 @@ Partial Public Class cbnDP
         ' Use in other documents only produces a warning and still returns True. A failed query is
         ' ignored and also returns True.
         Try
-            Dim adp As New SqlDataAdapter("select *  from qrytChequ where ((NoCheck = @NoCheck) and (NoDaftar <> @NoDaftar))", DBYear)
+            Dim adp As New SqlDataAdapter("select *  from qrytChequ where (([NoCheck] = @NoCheck) and (NoDaftar <> @NoDaftar))", DBYear)
             adp.SelectCommand.Parameters.AddWithValue("@NoCheck", check)
             adp.SelectCommand.Parameters.AddWithValue("@NoDaftar", P_No)
             Dim dt As New DataTable
@@ -192,7 +192,7 @@ Partial Public Class cbnDP
             If CodeC <> "" Then
                 Dim rowView As DataRow
                 rowView = dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)
-                Dim command As New SqlCommand("select *  from qrytChequ where NoCheck = @NoCheck", DBYear)
+                Dim command As New SqlCommand("select *  from qrytChequ where [NoCheck] = @NoCheck", DBYear)
                 command.Parameters.AddWithValue("@NoCheck", colCheck.txt)
                 ' The lookup is narrowed to kindCheck 3 for such payment rows, and to the row's
                 ' account when NoHsb is set.

@@ -131,7 +131,7 @@ Partial Public Class cbnDP
     ''' The table and view are created with the form and are never Nothing. Code can bind or fill
     ''' them without checking first.
     ''' </summary>
-    Private dtNghdBnk As New DataTable("")
+    Private dtNghdBnk As New DataTable("dtNghdBnk")
     Private dvNghdBnk As New DataView
 
     Private nStatus As Int16

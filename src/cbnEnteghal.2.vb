@@ -11,8 +11,8 @@ Partial Public Class cbnEnteghal
 
 
     ''' <summary>
-    ''' Builds the untyped (string) columns of the cheque grid, binds it and assigns the year
-    ''' connection to the document commands.
+    ''' Builds the untyped (string) columns of the cheque grid and the columns of enteghal_d, binds
+    ''' it and assigns the year connection to the document commands.
     ''' </summary>
     Private Sub SetDataTable()
         dtNghdBnk.Columns.Add("ID")
@@ -31,6 +31,9 @@ Partial Public Class cbnEnteghal
         dtNghdBnk.Columns.Add("MoRefName")
         dtNghdBnk.Columns.Add("FromCode2")
         dtNghdBnk.Columns.Add("Code2Name")
+        ' The row columns the handlers and the grid read (Mablagh, Acc1, fld_*, Code1 …), as
+        ' CopyPayment's Fill gives them, so that a new transfer has them too.
+        Call New SqlDataAdapter("select * from enteghal_d where 1=0", DBYear).Fill(dtNghdBnk)
         dvNghdBnk.Table = dtNghdBnk
         ' The view blocks adding and deleting rows through the grid, so rows change only in code.
         dvNghdBnk.AllowDelete = False
@@ -63,7 +66,7 @@ Partial Public Class cbnEnteghal
         txtMabD.Enabled = Prn_Msg.rowStr("cbnQabz")
     End Sub
 
-    Private Sub cbnDaryaft_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbnDaryaft_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         AccAK()
         ' A zero K_Float leaves the amount column's mask unchanged; otherwise it takes float input

@@ -5,7 +5,6 @@ Imports Class_Library
 Namespace الماس
 Partial Public Class cbnEnteghal
 	Inherits clsForm
-    Public R_No As Integer
 
 #Region " Windows Form Designer generated code "
 #End Region
@@ -186,7 +185,7 @@ Partial Public Class cbnEnteghal
         Me.txtNo.Enabled = True
         Me.txtNo.Focus()
     End Sub
-    Private Sub btnRowNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRowNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRowNew.Click
         Dim rw As DataRow
         ' Pushes the text of the cell being edited into the grid first, so the checks below see
         ' the latest value. Column 1 is colCode1, 3 is colMab and 4 is colCode2.
@@ -243,7 +242,7 @@ Partial Public Class cbnEnteghal
         Me.grdNghdBnk.FocusCell(0, rw(0) - 1, 1)
         Me.colCode1.TextBox.Focus()
     End Sub
-    Private Sub btnRowDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRowDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRowDel.Click
         If dtNghdBnk.Rows.Count = 0 Then Exit Sub
         ' The last row is blanked rather than removed, so the grid keeps one row to type into.
         If dtNghdBnk.Rows.Count = 1 Then

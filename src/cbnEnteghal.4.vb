@@ -17,7 +17,7 @@ Partial Public Class cbnEnteghal
 #Region " Windows Form Designer generated code "
 
 #End Region
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If P_No = -1 AndAlso Not sysAccess.U_ADD Then
             MessageBox.ShowMessage(StringDecryptor.Decrypt(31070), MessageBox.MessageDlgType.Warning)
             Exit Sub
@@ -197,7 +197,7 @@ Partial Public Class cbnEnteghal
         Return True
     End Function
 
-    Private Sub cbnDP_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cbnDP_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
 
         If Not grdNghdBnk.ReadOnly AndAlso grdNghdBnk.Item(0, 1).ToString <> "" Then

@@ -8,7 +8,7 @@ Namespace الماس
 Partial Public Class cbnEnteghal
     Inherits clsForm
 
-    Private Sub btnSanad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSanad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSanad.Click
         If IsClosedYear() Then Return
         Dim mCmd As New SqlCommand("", DBYear)
         Dim mTrans As SqlTransaction = DBYear.BeginTransaction

@@ -14,12 +14,12 @@ Partial Public Class cbnEnteghal
                                 ByVal ArzBed As String, ByVal ArzBes As String, _
                                 ByVal ArzType As String) As String
 
-        Return "INSERT INTO vw_PC_MoeinCheck_D (MoeinCheck_D_Id,MoeinCheck_D_MoeinCheck_M_Sanad ,MoeinCheck_D_Id_mini" & _
+        Return "INSERT INTO vw_PC_MoeinCheck_D (MoeinCheck_D_MoeinCheck_M_Sanad ,MoeinCheck_D_Id_mini" & _
                ",MoeinCheck_D_Acc ,MoeinCheck_D_Shrh ,MoeinCheck_D_mabBed,MoeinCheck_D_mabBes ,MoeinCheck_D_No" & _
                ",MoeinCheck_D_Kind,MoeinCheck_D_ArzBed,MoeinCheck_D_ArzBes,MoeinCheck_D_ArzType)" & _
                "VALUES(" & s_sanad & ", " & radif & ",'" & acc & _
                "','" & shrh & "'," & Functions.Money2Float(mabBed) & ", " & Functions.Money2Float(mabBes) & _
-               ", " & P_No & ", " & kind & ", " & ArzBed & ", " & ArzBes & ", " & IIf(ArzType = "", "NULL", "'" & ArzType & "'") & "')"
+               ", " & P_No & ", " & kind & ", " & ArzBed & ", " & ArzBes & ", " & IIf(ArzType = "", "NULL", "'" & ArzType & "'") & ")"
     End Function
 
     Private Function UpdateCheckSanads(ByVal s_sanad As String) As String
@@ -38,7 +38,7 @@ Partial Public Class cbnEnteghal
                 "WHERE MoeinCheck_M_Sanad IN (" & str_sanads.Substring(0, str_sanads.Length - 2) & ")"
     End Function
 
-    Private Sub grdNghdBnk_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub grdNghdBnk_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdNghdBnk.KeyDown
         If e.Control And e.KeyCode = Keys.Delete And Me.btnRowDel.Visible Then
             btnRowDel_Click(Nothing, Nothing)
         End If
@@ -47,7 +47,7 @@ Partial Public Class cbnEnteghal
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
         If txtNo.Text = "" And txtNo.Tag = "" Then Exit Sub
         If txtNo.Text = "" Then txtNo.Text = txtNo.Tag
-        Dim cmd As SqlCommand = New SqlCommand("select dbo.GetPCheckOLD(" & kind & ",@No", DBYear)
+        Dim cmd As SqlCommand = New SqlCommand("select dbo.GetPCheckOLD(" & kind & ",@No)", DBYear)
         cmd.Parameters.AddWithValue("@No", txtNo.Text)
         Dim Reader As SqlDataReader = cmd.ExecuteReader
         Dim No As Integer
@@ -72,7 +72,7 @@ Partial Public Class cbnEnteghal
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         If txtNo.Text = "" And txtNo.Tag = "" Then Exit Sub
         If txtNo.Text = "" Then txtNo.Text = txtNo.Tag
-        Dim cmd As SqlCommand = New SqlCommand("select dbo.GetPCheckNEW(" & kind & ",@No", DBYear)
+        Dim cmd As SqlCommand = New SqlCommand("select dbo.GetPCheckNEW(" & kind & ",@No)", DBYear)
         cmd.Parameters.AddWithValue("@No", txtNo.Text)
         Dim Reader As SqlDataReader = cmd.ExecuteReader
         Dim No As Integer
@@ -103,7 +103,7 @@ Partial Public Class cbnEnteghal
         NewSanad()
     End Sub
 
-    Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
         If txtNo.Text <> txtNo.Tag And P_No >= -1 Then
             If Not ExistPayment(txtNo.Text) Then
                 Exit Sub
@@ -245,7 +245,7 @@ Partial Public Class cbnEnteghal
         newThread = Nothing
     End Sub
 
-    Private Sub cmbKindC_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbKindC_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbKindC.Leave
         dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("KindC") = cmbKindC.SelectedIndex
     End Sub
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
@@ -264,7 +264,7 @@ Partial Public Class cbnEnteghal
 
     End Sub
 
-    Private Sub grdNghdBnk_Navigate(ByVal sender As System.Object, ByVal ne As System.Windows.Forms.NavigateEventArgs)
+    Private Sub grdNghdBnk_Navigate(ByVal sender As System.Object, ByVal ne As System.Windows.Forms.NavigateEventArgs) Handles grdNghdBnk.Navigate
 
     End Sub
 

@@ -566,13 +566,13 @@ Partial Class cbnEnteghal
         '
         Me.cmdSetEditPayment.CommandText = "mlied_DailySanadItem_SetEdit"
         Me.cmdSetEditPayment.CommandType = System.Data.CommandType.StoredProcedure
-        Me.cmdSetEditPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Ret", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Meh", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@P_R", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@Code_Kol", System.Data.SqlDbType.Int, 4)})
+        Me.cmdSetEditPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Ret", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@No", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@kind", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@UserID", System.Data.SqlDbType.Int, 4)})
         '
         'cmdDelPayment
         '
         Me.cmdDelPayment.CommandText = "mlied_DailySanadItem_Del"
         Me.cmdDelPayment.CommandType = System.Data.CommandType.StoredProcedure
-        Me.cmdDelPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Ret", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Meh", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@P_R", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@Code_Kol", System.Data.SqlDbType.Int, 4)})
+        Me.cmdDelPayment.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Ret", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@No", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@kind", System.Data.SqlDbType.TinyInt), New System.Data.SqlClient.SqlParameter("@UserID", System.Data.SqlDbType.Int, 4)})
         '
         'cmdInsHdr
         '
@@ -684,7 +684,7 @@ Partial Class cbnEnteghal
         '
         Me.cmdExportSanad.CommandText = "mlied_DailySanad_Print"
         Me.cmdExportSanad.CommandType = System.Data.CommandType.StoredProcedure
-        Me.cmdExportSanad.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Ret", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@RetPrint", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Meh", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@P_R", System.Data.SqlDbType.TinyInt, 4), New System.Data.SqlClient.SqlParameter("@Sh_Sanad", System.Data.SqlDbType.VarChar, 10), New System.Data.SqlClient.SqlParameter("@Markaz", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@Code_Kol", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@ShowF", System.Data.SqlDbType.Bit)})
+        Me.cmdExportSanad.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@Ret", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@RetPrint", System.Data.SqlDbType.Int, 0, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@BankNo", System.Data.SqlDbType.BigInt, 4), New System.Data.SqlClient.SqlParameter("@Kind", System.Data.SqlDbType.TinyInt, 4), New System.Data.SqlClient.SqlParameter("@Date", System.Data.SqlDbType.VarChar, 10), New System.Data.SqlClient.SqlParameter("@mCode", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@Login", System.Data.SqlDbType.Int, 4), New System.Data.SqlClient.SqlParameter("@accTanzim", System.Data.SqlDbType.Bit)})
         '
         'btnNew
         '

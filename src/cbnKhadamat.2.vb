@@ -57,10 +57,10 @@ Partial Public Class cbnKhadamat
     Private Sub txtMoshtari_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMoshtari.DropDown
         PopupMoshtari = New dlgAccMenuCode(dlgAccMenuCode.BankName.Moshtari, "", 0, txtMoshtari)
     End Sub
-    Private Sub txtAcc_DropDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAcc_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAcc.DropDown
         PopupAcc = New dlgAccMenuAcc("30000001", txtAcc)
     End Sub
-    Private Sub PopupMoshtari_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopupMoshtari_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupMoshtari.Closed
         ' An empty title means nothing was picked, so the fields keep their values.
         If PopupMoshtari.returnTitle <> "" Then
             txtMoshtari.Text = PopupMoshtari.returnCode
@@ -69,7 +69,7 @@ Partial Public Class cbnKhadamat
         ' The popup is disposed on every close, because a new one is created on each drop-down.
         PopupMoshtari.Dispose()
     End Sub
-    Private Sub PopupAcc_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopupAcc_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupAcc.Closed
         If PopupAcc.returnTitle <> "" Then
             txtAcc.Text = PopupAcc.returnCode
             txtAccName.Text = PopupAcc.returnTitle
@@ -106,7 +106,7 @@ Partial Public Class cbnKhadamat
             txtMande.Text = MandeHesab(txtMoshtari.Tag, txtDate.Text)
         End If
     End Sub
-    Private Sub txtAcc_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAcc_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAcc.Leave
         If txtAcc.Text = "" Then
             txtAccName.Text = ""
         Else
@@ -131,7 +131,7 @@ Partial Public Class cbnKhadamat
     Public Overrides Sub btnHelp_Click()
         Help.ShowHelp(Me, HelpURL, "Kh_Sanad.htm")
     End Sub
-    Private Sub cbnKhadamat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cbnKhadamat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Only Insert also checks Enabled. Edit and delete check Visible alone, and Ctrl+S calls
         ' save unconditionally. Ctrl+V and Ctrl+E both start editing.
         If e.KeyCode = Keys.Insert And btnNew.Visible And btnNew.Enabled Then
@@ -168,7 +168,7 @@ Partial Public Class cbnKhadamat
             txtOjrat.Focus()
         End If
     End Sub
-    Private Sub txtOjrat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtOjrat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOjrat.KeyDown
         If e.KeyCode = Keys.Enter AndAlso txtShrh2.Enabled Then
             txtOjrat.Focus()
         End If
@@ -180,14 +180,14 @@ Partial Public Class cbnKhadamat
     ''' False.
     ''' </summary>
     Private Function CheckInformation() As Boolean
-        If InStr(txtDate.Text, "-") > 0 Or InStr(txtDate.Text, "/") > 0 Then
+        If InStr(txtDate.Text, "-") > 0 Or InStr(txtDate.Text, "/") = 0 Then
             ShowMessage("تاريخ بايد با فرمت 1370/01/01 مشخص شود", MessageDlgType.PROMPT)
             txtDate.Focus()
             Return False
         End If
         ' Dates are compared as strings, which orders correctly only while every date has the same
-        ' fixed width with no separators. For example, "13700101" < "13701229" holds both as text
-        ' and as a date.
+        ' fixed width with its separators in the same places. For example, "1370/01/01" <
+        ' "1370/12/29" holds both as text and as a date.
         If txtDate.Text > sysLogin.DateE Or txtDate.Text < sysLogin.DateF Then
             ShowMessage("تاريخ بايد در محدوده سال مالي شما باشد", MessageDlgType.PROMPT)
             txtDate.Focus()

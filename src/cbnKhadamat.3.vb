@@ -294,7 +294,7 @@ Partial Public Class cbnKhadamat
 
     End Function
 
-    Private Sub cbnKhadamat_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cbnKhadamat_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         If inEdit Then
             Select Case MessageBox.ShowMessage(clsMessages.Question_SaveChenge, MessageBox.MessageDlgType.YesNoCancel)
@@ -326,7 +326,7 @@ Partial Public Class cbnKhadamat
         End If
     End Sub
 
-    Private Sub txHazine_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txHazine_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOjrat.TextChanged, txtGhatat.TextChanged
         Dim ojrat As Double
         Dim ghatat As Double
         ojrat = txtOjrat.ValueOfMoney
@@ -394,5 +394,140 @@ Partial Public Class cbnKhadamat
 
     End Sub
 
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If Kh_No = -1 AndAlso Not sysAccess.U_ADD Then
+            MessageBox.ShowMessage(clsMessages.NoAccessAdd, MessageBox.MessageDlgType.Info)
+            Exit Sub
+        End If
+
+        If Not btnSave.Enabled Or Not btnSave.Visible Then Exit Sub
+
+        If IsClosedYear() Then Exit Sub
+
+        If Not CheckInformation() Then Exit Sub
+
+        ' The document is written in one transaction on DBYear: a new number is inserted, an
+        ' existing one is updated in place.
+        Dim myTrans As SqlClient.SqlTransaction = DBYear.BeginTransaction
+        Dim cmdSave As New SqlClient.SqlCommand("", DBYear, myTrans)
+
+        Try
+            With cmdSave.Parameters
+                .AddWithValue("@Kh_No", CInt(txtNo.Text))
+                .AddWithValue("@Kh_Date", txtDate.Text)
+                .AddWithValue("@Kh_Markaz", txtMarkaz.Tag)
+                .AddWithValue("@Kh_Moshtari", txtMoshtari.Text)
+                .AddWithValue("@Kh_Factor", txtFactor.Text)
+                .AddWithValue("@Kh_Serial", txtSerial.Text)
+                .AddWithValue("@Kh_Shrh", txtShrh.Text)
+                .AddWithValue("@Kh_Motealegh", txtMotealegh.Text)
+                .AddWithValue("@Kh_Acc", txtAcc.Text)
+                .AddWithValue("@Kh_Kind", txtKind.Text)
+                .AddWithValue("@Kh_Serial2", txtSerial2.Text)
+                .AddWithValue("@Kh_Shrh2", txtShrh2.Text)
+                .AddWithValue("@Kh_DateF", txtDateF.Text)
+                .AddWithValue("@Kh_DateG", txtDateG.Text)
+                .AddWithValue("@Kh_DateT", txtDateT.Text)
+                .AddWithValue("@Kh_KalaName", txtKalaName.Text)
+                .AddWithValue("@Kh_Ojrat", txtOjrat.ValueOfMoney)
+                .AddWithValue("@Kh_Ghatat", txtGhatat.ValueOfMoney)
+                .AddWithValue("@Kh_Sum", Class_Library.Functions.Money2Float(txtSum.Text))
+                .AddWithValue("@Kh_User", sysLogin.UserID)
+            End With
+
+            If Kh_No = -1 Then
+                cmdSave.CommandText = "INSERT INTO Khadamat (Kh_No, Kh_Date, Kh_Markaz, Kh_Moshtari, Kh_Factor, Kh_Serial, Kh_Shrh, Kh_Motealegh, Kh_Acc, Kh_Kind, Kh_Serial2, Kh_Shrh2, Kh_DateF, Kh_DateG, Kh_DateT, Kh_KalaName, Kh_Ojrat, Kh_Ghatat, Kh_Sum, Kh_User)" & _
+                    " VALUES (@Kh_No, @Kh_Date, @Kh_Markaz, @Kh_Moshtari, @Kh_Factor, @Kh_Serial, @Kh_Shrh, @Kh_Motealegh, @Kh_Acc, @Kh_Kind, @Kh_Serial2, @Kh_Shrh2, @Kh_DateF, @Kh_DateG, @Kh_DateT, @Kh_KalaName, @Kh_Ojrat, @Kh_Ghatat, @Kh_Sum, @Kh_User)"
+            Else
+                cmdSave.CommandText = "UPDATE Khadamat SET Kh_Date = @Kh_Date, Kh_Markaz = @Kh_Markaz, Kh_Moshtari = @Kh_Moshtari, Kh_Factor = @Kh_Factor, Kh_Serial = @Kh_Serial, Kh_Shrh = @Kh_Shrh," & _
+                    " Kh_Motealegh = @Kh_Motealegh, Kh_Acc = @Kh_Acc, Kh_Kind = @Kh_Kind, Kh_Serial2 = @Kh_Serial2, Kh_Shrh2 = @Kh_Shrh2, Kh_DateF = @Kh_DateF, Kh_DateG = @Kh_DateG, Kh_DateT = @Kh_DateT," & _
+                    " Kh_KalaName = @Kh_KalaName, Kh_Ojrat = @Kh_Ojrat, Kh_Ghatat = @Kh_Ghatat, Kh_Sum = @Kh_Sum, Kh_User = @Kh_User WHERE Kh_No = @Kh_No"
+            End If
+            cmdSave.ExecuteNonQuery()
+
+            myTrans.Commit()
+
+            If Kh_No = -1 Then
+                MessageBox.ShowMessage("ثبت خدمات شماره " & txtNo.Text & " با موفقيت انجام شد.", MessageBox.MessageDlgType.Info)
+                ' The reserved number is released once the document holds it.
+                ExitFromReserv(clsDataBase.SelectReserveUpdate & Class_Library.Functions.SetCode(kind, 2), txtNo.Tag)
+            Else
+                MessageBox.ShowMessage("اصلاح خدمات شماره " & txtNo.Text & " با موفقيت انجام شد.", MessageBox.MessageDlgType.Info)
+                ExitFromEditKhadamat()
+            End If
+
+            Kh_No = CInt(txtNo.Text)
+            txtNo.Tag = txtNo.Text
+            inEdit = False
+            EnableForm(inEdit)
+            EnableBtn(FormStatus.Show)
+            lblTitle.Text = "خدمات شماره " & txtNo.Text
+
+        Catch ex As System.Data.SqlClient.SqlException
+            Select Case ex.Number
+                Case 2627 'Duplicate key
+                    MessageBox.ShowMessage("شماره خدمات تکراری است.", MessageBox.MessageDlgType.Info)
+                    txtNo.Focus()
+                Case 50000
+                    MessageBox.ShowMessage(ex.Message)
+                Case Else
+                    MessageBox.ShowMessage(ex.Number & ex.Message)
+            End Select
+
+            myTrans.Rollback()
+
+        Finally
+            myTrans.Dispose()
+
+        End Try
+    End Sub
+
+    Private Sub btnSanad_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSanad.Click
+        If IsClosedYear() Then Exit Sub
+
+        If Not btnSanad.Enabled Or Not btnSanad.Visible Then Exit Sub
+
+        ' Reads the voucher-numbering option into dis_no.
+        AccAK()
+
+        Dim myTrans As SqlClient.SqlTransaction = DBYear.BeginTransaction
+        Dim cmdTmp As New SqlClient.SqlCommand("", DBYear, myTrans)
+        cmdExportSanad.Connection = DBYear
+        cmdExportSanad.Transaction = myTrans
+
+        Try
+            ' The procedure opens the voucher of this document and returns its number.
+            With cmdExportSanad
+                .Parameters("@Serial").Value = Kh_No
+                .Parameters("@Tedad").Value = "2"
+                .Parameters("@UserCode").Value = sysLogin.UserID
+                .Parameters("@AutoFicheNo").Value = IIf(dis_no, 1, 0)
+                .Parameters("@LoadSanadHazineh").Value = False
+                .ExecuteNonQuery()
+            End With
+            Dim S_sanad As Integer = CInt(cmdExportSanad.Parameters(0).Value)
+
+            ' Two rows: the customer owes the total, the counter account takes it.
+            Dim Shrh As String = "خدمات شماره " & txtNo.Text & IIf(Trim(txtShrh.Text) = "", "", " - " & txtShrh.Text)
+            If Shrh.Length > 250 Then Shrh = Shrh.Substring(0, 247) & "..."
+
+            cmdTmp.CommandText = InsertInto(S_sanad, 1, txtMoshtari.Tag.ToString, Shrh, txtSum.Text, "0", "0", "0", "")
+            cmdTmp.ExecuteNonQuery()
+
+            cmdTmp.CommandText = InsertInto(S_sanad, 2, txtAcc.Text, Shrh, "0", txtSum.Text, "0", "0", "")
+            cmdTmp.ExecuteNonQuery()
+
+            myTrans.Commit()
+
+            txtSanad.Text = CStr(S_sanad)
+            btnSanad.Visible = False
+            lblSpace.Visible = False
+        Catch ex As Exception
+            myTrans.Rollback()
+            MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Info)
+        Finally
+            myTrans.Dispose()
+        End Try
+    End Sub
 End Class
 End Namespace

@@ -83,7 +83,7 @@ Partial Public Class cbnKhadamat
         newThread = Nothing
     End Sub
 
-    Private Sub btnSMS_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSMS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSMS.Click
         Try
             Dim ds1 As New DataSet
             Dim da As New SqlDataAdapter("Exec spr_sysMoshtari @KhNo,@Moshtari", DBYear)
@@ -114,7 +114,7 @@ Partial Public Class cbnKhadamat
         End Try
     End Sub
 
-    Private Sub cbnKhadamat_LocationChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cbnKhadamat_LocationChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.LocationChanged
 
     End Sub
 

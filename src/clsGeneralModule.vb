@@ -527,12 +527,6 @@ Public Module clsGeneralModule
         Set(ByVal value As System.Drawing.Font)
             My.MySettings.Default.xFont = New System.Drawing.Font(value, value.Style)
 
-            Try : مالی.clsGeneralModule.SetFont = My.MySettings.Default.xFont : Catch ex As Exception : End Try
-            Try : انبار.clsGeneralModule.SetFont = My.MySettings.Default.xFont : Catch ex As Exception : End Try
-            Try : نقد_و_بانک.clsGeneralModule.SetFont = My.MySettings.Default.xFont : Catch ex As Exception : End Try
-            Try : مدیریت.clsGeneralModule.SetFont = My.MySettings.Default.xFont : Catch ex As Exception : End Try
-            Try : ارزی.clsGeneralModule.SetFont = My.MySettings.Default.xFont : Catch ex As Exception : End Try
-            Try : سیستمی.clsGeneralModule.SetFont = My.MySettings.Default.xFont : Catch ex As Exception : End Try
 
             clsOpenEmp.SetFontEmp(value)
             clsOpenBar.SetFontBar(value)

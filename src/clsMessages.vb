@@ -203,6 +203,23 @@ Public Class clsMessages
     Public Const FixSanad_Payment = ".وضعیت سند حسابداری مرتبط با برگه، دائم می باشد. نمی توان برگه را ویرایش نمود"
     Public Const Enter_Data = ".برگه فاقد اطلاعات است"
     Public Const CheckChanged_NoSave = ".اطلاعات چک تغییر یافته است، لطفا برگه را ذخیره فرمایید"
+    Public Const Permission_DenErr = "!شما اجازه انجام این عملیات را ندارید"
+    Public Const Balance_Can_Not_Edit_CheckErr = ".سند حسابداری برگه صادر شده است، نمی توان برگه را ویرایش نمود"
+    Public Const RecordDeletedErr = ".این برگه قبلا حذف شده است"
+    ''' <summary>
+    ''' Begins the message that names the lines whose cheque operation cannot be undone; the
+    ''' caller appends the line numbers and " قابل بازگشت نمی باشد. ".
+    ''' </summary>
+    Public Const CheckOperation = "عملیات چک ردیف های "
+    Public Const NoAccessAdd = "!این کاربر اجازه افزودن ندارید"
+    Public Const NoAccessEdit = "!این کاربر اجازه اصلاح ندارید"
+    Public Const NoAccessDel = "!این کاربر اجازه حذف ندارید"
+    Public Const NoAccessList = "!این کاربر اجازه چاپ ندارید"
+    ''' <summary>Edit lock refused (2): the document is being edited by another user.</summary>
+    Public Const SetEditPayment_used = "!این برگه در حال ویرایش توسط کاربری دیگر می باشد"
+    ''' <summary>Edit lock refused (0), or delete refused by a reference (547).</summary>
+    Public Const SetEditPayment_notDefine = ".این برگه موجود نمی باشد و یا در اسناد دیگر استفاده شده است"
+    Public Const Question_SaveChenge = "تغییرات برگه ذخیره شود؟"
 
     Public Const RESTORED = "!اطلاعات با موفقیت بازیابی شد"
     Public Const BACKUPED = "!نسخه پشتیبان ایجاد شد"

@@ -58,14 +58,14 @@ Module clsOpenBar
     End Sub
     Public Sub BarPrint_Click()
         Try
-            Dim fr As حقوق_و_دستمزد.clsForm = My.Forms.sysMain.ActiveMdiChild
+            Dim fr As clsForm = My.Forms.sysMain.ActiveMdiChild
             fr.btnPrint_Click()
         Catch ex As Exception
         End Try
     End Sub
     Public Sub BarHelp_Click()
         Try
-            Dim fr As حقوق_و_دستمزد.clsForm = My.Forms.sysMain.ActiveMdiChild
+            Dim fr As clsForm = My.Forms.sysMain.ActiveMdiChild
             fr.btnHelp_Click()
         Catch ex As Exception
         End Try
@@ -73,7 +73,7 @@ Module clsOpenBar
     Public Sub BarMdiChildActivate_Click()
         ' There is no Try here, so the active MDI child must be a clsForm of this type when this
         ' runs.
-        Dim fr As حقوق_و_دستمزد.clsForm = My.Forms.sysMain.ActiveMdiChild
+        Dim fr As clsForm = My.Forms.sysMain.ActiveMdiChild
         My.Forms.sysMain.btnPrint.Enabled = fr.btnPrintEnabled
         My.Forms.sysMain.btnPrint.Visible = fr.btnPrintVisible
         ' Both print buttons take their enabled state from the child's single print-enabled flag.

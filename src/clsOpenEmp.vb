@@ -532,8 +532,8 @@ Module clsOpenEmp
     ''' </summary>
     Sub EmpRefresh_Click()
         Try
-            Dim Form As حقوق_و_دستمزد.clsForm
-            Form = CType(sysMain.ActiveMdiChild, حقوق_و_دستمزد.clsForm)
+            Dim Form As clsForm
+            Form = CType(sysMain.ActiveMdiChild, clsForm)
             Form.btnRefresh_Click()
         Catch ex As Exception
         End Try
@@ -544,8 +544,8 @@ Module clsOpenEmp
     ''' </summary>
     Sub EmpPrint_Click()
         Try
-            Dim Form As حقوق_و_دستمزد.clsForm
-            Form = CType(sysMain.ActiveMdiChild, حقوق_و_دستمزد.clsForm)
+            Dim Form As clsForm
+            Form = CType(sysMain.ActiveMdiChild, clsForm)
             Form.btnPrint_Click()
         Catch ex As Exception
         End Try
@@ -555,8 +555,8 @@ Module clsOpenEmp
     ''' </summary>
     Sub EmpHelp_Click()
         Try
-            Dim Form As حقوق_و_دستمزد.clsForm
-            Form = CType(sysMain.ActiveMdiChild, حقوق_و_دستمزد.clsForm)
+            Dim Form As clsForm
+            Form = CType(sysMain.ActiveMdiChild, clsForm)
             Form.btnHelp_Click()
         Catch ex As Exception
         End Try
@@ -566,8 +566,8 @@ Module clsOpenEmp
     ''' child, or another form type, the exception reaches the caller.
     ''' </summary>
     Sub EmpMdiChildActivate_Click()
-        Dim Form As حقوق_و_دستمزد.clsForm
-        Form = CType(sysMain.ActiveMdiChild, حقوق_و_دستمزد.clsForm)
+        Dim Form As clsForm
+        Form = CType(sysMain.ActiveMdiChild, clsForm)
 
         sysMain.btnPrint.Enabled = Form.btnPrintEnabled
         sysMain.btnPrint.Visible = Form.btnPrintVisible
@@ -599,7 +599,7 @@ Module clsOpenEmp
         ' The month named in the prompt is MonthEmpActive + 1. For example, MonthEmpActive = 4
         ' shows the name for month 5.
         If Class_Library.MessageBox.ShowMessage("با حذف دوره ماهیانگین " & Class_Library.clsDate.GetMonthName(حقوق_و_دستمزد.GeneralModule.MonthEmpActive + 1) & " کلیه پرداخت های آن حذف خواهد شد. آیا حذف ادامه یابد؟", Class_Library.MessageBox.MessageDlgType.eYesNo) = Windows.Forms.DialogResult.OK Then
-            com.CommandText = "DELETE FROM tblHghMon WHERE Id = " & حقوق_و_دستمزد.GeneralModule.YearEmpActive & "-" & حقوق_و_دستمزد.GeneralModule.MonthEmpActive
+            com.CommandText = "DELETE FROM tblHghMon WHERE Id = '" & حقوق_و_دستمزد.GeneralModule.YearEmpActive & "-" & حقوق_و_دستمزد.GeneralModule.MonthEmpActive & "'"
             Dim tran As SqlClient.SqlTransaction
             Try
                 ' The delete runs in a transaction so an SQL error leaves tblHghMon unchanged

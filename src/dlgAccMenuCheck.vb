@@ -55,10 +55,11 @@ Public Class dlgAccMenuCheck
 
     Private Sub AccMenuCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.grdCode.Tip = Tip
-        ' The *= joins are outer joins, so accounts with no customer, kind or currency row still
-        ' appear. Only kind 104 is listed. The caller's filter is appended right after the last
-        ' condition, so it must start with a connector such as " and ".
-        sdaCode.SelectCommand.CommandText = "select Acc_Code,Acc_Date, Mab_Code, Bnk_Shobe,Customer.Cus_name,Acc_kind,Gen_Des as Acc_Kind,Acc_Name,Arz_code, Arz_symbol, Arz_type, Arz_Equal  from Mab_Account, Customer, Kind, Arz where mab_Account.cus_code *= Customer.cus_code and mab_account.kind_code *= kind.kind_code and mab_Account.kind_code = 104 and mab_Account.arz_code *= arz.arz_code " + _whereCluse
+        ' The left joins are outer joins, so accounts with no customer, kind or currency row still
+        ' appear. Only kind 104 is listed. (Mended: the *= joins, which SQL Server no longer
+        ' runs, are written as left joins, Arz_code names its table, and the callers' text, a
+        ' caption rather than a filter, is no longer appended to the query.)
+        sdaCode.SelectCommand.CommandText = "select Acc_Code,Acc_Date, Mab_Code, Bnk_Shobe,Customer.Cus_name,Acc_kind,Gen_Des as Acc_Kind,Acc_Name,Mab_Account.Arz_code, Arz_symbol, Arz_type, Arz_Equal  from Mab_Account left join Customer on mab_Account.cus_code = Customer.cus_code left join Kind on mab_account.kind_code = kind.kind_code left join Arz on mab_Account.arz_code = arz.arz_code where mab_Account.kind_code = 104 "
 
         grdCode.CaptionText = "کدهای علمیاتی"
         sdaCode.Fill(DataSet1, "Kala_Code")

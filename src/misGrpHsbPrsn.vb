@@ -153,8 +153,10 @@ Public Class misGrpHsbPrsn
     Public Overrides Sub btnRefresh_Click()
         Cursor = Cursors.WaitCursor               'Change cursor to hourglass type
         Dim strWhere As String = "where 1=1 and "
-        If txtFGrp.Text <> "" Then strWhere += "accPrsn.group1=@FGrp and accPrsn.code is not null and "
-        If txtToGrp.Text <> "" Then strWhere += "accPrsn.group1=@ToGrp and accPrsn.code is not null and "
+        ' The groups from @FGrp to @ToGrp (mended: each was compared with "=", which kept no group
+        ' when the two differ).
+        If txtFGrp.Text <> "" Then strWhere += "accPrsn.group1>=@FGrp and accPrsn.code is not null and "
+        If txtToGrp.Text <> "" Then strWhere += "accPrsn.group1<=@ToGrp and accPrsn.code is not null and "
         If InStr(txtDateFrom.Text, "_") = 0 AndAlso txtDateFrom.Text <> "" Then strWhere += "accTafzil.datey>=@DateFrom and accPrsn.code is not null and "
         If InStr(txtDateTo.Text, "_") = 0 AndAlso txtDateTo.Text <> "" Then strWhere += "accTafzil.datey<=@DateTo and accPrsn.code is not null and "
         If strWhere = "where 1=1 and " Then strWhere = "" Else strWhere = strWhere.Substring(0, strWhere.Length - 4)
@@ -220,7 +222,10 @@ Public Class misGrpHsbPrsn
     End Sub
 
     Private Sub grdGrpHsb_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGrpHsb.DataSourceChanged
-        If Me.grdGrpHsb.DataMember.ToString = "patdaryaft1" Then
+        ' The grid shows a group's persons under the member "daryaft.pardahtdaryaft" (the group
+        ' table, then the relation). (Mended here and below: the member was compared with
+        ' "patdaryaft1", which the grid never has.)
+        If Me.grdGrpHsb.DataMember.ToString = "daryaft.pardahtdaryaft" Then
 
             grdGrpHsb.SetColumnSize = Component_Library.DataGridControl.SetSizeType.RowHightSet1
             grdGrpHsb.Width -= 1
@@ -248,7 +253,7 @@ Public Class misGrpHsbPrsn
         btnRefresh_Click()
     End Sub
     Private Sub grdGrpHsb_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGrpHsb.DoubleClick
-        If Me.grdGrpHsb.DataMember.ToString = "patdaryaft1" Then
+        If Me.grdGrpHsb.DataMember.ToString = "daryaft.pardahtdaryaft" Then
             With frmMain
                 Dim strTemp As String = grdGrpHsb.CurrentItem(1)
                 ' Only one period report is kept. strTemp is passed only when it is created; an
@@ -268,7 +273,7 @@ Public Class misGrpHsbPrsn
         grdGrpHsb_DoubleClick(Nothing, Nothing)
     End Sub
     Private Sub txtSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged
-        If Me.grdGrpHsb.DataMember.ToString <> "patdaryaft1" Then Exit Sub
+        If Me.grdGrpHsb.DataMember.ToString <> "daryaft.pardahtdaryaft" Then Exit Sub
         If txtSearch.Text = "" Then Exit Sub
         Dim Search As String
 
@@ -318,7 +323,7 @@ Public Class misGrpHsbPrsn
     ''' Repeats txtSearch_TextChanged; keep the two in step.
     ''' </summary>
     Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        If Me.grdGrpHsb.DataMember.ToString <> "patdaryaft1" Then Exit Sub
+        If Me.grdGrpHsb.DataMember.ToString <> "daryaft.pardahtdaryaft" Then Exit Sub
         If txtSearch.Text = "" Then Exit Sub
         Dim Search As String
 

@@ -8,17 +8,13 @@ Namespace الماس
 Partial Public Class misPrsnKalaPriod
     Inherits clsForm
 
-    Private dtCbtPrsn As DataTable
-    Private dvCbtPrsn As DataView
     Private cm As CurrencyManager
     Private styleIndx As Short
-    Private nCheck As Integer
 
     Private disabledBackBrush As Brush
     Private currentRowBackBrush As Brush
 
     Private fName As frmName
-    Private changed As Boolean
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' In item mode OK reruns the query instead of opening a document.

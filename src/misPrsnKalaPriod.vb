@@ -3,7 +3,7 @@ Imports IRAN_SYSTEM
 Imports Component_Library
 Namespace الماس
 Partial Public Class misPrsnKalaPriod
-    Inherits Class_Library.clsForm
+    Inherits clsForm
 
     Friend WithEvents colDate As Component_Library.FormattableTextBoxColumn
     Friend WithEvents colNo As Component_Library.FormattableTextBoxColumn
@@ -110,7 +110,7 @@ Partial Public Class misPrsnKalaPriod
 
 #Region " Event Handler "
 
-    Private Sub sysMISPrsnPriod_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub sysMISPrsnPriod_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Ctrl+Enter runs the report from anywhere on the form, and F2 moves to the code box.
         If e.Control And e.KeyCode = Keys.Enter Then
             btnOK_Click(Nothing, Nothing)
@@ -119,7 +119,7 @@ Partial Public Class misPrsnKalaPriod
         End If
     End Sub
 
-    Private Sub strlistPrsnPeriod_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub strlistPrsnPeriod_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         grdCbtPrsn.Tip = Tip
         If fName = frmName.MISKalaPriod Then

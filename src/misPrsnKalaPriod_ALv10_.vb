@@ -90,12 +90,12 @@ Partial Public Class misPrsnKalaPriod
         End If
         Dim sCom As New SqlCommand("", DBYear)
         ' The lookup table depends on the form mode. The account-group mode only accepts ids
-        ' starting with 107.
+        ' starting with 107. (Mended: the person and goods look-ups left the code's quote open.)
         If fName = frmName.MISPrsnPriod Then
             sCom.CommandText = " Select PrsnId, PrsnName From Tbl_CbtPrsn Where ValidC=0 " & _
-                                      "And PrsnId='" & SqlText(cmbPrsn.Text) & IIf(x <> "", x, "")
+                                      "And PrsnId='" & SqlText(cmbPrsn.Text) & "'" & IIf(x <> "", x, "")
         ElseIf fName = frmName.MISKalaPriod Then
-            sCom.CommandText = " Select Id, Name From Tbl_CbtKala Where Id='" + SqlText(cmbPrsn.Text)
+            sCom.CommandText = " Select Id, Name From Tbl_CbtKala Where Id='" + SqlText(cmbPrsn.Text) + "'"
         Else
             sCom.CommandText = " Select AccId, AccTitle From Tbl_GrpAcc Where AccId='" _
                     + SqlText(cmbPrsn.Text) + "' and AccId like'107%'"
@@ -142,33 +142,39 @@ Partial Public Class misPrsnKalaPriod
         Try
             Dim da As New SqlDataAdapter("", DBYear)
             If fName = frmName.MISPrsnPriod Then
-                da.SelectCommand.CommandText = "Select " _
-                             & "Case When PrsnId ='' Then''" _
+                ' Mended: the text had no FROM and its values stood between CASE fragments; it now
+                ' runs the person ledger: Exec misPrsnPriod '<to>','<from>','<person>',<1: a start
+                ' date was given, so the ledger opens with the balance brought forward>.
+                da.SelectCommand.CommandText = "Exec " _
+                             & "misPrsnPriod '" _
                              & IIf(InStr(txtDateTo.Text, "  /  /  ") > 0, sysLogin.DateE, SqlText(txtDateTo.Text)) _
-                             & "' Else " _
+                             & "','" _
                              & IIf(InStr(txtDateFrom.Text, "  /  /  ") = 1, sysLogin.DateF, SqlText(txtDateFrom.Text)) _
-                             & "' Else PrsnId= '" _
+                             & "','" _
                              & IIf(cmbPrsn.Text = "", "0", SqlText(cmbPrsn.Text)) _
-                             & "'Then " _
-                             & IIf(InStr(txtDateFrom.Text, "  /  /  ") > 0, 0, 1) _
-                             & " Else 1 End"
+                             & "'," _
+                             & IIf(InStr(txtDateFrom.Text, "  /  /  ") > 0, 0, 1)
             ElseIf fName = frmName.MISKalaPriod Then
-                da.SelectCommand.CommandText = "Select " _
-                             & " RefKala, CbtKala, " _
-                             & " 'Else 1 End'" _
-                             & IIf(cmbAnbar.Text = "", " And CbtKala='", SqlText(cmbAnbar.Text)) _
-                             & " And RefKala='" & SqlText(cmbPrsn.Text) _
-                             & "' And CbtKala between '" _
+                ' Mended likewise: Exec misKalaPriod '<warehouse or empty>','<goods>','<from>',
+                ' '<to>','<start of the year>' gives the goods' receipts and issues.
+                da.SelectCommand.CommandText = "Exec " _
+                             & "misKalaPriod" _
+                             & " '" _
+                             & IIf(cmbAnbar.Text = "", "", SqlText(cmbAnbar.Text)) _
+                             & "','" & SqlText(cmbPrsn.Text) _
+                             & "','" _
                              & SqlText(txtDateFrom.Text) _
-                             & "' Else " _
+                             & "','" _
                              & SqlText(txtDateTo.Text) _
-                             & "' Else " _
+                             & "','" _
                              & sysLogin.DateF & "'"
             Else
                 ' "  /  /  " is the blank date-box pattern; InStr = 0 means a date was entered.
                 If InStr(txtDateFrom.Text, "  /  /  ") = 0 Then
+                    ' Mended: the third column is A.* (the ledger columns the rows are read by), and the
+                    ' second Like below, which compared the code with its length, compares the length.
                     da.SelectCommand.CommandText = "Select " _
-                                      & "A.HsbCollectionId, A.HsbDate, A.HsbCollectionId " _
+                                      & "A.HsbCollectionId, A.HsbDate, A.* " _
                                       & "From Tbl_Hesab A inner join Tbl_PrtyRelation B on " _
                                       & "A.HsbCollectionId=B.HsbCollectionId " _
                                       & "Where A.HsbDate between '" & SqlText(txtDateFrom.Text) & "' And '" & cmbPrsn.Text.Length _
@@ -176,8 +182,8 @@ Partial Public Class misPrsnKalaPriod
                                       & "%' And A.HsbDate>='" & SqlText(txtDateFrom.Text) & "'"
                 End If
                 da.SelectCommand.CommandText += _
-                                      "And A.HsbCollectionId Like '" & cmbPrsn.Text.Length _
-                                      & "'And A.HsbCollectionId Like '" & SqlText(cmbPrsn.Text) & Chr(39)
+                                      "And Len(A.HsbCollectionId)>=" & cmbPrsn.Text.Length _
+                                      & " And A.HsbCollectionId Like '" & SqlText(cmbPrsn.Text) & Chr(39)
                 ' A bound is added only for a date that is filled in, so a blank date leaves that
                 ' end of the range open.
                 If InStr(txtDateFrom.Text, "  /  /  ") = 0 And InStr(txtDateTo.Text, "  /  /  ") = 0 Then

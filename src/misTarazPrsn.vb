@@ -83,17 +83,20 @@ Public Class misTarazPrsn
                 sda.SelectCommand.Parameters.AddWithValue("@DateTo", txtDateTo.Text)
             End If
             If cmbAnbar.Text <> "" Then sda.SelectCommand.Parameters.AddWithValue("@Anbar", cmbAnbar.Text)
-            ' Index 0 adds no status filter. Only indexes 1 and 2 restrict قطعیت.
+            ' Index 0 ("قطعی") keeps final vouchers, 1 ("غیر قطعی") temporary ones, and 2 ("همه موارد")
+            ' adds no status filter. (Mended: index 2 kept the final ones and index 0 all.)
             If cmbKindSanad.SelectedIndex = 1 Then varWhere = varWhere & " قطعیت=0 AND "
-            If cmbKindSanad.SelectedIndex = 2 Then varWhere = varWhere & " قطعیت=1 AND "
+            If cmbKindSanad.SelectedIndex = 0 Then varWhere = varWhere & " قطعیت=1 AND "
             ' The prefix is "Where" plus two spaces, so an unchanged prefix means no filter was
             ' added and the clause is dropped. Otherwise the last four characters, "AND ", are
             ' cut. For example, "Where  تاریخ>=@DateFrom AND " becomes "Where  تاریخ>=@DateFrom ".
             If varWhere = "Where  " Then varWhere = "" Else varWhere = varWhere.Substring(0, varWhere.Length - 4)
 
-            ' The optional @Anbar argument and the filter text are both placed inside the function
-            ' call's parentheses. The parameter names used here must match the ones added above.
-            sda.SelectCommand.CommandText = "select * From dbo.fnTrazPrsnAna(" & IIf(cmbAnbar.Text <> "", "@Anbar,", "") & varWhere & ") ORDER BY code"
+            ' The optional @Anbar argument (null: every warehouse) is the function's one argument;
+            ' the filter text follows the call, and the rows are summed per person. (Mended: the
+            ' filter stood inside the parentheses and each movement was a row of its own.) The
+            ' parameter names used here must match the ones added above.
+            sda.SelectCommand.CommandText = "select code,Name,sum(Bed) Bed,sum(Bes) Bes From dbo.fnTrazPrsnAna(" & IIf(cmbAnbar.Text <> "", "@Anbar)", "null)") & varWhere & " group by code,Name ORDER BY code"
             ' Without Clear, Fill would append to the rows of the previous run, and the totals
             ' would be counted twice.
             dtTrzPrsn.Clear()
@@ -209,11 +212,11 @@ Public Class misTarazPrsn
             Dim cr As SqlDataReader = cmd1.ExecuteReader()
             Try
                 ' cmbAnbar is cleared before the read, so an unknown code leaves both fields
-                ' empty.
+                ' empty. (Mended: the code went to the title and the name to the code box.)
                 cmbAnbar.Text = ""
                 cr.Read()
-                txtAnbar.Text = CStr(cr.Item(0))
-                cmbAnbar.Text = CStr(cr.Item(1))
+                txtAnbar.Text = CStr(cr.Item(1))
+                cmbAnbar.Text = CStr(cr.Item(0))
             Catch
                 txtAnbar.Text = ""
                 cmbAnbar.Text = ""

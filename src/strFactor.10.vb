@@ -214,7 +214,7 @@ Partial Public Class strFactor
         End If
     End Function
 
-    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         If IsClosedYear() Then Exit Sub
         If Not btnDelete.Enabled Or Not btnDelete.Visible Then Exit Sub
 

@@ -7,7 +7,7 @@ Partial Public Class strFactor
     ''' Saves the header and all item rows in one transaction. F_Factor = -1 means a new invoice;
     ''' any other value is the ID of the invoice being edited.
     ''' </summary>
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' Only adding a new invoice checks U_ADD here; the edit path has no access check in this
         ' method.
         If F_Factor = -1 AndAlso sysAccess.U_ADD = False Then MessageBox.ShowMessage(msgAccessAdd) : Exit Sub
@@ -211,7 +211,7 @@ Partial Public Class strFactor
             Finally
                 EnableForm(False)
                 EnableBtn(FormStatus.Show)
-                lblTitle.Text = " " & strFactor.factorName & " : " & txtNo.Text
+                lblTitle.Text = " " & factorName & " : " & txtNo.Text
             End Try
         Catch ex As SqlException
             Select Case ex.Number

@@ -6,7 +6,7 @@ Namespace الماس
 Partial Public Class strFactor
     Inherits clsForm
 
-    Private Sub strFactor_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub strFactor_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim res As DialogResult
         ' An empty table skips the save prompt, the lock or reservation release, and the saved
         ' combo setting.
@@ -51,7 +51,7 @@ Partial Public Class strFactor
         Catch : End Try
     End Sub
 
-    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Dim res As Object
         If IsClosedYear() Then Exit Sub
         If Not btnEdit.Enabled Or Not btnEdit.Visible Then Exit Sub
@@ -110,7 +110,7 @@ Partial Public Class strFactor
         End If
     End Sub
 
-    Private Sub grdFactor_CurrentRowChange(ByVal e As System.EventArgs)
+    Private Sub grdFactor_CurrentRowChange(ByVal e As System.EventArgs) Handles grdFactor.CurrentRowChange
         ' The index is -1 when the grid has no current row.
         If grdFactor.CurrentRowIndex = -1 Then Exit Sub
         txtShrh.Text = dtFactor.Rows(grdFactor.CurrentRowIndex)("Shf_Shrh").ToString

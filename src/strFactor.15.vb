@@ -65,12 +65,12 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub grdFactor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub grdFactor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdFactor.KeyDown
         ' Ctrl+Delete deletes the row only while the delete button is visible.
         If e.Control And e.KeyCode = System.Windows.Forms.Keys.Delete And btnRowDel.Visible Then btnRowDel_Click(Nothing, Nothing)
     End Sub
 #Region "  Toolbar & Menu  "
-    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
         ' An empty number falls back to the one kept in Tag. With neither there is nothing to move
         ' from.
         If txtNo.Text = "" And txtNo.Tag = "" Then Exit Sub
@@ -104,7 +104,7 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         If txtNo.Text = "" And txtNo.Tag = "" Then Exit Sub
         If txtNo.Text = "" Then txtNo.Text = txtNo.Tag
         Dim dr As SqlDataReader
@@ -131,7 +131,7 @@ Partial Public Class strFactor
         End Try
     End Sub
 
-    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         If Not btnNew.Enabled Or Not btnNew.Visible Then Exit Sub
         If Not sysAccess.U_ADD Then
             Class_Library.MessageBox.ShowMessage(msgNoAccessAdd, Class_Library.MessageBox.MessageDlgType.Error) : Exit Sub
@@ -175,7 +175,7 @@ Partial Public Class strFactor
         End Try
         Return False
     End Function
-    Private Sub lblTitle_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblTitle_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTitle.TextChanged
         Me.Text = lblTitle.Text
     End Sub
     Public Sub فاکتورفروشToolStripMenuItem_Click()

@@ -7,7 +7,7 @@ Partial Public Class strFactor
 
 #Region "Form Event"
 
-    Private Sub txtDP_DropDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDP_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDP.DropDown
 
         Dim d As New cbnDP(CType(IIf(fKind < 10, cbnDP.frmName.Pardakht, cbnDP.frmName.Daryaft), cbnDP.frmName))
 
@@ -36,12 +36,12 @@ Partial Public Class strFactor
             .Dispose()
         End With
     End Sub
-    Private Sub txtDP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDP.KeyDown
         e.Handled = True
     End Sub
 
 
-    Private Sub txtMabD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtMabD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMabD.KeyPress
         If txtMabD.ReadOnly Or Asc(e.KeyChar) = 13 Then Exit Sub
 
         e.Handled = True
@@ -68,7 +68,7 @@ Partial Public Class strFactor
             End If
         End With
     End Sub
-    Private Sub txtMabD_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtMabD_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMabD.Leave
         If txtMabD.Text = "" Or txtMabD.Text = "0" Then
             dtFactor.Rows(grdFactor.CurrentRowIndex)("col_Vahed_ArzVal") = DBNull.Value
             dtFactor.Rows(grdFactor.CurrentRowIndex)("col_Vahed_ArzSymbol") = DBNull.Value
@@ -104,7 +104,7 @@ Partial Public Class strFactor
 
 #Region "Form Control"
 
-    Private Sub cmbModat_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbModat_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbModat.SelectedIndexChanged
 
         If txtDate.Text = "    /  /  " Or Me.cmbModat.SelectedIndex < 1 Then Exit Sub
         Me.txtDateModat.Text = CStr(Me.AddMonths(Me.txtDate.Text, Me.cmbModat.SelectedIndex))
@@ -128,7 +128,7 @@ Partial Public Class strFactor
 
     End Function
 
-    Private Sub btnSood_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSood_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSood.Click
         Me.Cursor = Cursors.WaitCursor
 
         Dim myCmd As New SqlClient.SqlCommand("SELECT sum(Amount_Rate) FROM [Tbl_Doc_" & Me.txtAcc1.Text.Replace("]", "]]") & _
@@ -154,7 +154,7 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub chkDarsad_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkDarsad_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDarsad.CheckedChanged
         Dim blnChecked As Boolean = Me.chkDarsad.Checked
         Me.lblDarsad.Visible = blnChecked
         Me.txtDarsad.Visible = blnChecked
@@ -163,7 +163,7 @@ Partial Public Class strFactor
 
 #End Region
 
-    Private Sub colKala_txtEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colKala_txtEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles colKala.txtEnter
         If CBool(Prn_Msg.rowStr("IFa")) Then
 
             LoadKeyboardLayout("00000409", 1)

@@ -4,7 +4,6 @@ Namespace الماس
 Partial Public Class strFactor
     Inherits clsForm
 
-    Private WithEvents PopupPorsant As dlgAccMenuCode
 
     Private Sub SetForm()
         ' Stays ahead of every Prn_Msg.rowStr read in this method.

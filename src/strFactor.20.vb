@@ -50,8 +50,8 @@ Partial Public Class strFactor
         Dim vahed As Double
 
         For Each dr3 In dtFactor.Rows
-            kala = dr3.Item(DataGridTextBoxColumn9.MappingName)
-            vahed = dr3.Item(Tedad.MappingName)
+            kala = dr3.Item(colKala.MappingName)
+            vahed = dr3.Item(colNum.MappingName)
             Dim cmd2 As New SqlClient.SqlCommand("Select * from Anbar_Kala where SerialKala=@Kala", clsGeneralModule.DBYear)
             cmd2.Parameters.AddWithValue("@Kala", kala)
             Dim dr2 As SqlClient.SqlDataReader = cmd2.ExecuteReader
@@ -104,7 +104,7 @@ Partial Public Class strFactor
     ''' those without one get a new pre-order from havalemasraf. Every other kind is copied under a
     ''' reserved number.
     ''' </summary>
-    Private Sub btnConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvert.Click
         If Factor = FactorKinds.VorodTolid Then
             If txtSerial.Text <> "" Then
                 Dim Cmd As New SqlClient.SqlCommand("", clsGeneralModule.DBYear)
@@ -145,8 +145,8 @@ Partial Public Class strFactor
                 Dim kala As String
                 Dim tedadKala As Double
                 For Each dr2 In dtFactor.Rows
-                    kala = dr2.Item(DataGridTextBoxColumn9.MappingName)
-                    tedadKala = dr2.Item(Tedad.MappingName)
+                    kala = dr2.Item(colKala.MappingName)
+                    tedadKala = dr2.Item(colNum.MappingName)
                     Dim cmd2 As New SqlClient.SqlCommand("Select * from Anbar_Kala where SerialKala=@Kala", clsGeneralModule.DBYear)
                     cmd2.Parameters.AddWithValue("@Kala", kala)
                     Dim dr4 As SqlClient.SqlDataReader = cmd2.ExecuteReader

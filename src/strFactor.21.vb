@@ -115,12 +115,12 @@ Partial Public Class strFactor
     ''' <summary>
     ''' Toggling the tax option recalculates the totals straight away.
     ''' </summary>
-    Private Sub chkMaliatAvarez_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMaliatAvarez_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMaliatAvarez.CheckedChanged
         CalcSum_txtLeave(Nothing, Nothing)
     End Sub
 
 
-    Private Sub btnSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSMS.Click
         Try
             Dim dc As New DataSet()
             ' One batch returns three result sets, read below by position: 0 is TBL_SaveID, 1 is
@@ -143,7 +143,7 @@ Partial Public Class strFactor
 
             ' Hour and minute are not zero-padded: at 9:05 this gives "... 9:" and the minute
             ' appended below makes "9:5".
-            Dim dat = sysInfo.today.Substring(0, 10) & " " & DateTime.Now.Hour & ":"
+            Dim dat = sysInfo.today.Substring(0, 10) & " " & Date.Now.Hour & ":"
 
             ' This only inserts a row into TBL_SMS. The success message below means the row was
             ' stored, not that a text was delivered.
@@ -151,7 +151,7 @@ Partial Public Class strFactor
             ' The label is picked by a string comparison, so "13" is prefixed to the invoice date
             ' to match the format of today's date: "99/05/01" becomes "1399/05/01". A later date
             ' gives the first label, otherwise the second.
-            comm.Parameters.AddWithValue("@SmsText", dat & DateTime.Now.Minute & " " & dc.Tables(2).Rows(0)(0).ToString & " " & smsText & " " & IIf(("13" & txtDate.Text) > sysInfo.today, "پیشفاکتور", " فاکتور شماره ") & " " & txtDate.Text & " " & dc.Tables(1).Rows(0)("Acc02NewName"))
+            comm.Parameters.AddWithValue("@SmsText", dat & Date.Now.Minute & " " & dc.Tables(2).Rows(0)(0).ToString & " " & smsText & " " & IIf(("13" & txtDate.Text) > sysInfo.today, "پیشفاکتور", " فاکتور شماره ") & " " & txtDate.Text & " " & dc.Tables(1).Rows(0)("Acc02NewName"))
             comm.ExecuteNonQuery()
             Class_Library.MessageBox.ShowMessage("پیام مورد نظر با موفقیت ارسال شد", Class_Library.MessageBox.MessageDlgType.Success)
 
@@ -163,7 +163,7 @@ Partial Public Class strFactor
     End Sub
 
 
-    Private Sub grdFactor_Navigate(ByVal sender As Object, ByVal ne As System.Windows.Forms.NavigateEventArgs)
+    Private Sub grdFactor_Navigate(ByVal sender As Object, ByVal ne As System.Windows.Forms.NavigateEventArgs) Handles grdFactor.Navigate
 
     End Sub
 
@@ -171,11 +171,11 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub txtMabD_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtMabD_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMabD.TextChanged
 
     End Sub
 
-    Private Sub BtnChangePrice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnChangePrice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnChangePrice.Click
         ' Opens the price dialog only when the current grid row has a product code. The dialog is
         ' modal, so this handler waits until it is closed.
         If dtFactor.Rows(grdFactor.CurrentRowIndex)("KalaCode") <> "" Then
@@ -193,7 +193,7 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub txtDarsad_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtDarsad_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDarsad.TextChanged
     End Sub
 
     Private Sub txtMojodi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMojodi.Click
@@ -209,7 +209,7 @@ Partial Public Class strFactor
     ''' every tick, so the first tick uses the designer's interval and later ticks come every 700
     ''' ms.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Timer1.Interval = 700
         If timer_color = True Then
             btnSanad.SchemeColor = MaskButton.Scheme.amber
@@ -242,11 +242,11 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub lblchek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblchek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblchek.Click
 
     End Sub
 
-    Private Sub pnl3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub pnl3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnl3.Paint
 
     End Sub
 
@@ -254,10 +254,10 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub txtDP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtDP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDP.Load
     End Sub
 
-    Private Sub PCPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PCPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PCPos.Click
         Dim zi As String
 
         ' The terminal settings are read whole from Config.IR next to the executable. A missing or

@@ -121,12 +121,12 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub strFactor_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub strFactor_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         ' Clears the shared clsCalendar flag when this form goes away.
         clsCalendar.Dv_ok = False
     End Sub
 
-    Private Sub strFactor_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub strFactor_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Keeps btnSMS 70 pixels above the form's bottom edge.
         Me.btnSMS.Top = Me.Height - Me.btnSMS.Height - 70
 
@@ -136,7 +136,7 @@ Partial Public Class strFactor
     ''' SizeChanged serves as a one-time initializer. frmLoad stops later resizes from rerunning
     ''' SetForm and SetDataTable.
     ''' </summary>
-    Private Sub strFactor_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub strFactor_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         If Me.frmLoad Then Exit Sub
         Me.frmLoad = True
 
@@ -147,7 +147,7 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub strFactor_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub strFactor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.grdFactor.Tip = Tip
         ' F_Factor -1 opens a blank document. Any other value loads that document, editable if
         ' inEdit is set and read-only otherwise.

@@ -6,7 +6,7 @@ Partial Public Class strFactor
     Inherits clsForm
 
 
-    Private Sub btnRowNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRowNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRowNew.Click
         ' Adding is refused while the button is disabled or hidden, whatever raised the call.
         If btnRowNew.Enabled = False Or btnRowNew.Visible = False Then Exit Sub
 
@@ -84,7 +84,7 @@ Partial Public Class strFactor
         colKala.TextBox.Focus()
     End Sub
 
-    Private Sub btnRowDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRowDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRowDel.Click
         If btnRowDel.Enabled = False Or btnRowDel.Visible = False Then Exit Sub
         If dtFactor.Rows.Count = 0 Then Exit Sub
         ' swDelRow is True only while the row is removed and renumbered. It is cleared before the
@@ -156,7 +156,6 @@ Partial Public Class strFactor
         PopupAcc1 = New dlgAccMenuCode(dlgAccMenuCode.BankName.Anbar, "", 0, txtAcc1)
     End Sub
 
-    Private WithEvents PopupAcc2 As dlgAccMenuCode
     Private Sub txtAcc2_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAcc2.DropDown
         Select Case Factor
             Case strFactor.FactorKinds.KharidKala, strFactor.FactorKinds.RasidAnbar, strFactor.FactorKinds.MarjoKharid
@@ -176,7 +175,7 @@ Partial Public Class strFactor
         PopupPorsant = New dlgAccMenuCode(dlgAccMenuCode.BankName.Porsnt, "", 0, txtPorsant)
     End Sub
 
-    Private Sub colKala_btnClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colKala_btnClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles colKala.btnClick
         ' When rowStr(1868) is true, the goods picker also receives the code in txtAcc1.
         If Prn_Msg.rowStr(1868) Then
             If Factor = FactorKinds.KharidKala Or Factor = FactorKinds.MarjoKharid Or Factor = FactorKinds.RasidAnbar Then
@@ -201,7 +200,7 @@ Partial Public Class strFactor
         End If
     End Sub
 
-    Private Sub PopupAcc1_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopupAcc1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupAcc1.Closed
         ' An empty title means nothing was chosen, and the fields keep their values. The dialog is
         ' disposed either way.
         If PopupAcc1.returnTitle <> "" Then
@@ -217,7 +216,7 @@ Partial Public Class strFactor
     End Sub
 
     'Eventhandler for Customer_account
-    Private Sub PopupAcc2_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopupAcc2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupAcc2.Closed
         If PopupAcc2.returnTitle <> "" Then
             txtAcc2.Text = PopupAcc2.returnCode
             txtAccName2.Text = PopupAcc2.returnTitle

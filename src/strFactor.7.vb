@@ -14,7 +14,7 @@ Partial Public Class strFactor
     ''' Runs when the item-code cell loses focus. It looks up the typed code or barcode and fills
     ''' the current row, or clears the row when the lookup fails.
     ''' </summary>
-    Private Sub colKala_txtLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub colKala_txtLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles colKala.txtLeave
         If swDelRow Then Exit Sub
         ' With no pending code the lookup is skipped, but the empty-row check below still runs.
         If codeKala <> "" Then

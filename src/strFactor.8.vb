@@ -58,7 +58,7 @@ Partial Public Class strFactor
 
 #Region "TextBox_Property_UPDATE"
 
-    Private Sub txtDarsad_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDarsad_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDarsad.Leave
         Dim ArrayData() As String
         ArrayData = Split(txtDarsad.Text, ".")
         Try
@@ -124,7 +124,7 @@ Partial Public Class strFactor
 
 #Region "Datagrid"
 
-    Private Sub colNum_txtChange(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colNum_txtChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles colNum.txtChange
 
         Dim CarToday, sumFKala As Double
         ' While swDelRow is set, the quantity change is ignored and no stock check runs.
@@ -200,7 +200,7 @@ Partial Public Class strFactor
 
     End Sub
 
-    Private Sub colNum_txtEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colNum_txtEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles colNum.txtEnter
         ' Keeps the quantity as it was on entry so the stock check can restore it.
         num = colNum.txt
     End Sub
@@ -271,7 +271,7 @@ Partial Public Class strFactor
         End If
     End Sub
 
-    Private Sub colNum_txtKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub colNum_txtKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles colNum.txtKeyPress
         If e.KeyChar = "-" Then e.Handled = True
     End Sub
 

@@ -7,8 +7,6 @@ Namespace الماس
 Partial Public Class sysMain
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function LoadKeyboardLayout Lib "user32" Alias "LoadKeyboardLayoutA" (ByVal pwszKLID As String, ByVal flags As Int32) As Int32
-
     Public WithEvents btnPrint2 As System.Windows.Forms.ToolStripSplitButton
 
     Public WithEvents frmAshkhas As cbnEnteghal
@@ -24,7 +22,7 @@ Partial Public Class sysMain
     Public WithEvents rptAccMangeCheck As مدیریت.misManageCheck
     Private WithEvents rptMISCodes As مالی.accDefineCodes
 
-    Private Sub sysMain_GiveFeedback(ByVal sender As Object, ByVal e As System.Windows.Forms.GiveFeedbackEventArgs)
+    Private Sub sysMain_GiveFeedback(ByVal sender As Object, ByVal e As System.Windows.Forms.GiveFeedbackEventArgs) Handles MyBase.GiveFeedback
 
     End Sub
 
@@ -32,9 +30,13 @@ Partial Public Class sysMain
     ''' Order matters: login sets the connection and user, the year comes next, and only then are
     ''' the menu and settings built. Cancelling either dialog ends the process through End.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim key_we As String = "0413043204090409"
-        LoadKeyboardLayout(key_we, 1)
+        ' user32 exists only on Windows: elsewhere the layout stays as it is and the start goes on.
+        Try
+            LoadKeyboardLayout(key_we, 1)
+        Catch ex As Exception
+        End Try
         Me.Icon = clsGeneralModule.GetResIcon("Main")
         ImgFentedor = picFentedor.Image
         Dim X = 1578
@@ -70,7 +72,7 @@ Partial Public Class sysMain
         clsGeneralModule.sysInfo.today = clsGeneralModule.GetDate()
         Me.ToolStripStatusLabelِDate.Text = clsGeneralModule.GetDate()
         ' Hour and minute are not zero-padded, so 9:05 shows as 9:5.
-        Me.ToolStripStatusLabeltime.Text = DateTime.Now.Hour & ":" & DateTime.Now.Minute
+        Me.ToolStripStatusLabeltime.Text = Date.Now.Hour & ":" & Date.Now.Minute
         CreateMenu()
         SetStatusBar()
         SetKindVahed()

@@ -153,7 +153,7 @@ Partial Public Class sysMain
     End Sub
     '------------------------------------------------------------------------------
 
-    Private Sub sysMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub sysMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         ' Any answer but OK cancels the close, and nothing below runs.
         If MessageBox.ShowMessage("آیا عملیات خروج تایید میباشد", MessageBox.MessageDlgType.OKCancel) <> _
@@ -263,12 +263,13 @@ Partial Public Class sysMain
 
     End Sub
     ''--------------------------------------
-    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picFentedor.Click
 
         OpenForms("frmAbout")
     End Sub
     '-------------------------------------------------------------------
-    Private Sub tsb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles tsb0.Click, tsb1.Click, tsb2.Click, tsb3.Click, tsb4.Click, tsb5.Click, tsb6.Click, tsb7.Click
         Dim tsb As System.Windows.Forms.ToolStripButton
         tsb = CType(sender, System.Windows.Forms.ToolStripButton)
         Dim ss As String
@@ -300,7 +301,7 @@ Partial Public Class sysMain
 
     End Sub
 
-    Private Sub tsbClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         ' Closing the child raises its Closing event, so a tracked field is cleared by
         ' MdiChild_Closing.
         If Not Me.ActiveMdiChild Is Nothing Then
@@ -309,7 +310,7 @@ Partial Public Class sysMain
     End Sub
     ''---------------------------------------------------------------
 
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint3.Click
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click, btnPrint2.Click, btnPrint3.Click
         Try
             Dim clsObject As clsForm
             ' A Form is assigned to clsForm by implicit narrowing. A child of another type throws
@@ -321,27 +322,27 @@ Partial Public Class sysMain
             clsObject.btnPrint_Click()
         Catch ex As Exception
             Try
-                Dim clsObject As مالی.clsForm
+                Dim clsObject As clsForm
                 clsObject = Me.ActiveMdiChild
                 clsObject.btnPrint_Click()
             Catch ex2 As Exception
                 Try
-                    Dim clsObject As انبار.clsForm
+                    Dim clsObject As clsForm
                     clsObject = Me.ActiveMdiChild
                     clsObject.btnPrint_Click()
                 Catch ex3 As Exception
                     Try
-                        Dim clsObject As نقد_و_بانک.clsForm
+                        Dim clsObject As clsForm
                         clsObject = Me.ActiveMdiChild
                         clsObject.btnPrint_Click()
                     Catch ex4 As Exception
                         Try
-                            Dim clsObject As مدیریت.clsForm
+                            Dim clsObject As clsForm
                             clsObject = Me.ActiveMdiChild
                             clsObject.btnPrint_Click()
                         Catch ex5 As Exception
                             Try
-                                Dim clsObject As سیستمی.clsForm
+                                Dim clsObject As clsForm
                                 clsObject = Me.ActiveMdiChild
                                 clsObject.btnPrint_Click()
                             Catch ex6 As Exception
@@ -359,7 +360,7 @@ Partial Public Class sysMain
 
     Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcel.Click
     End Sub
-    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
 
         Try
             Dim clsObject As clsForm
@@ -367,27 +368,27 @@ Partial Public Class sysMain
             clsObject.btnRefresh_Click()
         Catch ex As Exception
             Try
-                Dim clsObject As مالی.clsForm
+                Dim clsObject As clsForm
                 clsObject = Me.ActiveMdiChild
                 clsObject.btnRefresh_Click()
             Catch ex2 As Exception
                 Try
-                    Dim clsObject As انبار.clsForm
+                    Dim clsObject As clsForm
                     clsObject = Me.ActiveMdiChild
                     clsObject.btnRefresh_Click()
                 Catch ex3 As Exception
                     Try
-                        Dim clsObject As نقد_و_بانک.clsForm
+                        Dim clsObject As clsForm
                         clsObject = Me.ActiveMdiChild
                         clsObject.btnRefresh_Click()
                     Catch ex4 As Exception
                         Try
-                            Dim clsObject As مدیریت.clsForm
+                            Dim clsObject As clsForm
                             clsObject = Me.ActiveMdiChild
                             clsObject.btnRefresh_Click()
                         Catch ex5 As Exception
                             Try
-                                Dim clsObject As سیستمی.clsForm
+                                Dim clsObject As clsForm
                                 clsObject = Me.ActiveMdiChild
                                 clsObject.btnRefresh_Click()
                             Catch ex6 As Exception
@@ -415,27 +416,27 @@ Partial Public Class sysMain
             End If
         Catch ex As Exception
             Try
-                Dim clsObject As مالی.clsForm
+                Dim clsObject As clsForm
                 clsObject = Me.ActiveMdiChild
                 clsObject.btnHelp_Click()
             Catch ex2 As Exception
                 Try
-                    Dim clsObject As انبار.clsForm
+                    Dim clsObject As clsForm
                     clsObject = Me.ActiveMdiChild
                     clsObject.btnHelp_Click()
                 Catch ex3 As Exception
                     Try
-                        Dim clsObject As نقد_و_بانک.clsForm
+                        Dim clsObject As clsForm
                         clsObject = Me.ActiveMdiChild
                         clsObject.btnHelp_Click()
                     Catch ex4 As Exception
                         Try
-                            Dim clsObject As مدیریت.clsForm
+                            Dim clsObject As clsForm
                             clsObject = Me.ActiveMdiChild
                             clsObject.btnHelp_Click()
                         Catch ex5 As Exception
                             Try
-                                Dim clsObject As سیستمی.clsForm
+                                Dim clsObject As clsForm
                                 clsObject = Me.ActiveMdiChild
                                 clsObject.btnHelp_Click()
                             Catch ex6 As Exception
@@ -450,7 +451,7 @@ Partial Public Class sysMain
 
     End Sub
     '---------------------------------------------------------------------
-    Public Sub sysMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub sysMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
 
 
         ' With no child open, print and refresh are disabled and the split print buttons hidden.
@@ -479,7 +480,7 @@ Partial Public Class sysMain
 
         Catch ex As Exception
             Try
-                Dim clsObject As مالی.clsForm
+                Dim clsObject As clsForm
                 clsObject = Me.ActiveMdiChild
 
                 btnPrint.Enabled = clsObject.btnPrintEnabled
@@ -497,7 +498,7 @@ Partial Public Class sysMain
 
             Catch ex2 As Exception
                 Try
-                    Dim clsObject As انبار.clsForm
+                    Dim clsObject As clsForm
                     clsObject = Me.ActiveMdiChild
 
                     btnPrint.Enabled = clsObject.btnPrintEnabled
@@ -511,7 +512,7 @@ Partial Public Class sysMain
 
                 Catch ex3 As Exception
                     Try
-                        Dim clsObject As نقد_و_بانک.clsForm
+                        Dim clsObject As clsForm
                         clsObject = Me.ActiveMdiChild
 
                         btnPrint.Enabled = clsObject.btnPrintEnabled
@@ -525,7 +526,7 @@ Partial Public Class sysMain
 
                     Catch ex4 As Exception
                         Try
-                            Dim clsObject As مدیریت.clsForm
+                            Dim clsObject As clsForm
                             clsObject = Me.ActiveMdiChild
 
                             btnPrint.Enabled = clsObject.btnPrintEnabled
@@ -539,7 +540,7 @@ Partial Public Class sysMain
 
                         Catch ex5 As Exception
                             Try
-                                Dim clsObject As سیستمی.clsForm
+                                Dim clsObject As clsForm
                                 clsObject = Me.ActiveMdiChild
                                 btnPrint.Enabled = clsObject.btnPrintEnabled
                                 btnPrint.Visible = clsObject.btnPrintVisible
@@ -629,14 +630,24 @@ Partial Public Class sysMain
         OpenForms("frmAbout")
     End Sub
 
-    Private Sub MenuStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub MenuStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuStrip1.ItemClicked
 
+    End Sub
+
+    Private Sub ToolStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
+
+    End Sub
+
+    Private Sub A5ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles A5ToolStripMenuItem1.Click
+        ' The active child must be a strFactor, as for the other invoice layouts above.
+        frmFactor = Me.ActiveMdiChild
+        frmFactor.A5ToolStripMenuItem_Click()
     End Sub
 
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         ' Hour and minute are not zero-padded, so 9:05 shows as "9:5".
-        ToolStripStatusLabeltime.Text = DateTime.Now.Hour & ":" & DateTime.Now.Minute
+        ToolStripStatusLabeltime.Text = Date.Now.Hour & ":" & Date.Now.Minute
     End Sub
 End Class
 End Namespace

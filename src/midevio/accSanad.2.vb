@@ -1,16 +1,7 @@
 Imports System.Data.SqlClient
-Namespace midevio
+Namespace الماس
 Partial Public Class accSanad
     Inherits clsForm
-
-    Private cm As CurrencyManager
-    Private _IsRecycleBin As Boolean
-
-    Public WithEvents txtDate As Component_Library.PopupComboBox
-    Friend WithEvents txtSanad As Component_Library.MaskTextBox
-    Friend WithEvents lblStatus As System.Windows.Forms.Label
-    Friend WithEvents lblTitle As Component_Library.CustomLabel
-
 
     Private Enum FormStatus
         Show = 0
@@ -20,7 +11,7 @@ Partial Public Class accSanad
 
 #Region " ---------------------------------------- Form Events ---------------------------------------- "
 
-    Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopy.Click
 
         ' Without add permission the click stops here, before any form state changes.
         If sysAccess.U_ADD = False Then
@@ -53,7 +44,7 @@ Partial Public Class accSanad
 
     End Sub
 
-    Private Sub txtSanad_Leave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtSanad_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtSanad.Leave
 
         ' Runs only when the typed number differs from the one kept in Tag.
         If txtSanad.Text <> txtSanad.Tag And S_Sanad >= -1 Then
@@ -115,7 +106,7 @@ Partial Public Class accSanad
 
     End Function
 
-    Private Sub lblTitle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblTitle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTitle.TextChanged
         Me.Text = lblTitle.Text
     End Sub
 
@@ -125,22 +116,22 @@ Partial Public Class accSanad
         If _IsRecycleBin Then Return
 
         If edtSanadEf Then
-            Help.ShowHelp(Me, HelpURL, 0084158)
+            Help.ShowHelp(Me, HelpURL, CStr(0084158))
 
         ElseIf S_Sanad = -1 Then
-            Help.ShowHelp(Me, HelpURL, 0084158)
+            Help.ShowHelp(Me, HelpURL, CStr(0084158))
 
         ElseIf S_Sanad = -2 Then
-            Help.ShowHelp(Me, HelpURL, 0084224)
+            Help.ShowHelp(Me, HelpURL, CStr(0084224))
 
         ElseIf S_Sanad = -3 Then
-            Help.ShowHelp(Me, HelpURL, 0084314)
+            Help.ShowHelp(Me, HelpURL, CStr(0084314))
 
         ElseIf S_Sanad = -4 Then
-            Help.ShowHelp(Me, HelpURL, 0084400)
+            Help.ShowHelp(Me, HelpURL, CStr(0084400))
 
         ElseIf S_Sanad = -5 Then
-            Help.ShowHelp(Me, HelpURL, 0084486)
+            Help.ShowHelp(Me, HelpURL, CStr(0084486))
 
         End If
     End Sub
@@ -187,7 +178,7 @@ Partial Public Class accSanad
 #End Region
 
 
-    Private Sub lblTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTitle.Click
 
     End Sub
 End Class

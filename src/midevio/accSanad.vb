@@ -1,36 +1,10 @@
 Imports System.Data.SqlClient
 
-Namespace midevio
+Namespace الماس
 Partial Public Class accSanad
     Inherits clsForm
 
-    Private dtSanad As DataTable
-    Public S_Sanad As Integer
-    Public edtSanadEf, inEdit As Boolean
-    Private kCode As String
-
-    Friend WithEvents lblBes As Label
-    Friend WithEvents lblBed As Label
-    Friend WithEvents colCode As Component_Library.DataGridTextBoxColumnControl
-    Friend WithEvents colShrh As Component_Library.DataGridTextBoxColumnControl
-    Friend WithEvents grdSanad As Component_Library.DataGridControl
-    Friend WithEvents lblTitleKol As Label
-    Friend WithEvents lblTitleMon As Label
-    Friend WithEvents lblTitleTaf As Label
-    Friend WithEvents lblMandeAcc As Label
-    Friend WithEvents lblCheck As Label
-    Friend WithEvents lblArz As Label
-    Friend WithEvents lblKindName As Label
-    Friend WithEvents btnArz As Component_Library.MaskButton
-    Friend WithEvents btnEdtChk As Component_Library.MaskButton
-    Friend WithEvents btnDelChk As Component_Library.MaskButton
-    Friend WithEvents btnRowDel As Component_Library.MaskButton
-    Friend WithEvents btnRowNew As Component_Library.MaskButton
-    Private WithEvents PopupCode As dlgAccMenuAcc
-    Private WithEvents PopupShrh As dlgAccMenuCode
-
-
-    Private Sub btnRowNew_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRowNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRowNew.Click
         If btnRowNew.Visible = False Then Exit Sub
         ' Validation runs only when rows exist, edtSanadEf is False and S_Sanad is not -5.
         ' Otherwise a new line is added without checks.
@@ -110,7 +84,7 @@ Partial Public Class accSanad
         colCode.TextBox.Focus()
     End Sub
 
-    Private Sub btnRowDel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRowDel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRowDel.Click
         If btnRowDel.Visible = False Or dtSanad.Rows.Count = 0 Then Exit Sub
         ' The last remaining line is blanked instead of deleted, so the grid never becomes empty
         ' through this button.
@@ -149,7 +123,7 @@ Partial Public Class accSanad
     End Sub
 
 
-    Private Sub colCode_txtChange(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub colCode_txtChange(ByVal sender As Object, ByVal e As EventArgs) Handles colCode.txtChange
         ' Skipped when kCode is set or the grid has no current row.
         If kCode <> "" Or grdSanad.CurrentRowIndex = -1 Then Exit Sub
 
@@ -286,20 +260,20 @@ Partial Public Class accSanad
     ''' <summary>
     ''' Headings are refreshed before the amounts on every row change.
     ''' </summary>
-    Private Sub grdSanad_CurrentRowChange(ByVal e As System.EventArgs)
+    Private Sub grdSanad_CurrentRowChange(ByVal e As System.EventArgs) Handles grdSanad.CurrentRowChange
         colCode_txtChange(Nothing, Nothing)
         colMoney_txtLeave(Nothing, Nothing)
 
     End Sub
 
 
-    Private Sub colCode_btnClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colCode_btnClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles colCode.btnClick
         ' Each click creates a new dialog bound to the code column's text box, replacing the
         ' previous reference.
         PopupCode = New dlgAccMenuAcc(dlgAccMenuAcc.BankName.OnvanHsb, "", 0, colCode.TextBox)
     End Sub
 
-    Private Sub colShrh_btnClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub colShrh_btnClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles colShrh.btnClick
         PopupShrh = New dlgAccMenuCode(dlgAccMenuCode.BankName.Sharh, "", 0, colShrh.TextBox)
     End Sub
 

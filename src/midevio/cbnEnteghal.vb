@@ -1,48 +1,11 @@
 Imports System.Data.SqlClient
 Imports Class_Library
 
-Namespace midevio
+Namespace الماس
 Partial Public Class cbnEnteghal
     Inherits clsForm
 
-    ''' <summary>
-    ''' mformName selects the title, the help topic and whether cheque dialogs are available.
-    ''' </summary>
-    Public mformName As frmName
-    Public P_No As Integer
-    Public inEdit As Boolean
-    Dim codeP1 As String
-    Dim codeP2 As String
-
-    Dim kind As Int16
-    Dim dtNghdBnk As DataTable
-
-    Friend WithEvents txtBank As System.Windows.Forms.Label
-    Friend WithEvents txtCheck As System.Windows.Forms.Label
-    Friend WithEvents cmbKindC As Component_Library.CustomComboBox
-    Friend WithEvents txtMarkaz As System.Windows.Forms.Label
-    Friend WithEvents btnRowDel As Component_Library.MaskButton
-    Friend WithEvents btnRowNew As Component_Library.MaskButton
-    Friend WithEvents btnDelete As Component_Library.MaskButton
-    Friend WithEvents btnEdit As Component_Library.MaskButton
-    Friend WithEvents grdNghdBnk As Component_Library.DataGridControl
-    Friend WithEvents txtNo As Component_Library.MaskTextBox
-    Friend WithEvents txtDate As Component_Library.PopupComboBox
-    Friend WithEvents lblSum As System.Windows.Forms.Label
-    Friend WithEvents cmdSetEditPayment As System.Data.SqlClient.SqlCommand
-    Friend WithEvents cmdDelPayment As System.Data.SqlClient.SqlCommand
-    Friend WithEvents colCode1 As Component_Library.DataGridTextBoxColumnControl
-    Friend WithEvents colMab As Component_Library.DataGridTextBoxColumnControl
-    Friend WithEvents colCode2 As Component_Library.DataGridTextBoxColumnControl
-    Friend WithEvents lblArzSymbol As System.Windows.Forms.Label
-    Friend WithEvents txtMabD As Component_Library.MaskTextBox
-    Friend WithEvents txtSharh As Component_Library.MaskTextBox
-    Friend WithEvents btnNew As Component_Library.MaskButton
-    Friend WithEvents lblTitle As Component_Library.CustomLabel
-    Friend WithEvents txtDateC As System.Windows.Forms.Label
-
 #Region " Popup Check Detail "
-    Private WithEvents PopupCheck As dlgAccMenuCheck
     Private Sub PopupCheck_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles PopupCheck.Closed
         ' An empty code means the popup closed without a choice, so the row is left untouched. The
         ' popup is still disposed below.
@@ -106,7 +69,7 @@ Partial Public Class cbnEnteghal
     ''' Columns 1 and 4 hold the two codes; F10 or Space opens their lookup. Digit keys 48–57 append
     ''' their digit to codeP1/codeP2, e.g. KeyValue 53 appends "5".
     ''' </summary>
-    Private Sub column_txtKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles colMab.txtKeyDown, colCode1.txtKeyDown, colCode2.txtKeyDown, colCodeName1.txtKeyDown, colCodeName2.txtKeyDown
+    Private Sub column_txtKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles colMab.txtKeyDown, colCode1.txtKeyDown, colCode2.txtKeyDown, colCodeName1.txtKeyDown, colCodeName2.txtKeyDown, colRecordNumber.txtKeyDown
         ' The order sets precedence. Insert adds a row when row buttons are visible, and only
         ' otherwise starts a new voucher. Ctrl+Delete likewise deletes the voucher only when row
         ' deletion is hidden.
@@ -161,7 +124,9 @@ Partial Public Class cbnEnteghal
         End If
     End Sub
 
-    Private Sub cbnDP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMabD.KeyDown, txtSharh.KeyDown, btnNext.KeyDown, btnPreview.KeyDown, btnNew.KeyDown
+    Private Sub cbnDP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMabD.KeyDown, txtSharh.KeyDown, btnNext.KeyDown, btnPreview.KeyDown, btnNew.KeyDown, _
+        MyBase.KeyDown, btnDelete.KeyDown, btnEdit.KeyDown, btnRowDel.KeyDown, btnRowNew.KeyDown, btnSanad.KeyDown, _
+        btnSave.KeyDown, cmbKindC.KeyDown, txtDate.KeyDown, txtNo.KeyDown
         If e.KeyCode = Keys.Insert And btnRowNew.Visible Then
             btnRowNew_Click(Nothing, Nothing)
 
@@ -231,7 +196,7 @@ Partial Public Class cbnEnteghal
         End Select
     End Sub
 
-    Private Sub grdNghdBnk_EnterKeyPressed(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys)
+    Private Sub grdNghdBnk_EnterKeyPressed(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) Handles grdNghdBnk.EnterKeyPressed
         ' Enter on an empty code cell opens its lookup instead of moving on. From column 4 or
         ' later, focus goes to the description box.
         If grdNghdBnk.CurrentCell.ColumnNumber = 1 And colCode1.txt = "" Then
@@ -249,7 +214,7 @@ Partial Public Class cbnEnteghal
         End If
     End Sub
 
-    Private Sub grdNghdBnk_CurrentRowChange(ByVal e As System.EventArgs)
+    Private Sub grdNghdBnk_CurrentRowChange(ByVal e As System.EventArgs) Handles grdNghdBnk.CurrentRowChange
         ' -1 means the grid has no current row, so there is nothing to display.
         If grdNghdBnk.CurrentRowIndex = -1 Then Exit Sub
         Dim curRow As DataRow = dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)
@@ -302,7 +267,7 @@ Partial Public Class cbnEnteghal
         End Try
     End Sub
 
-    Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         ' Edit is refused for a disabled button, a closed fiscal year, missing edit rights or a
         ' voucher date outside the allowed range, all before the server is asked.
         If Not btnEdit.Enabled Then Exit Sub
@@ -348,7 +313,7 @@ Partial Public Class cbnEnteghal
 
     End Sub
 
-    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         ' The closed-year check comes first, so a closed year exits silently even when the button
         ' is enabled.
         If clsGeneralModule.IsClosedYear Then Exit Sub

@@ -1,4 +1,4 @@
-Namespace midevio
+Namespace الماس
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class dlgCbnGhest
     Inherits System.Windows.Forms.Form

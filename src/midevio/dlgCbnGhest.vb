@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Namespace midevio
+Namespace الماس
 Public Class dlgCbnGhest
     ''' <summary>
     ''' Set before showing the dialog; Load filters receipts by it.

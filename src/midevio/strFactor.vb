@@ -1,24 +1,8 @@
 Imports Class_Library.Functions
 
-Namespace midevio
+Namespace الماس
 Partial Public Class strFactor
     Inherits clsForm
-
-    Friend WithEvents txtDarsad As Component_Library.MaskTextBox
-    Friend WithEvents tslVazn As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents tslCount2 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents tslCount As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents grdFactor As Component_Library.DataGridControl
-    Friend WithEvents colNum As Component_Library.DataGridTextBoxColumnControl
-    Friend WithEvents colMab As Component_Library.DataGridTextBoxColumnControl
-
-    Dim numKoli, tol, arze, tdad, tmpStr, tmp1, tmp2, tmp3 As String
-    Dim isHmkar As Int16
-    Dim dtFactor As DataTable
-    Dim dtKA As DataTable
-    Dim nNum As Int16
-
-    Public Factor As FactorKinds
 
     Private Sub WriteKalaMab()
         If grdFactor.CurrentRowIndex = -1 Then Exit Sub

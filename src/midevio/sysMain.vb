@@ -12,14 +12,15 @@ Imports System.Environment
 Imports System.Data.SqlTypes
 Imports CrystalDecisions.CrystalReports
 Imports CrystalDecisions.ReportSource
-Namespace midevio
+Namespace الماس
 Partial Public Class sysMain
     Inherits System.Windows.Forms.Form
 
 #Region " ................... Open Form Method .. "
     ''' <summary>
     ''' Routes a command name to a screen by its first three characters. sys and bar names go to
-    ''' their helper classes. acc, str and Bank names open document forms here or pass on to a
+    ''' their helper classes. A helper class gets the name without those three characters, as the
+    ''' literal keys it tests. acc, str and Bank names open document forms here or pass on to a
     ''' helper. mis and emp names go to helpers, and every other name is matched in the final
     ''' Select. NoInlining stops the JIT from folding this method into its callers, so it always
     ''' keeps its own stack frame.
@@ -30,28 +31,28 @@ Partial Public Class sysMain
         ' A non-empty name must be at least three characters long, because Substring(0, 3) throws
         ' for a shorter one. A Nothing name compares equal to "" in Visual Basic, so like an empty
         ' name it skips every prefix test here and below.
-        If NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.sys Then
+        If NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.sys Then
             ' Exit Sub is needed because these two tests stand outside the ElseIf chain. Without
             ' it, a sys or bar name would also run through the chain below and could end in the
             ' unknown-command message.
-            clsOpenSYS.OpenForms(NameOfForm) : Exit Sub
+            clsOpenSYS.OpenForms(NameOfForm.Substring(3)) : Exit Sub
         End If
-        If NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.bar Then
-            clsOpenBar.OpenForms(NameOfForm) : Exit Sub
+        If NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.bar Then
+            clsOpenBar.OpenForms(NameOfForm.Substring(3)) : Exit Sub
         End If
 
 
         ' 'acc
-        If NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.acc Then
+        If NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.acc Then
 
             Select Case NameOfForm
-                Case Enter.accSanad
+                Case الماس.Enter.accSanad
                     ' Each command creates a new window and overwrites frmSanad. Several document
                     ' windows can be open at once, and the field refers only to the newest one.
                     frmSanad = New accSanad
                     frmSanad.MdiParent = frmMain
                     frmSanad.Show()
-                Case Enter.accFirstSanad
+                Case الماس.Enter.accFirstSanad
                     ' In a closed year the command returns silently, with no window and no
                     ' message.
                     If clsGeneralModule.IsClosedYear = True Then Exit Sub
@@ -68,7 +69,7 @@ Partial Public Class sysMain
                         frmSanad.S_Sanad = -5
                     End If
                     frmSanad.Show()
-                Case Enter.accSanadKhtam
+                Case الماس.Enter.accSanadKhtam
                     If clsGeneralModule.IsClosedYear = True Then Exit Sub
                     frmSanad = New accSanad
                     frmSanad.MdiParent = Me
@@ -79,136 +80,136 @@ Partial Public Class sysMain
                 Case Else
                     ' acc names not listed above go to clsOpenACC. A case added here is handled
                     ' before the helper is ever called.
-                    clsOpenACC.OpenForms(NameOfForm)
+                    clsOpenACC.OpenForms(NameOfForm.Substring(3))
             End Select
             '##############################################
-        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.str Then
+        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.str Then
 
             Select Case NameOfForm
-                Case Enter.strForoshKala
+                Case الماس.Enter.strForoshKala
                     ' Every case in this block opens the same strFactor form and differs only in
                     ' the FactorKinds value passed to the constructor. frmFactor is overwritten
                     ' each time, so it refers to the latest window only.
                     frmFactor = New strFactor(strFactor.FactorKinds.ForoshKala)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strMarjoeThoroosh
+                Case الماس.Enter.strMarjoeThoroosh
                     frmFactor = New strFactor(strFactor.FactorKinds.MarjoForosh)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strHavaleFoori
+                Case الماس.Enter.strHavaleFoori
                     frmFactor = New strFactor(strFactor.FactorKinds.ForoshAmani)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strFactorPish
+                Case الماس.Enter.strFactorPish
                     frmFactor = New strFactor(strFactor.FactorKinds.PishFactor)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strKharidKala
+                Case الماس.Enter.strKharidKala
                     frmFactor = New strFactor(strFactor.FactorKinds.KharidKala)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strMarjoeKharid
+                Case الماس.Enter.strMarjoeKharid
                     frmFactor = New strFactor(strFactor.FactorKinds.MarjoKharid)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strSefaresheKharid
+                Case الماس.Enter.strSefaresheKharid
                     frmFactor = New strFactor(strFactor.FactorKinds.SefareshKharid)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strRasidAnbar
+                Case الماس.Enter.strRasidAnbar
                     frmFactor = New strFactor(strFactor.FactorKinds.RasidAnbar)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strHavaleAnbar
+                Case الماس.Enter.strHavaleAnbar
                     frmFactor = New strFactor(strFactor.FactorKinds.HavaleAnbar)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strRasidEnteghali
+                Case الماس.Enter.strRasidEnteghali
                     frmFactor = New strFactor(strFactor.FactorKinds.RasidEnteghali)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strHavaleMasraf
+                Case الماس.Enter.strHavaleMasraf
                     frmFactor = New strFactor(strFactor.FactorKinds.HavaleMasraf)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strGhabzBargasht
+                Case الماس.Enter.strGhabzBargasht
                     frmFactor = New strFactor(strFactor.FactorKinds.GhabzBargasht)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strVorodTolid
+                Case الماس.Enter.strVorodTolid
                     frmFactor = New strFactor(strFactor.FactorKinds.VorodTolid)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strTadilKasr
+                Case الماس.Enter.strTadilKasr
                     frmFactor = New strFactor(strFactor.FactorKinds.TadilKasr)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
-                Case Enter.strTadilEzafe
+                Case الماس.Enter.strTadilEzafe
                     frmFactor = New strFactor(strFactor.FactorKinds.TadilEzafe)
                     frmFactor.MdiParent = frmMain
                     frmFactor.Show()
                 Case Else
                     ' str names not listed above go to clsOpenSTR.
-                    clsOpenSTR.OpenForms(NameOfForm)
+                    clsOpenSTR.OpenForms(NameOfForm.Substring(3))
             End Select
             '#############################################
-        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.Bank Then
+        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.Bank Then
             Select Case NameOfForm
-                Case Enter.BankDaryaft
+                Case الماس.Enter.BankDaryaft
                     ' Daryaft and Pardakht each keep their own field, frmD and frmP, though both
                     ' hold a cbnDP.
                     frmD = New cbnDP(cbnDP.frmName.Daryaft)
                     frmD.MdiParent = Me
                     frmD.Show()
-                Case Enter.BankPardakht
+                Case الماس.Enter.BankPardakht
                     frmP = New cbnDP(cbnDP.frmName.Pardakht)
                     frmP.MdiParent = Me
                     frmP.Show()
-                Case Enter.BankKhadamat
+                Case الماس.Enter.BankKhadamat
                     frmKh = New cbnKhadamat(cbnKhadamat.frmName.Khadamat)
                     frmKh.MdiParent = Me
                     frmKh.Show()
-                Case Enter.BankAshkhasHa
+                Case الماس.Enter.BankAshkhasHa
                     ' cbnEnteghal serves three commands, selected by frmName: Ashkhas, Hesabha and
                     ' PCheckM.
                     frmAshkhas = New cbnEnteghal(cbnEnteghal.frmName.Ashkhas)
                     frmAshkhas.MdiParent = Me
                     frmAshkhas.Show()
-                Case Enter.BankHesabHa
+                Case الماس.Enter.BankHesabHa
                     frmHesabha = New cbnEnteghal(cbnEnteghal.frmName.Hesabha)
                     frmHesabha.MdiParent = frmMain
                     frmHesabha.Show()
-                Case Enter.BankPayCheckMukh
+                Case الماس.Enter.BankPayCheckMukh
                     frmPCheckM = New cbnEnteghal(cbnEnteghal.frmName.PCheckM)
                     frmPCheckM.MdiParent = frmMain
                     frmPCheckM.Show()
-                Case Enter.BankDaryaftCheck
+                Case الماس.Enter.BankDaryaftCheck
                     ' Both cheque commands share frmCheckDP, so opening one overwrites the
                     ' reference to the other's window.
                     frmCheckDP = New cbnCheckDP(cbnCheckDP.frmName.Daryafti)
                     frmCheckDP.MdiParent = frmMain
                     frmCheckDP.Show()
-                Case Enter.BankpardakhtCheck
+                Case الماس.Enter.BankpardakhtCheck
                     frmCheckDP = New cbnCheckDP(cbnCheckDP.frmName.Pardakhti)
                     frmCheckDP.MdiParent = frmMain
                     frmCheckDP.Show()
                 Case Else
                     ' Bank names not listed above go to clsOpenCBN.
-                    clsOpenCBN.OpenForms(NameOfForm)
+                    clsOpenCBN.OpenForms(NameOfForm.Substring(3))
             End Select
             '##############################################
-        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.mis Then
-            clsOpenMIS.OpenForms(NameOfForm) : Exit Sub
+        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.mis Then
+            clsOpenMIS.OpenForms(NameOfForm.Substring(3)) : Exit Sub
             '##############################################
-        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = Enter.emp Then
-            clsOpenEmp.OpenForms(NameOfForm)
+        ElseIf NameOfForm <> "" AndAlso NameOfForm.Substring(0, 3) = الماس.Enter.emp Then
+            clsOpenEmp.OpenForms(NameOfForm.Substring(3))
         Else
             ' The prefix tests are plain string equality. A case in this Select is reached only
             ' when the name's first three characters match none of the group prefixes above. A
             ' name that matches one is handled, or sent to that group's helper, instead.
             Select Case NameOfForm
-                Case Enter.accSearchDocumentSharh
+                Case الماس.Enter.accSearchDocumentSharh
                     ' Only one search window exists while frmSearchSharh holds a reference. A
                     ' repeated command brings it to the front with Activate rather than opening
                     ' another.
@@ -219,34 +220,34 @@ Partial Public Class sysMain
                     Else
                         frmSearchSharh.Activate()
                     End If
-                Case Enter.rptAccSanads
+                Case الماس.Enter.rptAccSanads
                     ' Report screens open as modal dialogs, and ShowDialog blocks until the user
                     ' closes the dialog. A form shown with ShowDialog is only hidden on close, not
                     ' disposed, so the Dispose right after it releases the form and its controls.
                     Dim myrptfrmAccSanads As New مالی.rptfrmAccSanads
                     myrptfrmAccSanads.ShowDialog()
                     myrptfrmAccSanads.Dispose()
-                Case Enter.rptAccDaftar
+                Case الماس.Enter.rptAccDaftar
                     Dim myrptfrmAccDaftar As New مالی.rptfrmAccDaftar
                     myrptfrmAccDaftar.ShowDialog()
                     myrptfrmAccDaftar.Dispose()
-                Case Enter.rptAccSarfasl
+                Case الماس.Enter.rptAccSarfasl
                     Dim myrptfrmAccSarfasl As New مالی.rptfrmAccSarfasl("1")
                     myrptfrmAccSarfasl.ShowDialog()
                     myrptfrmAccSarfasl.Dispose()
-                Case Enter.rptAccMande
+                Case الماس.Enter.rptAccMande
                     Dim myrptfrmAccMande As New مالی.rptfrmAccMande
                     myrptfrmAccMande.ShowDialog()
                     myrptfrmAccMande.Dispose()
-                Case Enter.rptAccCheck
+                Case الماس.Enter.rptAccCheck
                     Dim myrptfrmAccCheck As New مالی.rptfrmAccCheck
                     myrptfrmAccCheck.ShowDialog()
                     myrptfrmAccCheck.Dispose()
-                Case Enter.rptAccPrsnCheck
+                Case الماس.Enter.rptAccPrsnCheck
                     Dim myrptfrmAccPrsnCheck As New مالی.rptfrmAccPrsnCheck
                     myrptfrmAccPrsnCheck.ShowDialog()
                     myrptfrmAccPrsnCheck.Dispose()
-                Case Enter.rptMisCheck
+                Case الماس.Enter.rptMisCheck
                     ' rptMisCheck follows the same single-instance rule as the search window: it
                     ' is created once, and later commands only activate it.
                     If rptMisCheck Is Nothing Then
@@ -256,240 +257,240 @@ Partial Public Class sysMain
                     Else
                         rptMisCheck.Activate()
                     End If
-                Case Enter.rptAccDaraii
+                Case الماس.Enter.rptAccDaraii
                     Dim myrptfrmAccDarayi As New مالی.rptfrmAccDarayi(1)
                     myrptfrmAccDarayi.ShowDialog()
                     myrptfrmAccDarayi.Dispose()
-                Case Enter.rptAccNewsPaper
+                Case الماس.Enter.rptAccNewsPaper
                     Dim myrptfrmAccNewsPaper As New مالی.rptfrmAccNewsPaper
                     myrptfrmAccNewsPaper.ShowDialog()
                     myrptfrmAccNewsPaper.Dispose()
-                Case Enter.rptAccTestMande
+                Case الماس.Enter.rptAccTestMande
                     ' rptfrmAccTestMande serves two commands: 0 for rptAccTestMande and 1 for
                     ' rptAccTestMande1.
                     Dim myrptfrmAccTestMande As New مالی.rptfrmAccTestMande(0)
                     myrptfrmAccTestMande.ShowDialog()
                     myrptfrmAccTestMande.Dispose()
-                Case Enter.rptAccTestMande1
+                Case الماس.Enter.rptAccTestMande1
                     Dim myrptfrmAccTestMande As New مالی.rptfrmAccTestMande(1)
                     myrptfrmAccTestMande.ShowDialog()
                     myrptfrmAccTestMande.Dispose()
-                Case Enter.rptAccPriodSanad
+                Case الماس.Enter.rptAccPriodSanad
                     Dim myrptfrmPriodSanad As New مالی.rptfrmPriodSanad
                     myrptfrmPriodSanad.ShowDialog()
                     myrptfrmPriodSanad.Dispose()
-                Case Enter.rptAccTarazSodZian
+                Case الماس.Enter.rptAccTarazSodZian
                     ' rptfrmAccTarazSodZian serves three commands through its argument: 0 here, 2
                     ' for rptAccTarazTradeParty and 1 for rptAccMonthlyTaraz.
                     Dim myrptfrmAccTarazSodZian As New مالی.rptfrmAccTarazSodZian(0)
                     myrptfrmAccTarazSodZian.ShowDialog()
-                Case Enter.rptAccTarazTradeParty
+                Case الماس.Enter.rptAccTarazTradeParty
                     Dim myrptfrmAccTarazSodZianTradeParty As New مالی.rptfrmAccTarazSodZian(2)
                     myrptfrmAccTarazSodZianTradeParty.ShowDialog()
-                Case Enter.rptAccDiffTaraz
+                Case الماس.Enter.rptAccDiffTaraz
                     Dim myrptfrmAccDiffTaraz As New مالی.rptfrmAccDiffTaraz
                     myrptfrmAccDiffTaraz.ShowDialog()
-                Case Enter.rptAcc8Taraz
+                Case الماس.Enter.rptAcc8Taraz
                     Dim myrptfrmAcc8Taraz As New مالی.rptfrmAcc8Taraz
                     myrptfrmAcc8Taraz.ShowDialog()
-                Case Enter.rptAccMonthlyTaraz
+                Case الماس.Enter.rptAccMonthlyTaraz
                     Dim myrptfrmAccTarazSodZian As New مالی.rptfrmAccTarazSodZian(1)
                     myrptfrmAccTarazSodZian.ShowDialog()
-                Case Enter.rptAccMonth
+                Case الماس.Enter.rptAccMonth
                     Dim myrptfrmAccMonth As New مالی.rptfrmAccMonth
                     myrptfrmAccMonth.ShowDialog()
-                Case Enter.rptStrMojodi
+                Case الماس.Enter.rptStrMojodi
                     Dim myrptfrmStrMojodi As New انبار.rptfrmStrMojodi
                     myrptfrmStrMojodi.ShowDialog()
                     myrptfrmStrMojodi.Dispose()
-                Case Enter.rptStrFasli
+                Case الماس.Enter.rptStrFasli
                     Dim myrptfrmStrFasli As New انبار.rptfrmStrFasli
                     myrptfrmStrFasli.ShowDialog()
                     myrptfrmStrFasli.Dispose()
-                Case Enter.rptStrMantagh
+                Case الماس.Enter.rptStrMantagh
                     Dim myrptfrmStrMantagh As New انبار.rptfrmStrMantagh
                     myrptfrmStrMantagh.ShowDialog()
                     myrptfrmStrMantagh.Dispose()
-                Case Enter.rptStrAmarSanads
+                Case الماس.Enter.rptStrAmarSanads
                     Dim myrptfrmStrAmarSanads As New انبار.rptfrmStrAmarSanads
                     myrptfrmStrAmarSanads.ShowDialog()
                     myrptfrmStrAmarSanads.Dispose()
-                Case Enter.rptStrKardex
+                Case الماس.Enter.rptStrKardex
                     Dim myrptfrmStrKardeX As New انبار.rptfrmStrKardeX
                     myrptfrmStrKardeX.ShowDialog()
                     myrptfrmStrKardeX.Dispose()
-                Case Enter.rptStrListVaredeSadere
+                Case الماس.Enter.rptStrListVaredeSadere
                     ' One dialog class serves two commands: 1 for rptStrListVaredeSadere and 0 for
                     ' rptStrVaredeSadere.
                     Dim myrptfrmStrListVaredeSadere As New انبار.rptfrmStrListVaredeSadere(1)
                     myrptfrmStrListVaredeSadere.ShowDialog()
                     myrptfrmStrListVaredeSadere.Dispose()
-                Case Enter.rptStrVaredeSadere
+                Case الماس.Enter.rptStrVaredeSadere
                     Dim myrptfrmStrListVaredeSadere As New انبار.rptfrmStrListVaredeSadere(0)
                     myrptfrmStrListVaredeSadere.ShowDialog()
                     myrptfrmStrListVaredeSadere.Dispose()
-                Case Enter.RptArzVarede
+                Case الماس.Enter.RptArzVarede
                     ' RptArzVarede (1) and rptArzSadere (0) open the same rptfrmArzVaredeSadere.
                     Dim myrptfrmArzVaredeSadere As New ارزی.rptfrmArzVaredeSadere(1)
                     myrptfrmArzVaredeSadere.ShowDialog()
                     myrptfrmArzVaredeSadere.Dispose()
-                Case Enter.rptArzSadere
+                Case الماس.Enter.rptArzSadere
                     Dim myrptfrmArzVaredeSadere As New ارزی.rptfrmArzVaredeSadere(0)
                     myrptfrmArzVaredeSadere.ShowDialog()
                     myrptfrmArzVaredeSadere.Dispose()
-                Case Enter.rptStrAmarKala
+                Case الماس.Enter.rptStrAmarKala
                     ' rptfrmStrAmarKalaPrsn is opened with 0 for rptStrAmarKala and
                     ' rptStrKharidFroshPrsn, and with 1 for rptStrAmarKalaPrsn.
                     Dim myrptStrAmarKalaPrsn As New انبار.rptfrmStrAmarKalaPrsn(0)
                     myrptStrAmarKalaPrsn.ShowDialog()
                     myrptStrAmarKalaPrsn.Dispose()
-                Case Enter.rptArzTafsili
+                Case الماس.Enter.rptArzTafsili
                     Dim myrptfrmArzHsbTafPrsn As New ارزی.rptfrmArzHsbTafPrsn
                     myrptfrmArzHsbTafPrsn.ShowDialog()
                     myrptfrmArzHsbTafPrsn.Dispose()
-                Case Enter.rptStrPeriod
+                Case الماس.Enter.rptStrPeriod
                     Dim myrptfrmStrPeriod As New انبار.rptfrmStrPeriod
                     myrptfrmStrPeriod.ShowDialog()
                     myrptfrmStrPeriod.Dispose()
-                Case Enter.rptStrMojodi
+                Case الماس.Enter.rptStrMojodi
                     Dim myrptfrmStrMojodi As New انبار.rptfrmStrMojodi
                     myrptfrmStrMojodi.ShowDialog()
                     myrptfrmStrMojodi.Dispose()
-                Case Enter.rptStrAmarSanads
+                Case الماس.Enter.rptStrAmarSanads
                     Dim myrptfrmStrAmarSanads As New انبار.rptfrmStrAmarSanads
                     myrptfrmStrAmarSanads.ShowDialog()
                     myrptfrmStrAmarSanads.Dispose()
-                Case Enter.rptStrAnbar
+                Case الماس.Enter.rptStrAnbar
                     Dim myrptfrmStrAnbar As New انبار.rptfrmStrAnbar
                     myrptfrmStrAnbar.ShowDialog()
                     myrptfrmStrAnbar.Dispose()
-                Case Enter.rptStrKala
+                Case الماس.Enter.rptStrKala
                     Dim myrptfrmStrKala As New انبار.rptfrmStrKala
                     myrptfrmStrKala.ShowDialog()
                     myrptfrmStrKala.Dispose()
-                Case Enter.rptStrForoosh
+                Case الماس.Enter.rptStrForoosh
                     Dim myrptfrmStrAmarForoosh As New انبار.rptfrmStrAmarForoosh
                     myrptfrmStrAmarForoosh.ShowDialog()
                     myrptfrmStrAmarForoosh.Dispose()
-                Case Enter.rptStrKharid
+                Case الماس.Enter.rptStrKharid
                     Dim myrptfrmStrAmarKharid As New انبار.rptfrmStrAmarKharid
                     myrptfrmStrAmarKharid.ShowDialog()
                     myrptfrmStrAmarKharid.Dispose()
-                Case Enter.RptStrGrpKala
+                Case الماس.Enter.RptStrGrpKala
                     Dim myrptfrmStrAmarGrpKala As New انبار.rptfrmStrAmarGrpKala
                     myrptfrmStrAmarGrpKala.ShowDialog()
                     myrptfrmStrAmarGrpKala.Dispose()
-                Case Enter.rptStrAmarKalaPrsn
+                Case الماس.Enter.rptStrAmarKalaPrsn
                     Dim myrptStrAmarKalaPrsn As New انبار.rptfrmStrAmarKalaPrsn(1)
                     myrptStrAmarKalaPrsn.ShowDialog()
                     myrptStrAmarKalaPrsn.Dispose()
-                Case Enter.rptStrKharidFroshPrsn
+                Case الماس.Enter.rptStrKharidFroshPrsn
                     Dim myrptStrAmarKalaPrsn As New انبار.rptfrmStrAmarKalaPrsn(0)
                     myrptStrAmarKalaPrsn.ShowDialog()
                     myrptStrAmarKalaPrsn.Dispose()
-                Case Enter.rptAccTaraz
+                Case الماس.Enter.rptAccTaraz
                     Dim myrptfrmAccTaraz As New مالی.rptfrmAccTaraz
                     myrptfrmAccTaraz.ShowDialog()
                     myrptfrmAccTaraz.Dispose()
-                Case Enter.rptAccTarazPrsn
+                Case الماس.Enter.rptAccTarazPrsn
                     ' rptfrmAccTarazPrsn takes 0 for rptAccTarazPrsn and 1 for rptAccTarazGroup.
                     ' rptfrmAccHsbPrsn below follows the same pattern: 0 for rptAccHsbPrsn and 1
                     ' for rptAccHsbGroup.
                     Dim myrptfrmAccTarazPrsn As New مالی.rptfrmAccTarazPrsn(0)
                     myrptfrmAccTarazPrsn.ShowDialog()
                     myrptfrmAccTarazPrsn.Dispose()
-                Case Enter.rptAccTarazGroup
+                Case الماس.Enter.rptAccTarazGroup
                     Dim myrptfrmAccTarazPrsn As New مالی.rptfrmAccTarazPrsn(1)
                     myrptfrmAccTarazPrsn.ShowDialog()
                     myrptfrmAccTarazPrsn.Dispose()
-                Case Enter.rptArzTaraz
+                Case الماس.Enter.rptArzTaraz
                     Dim myrptfrmArzTarazPrsn As New ارزی.rptfrmArzTarazPrsn
                     myrptfrmArzTarazPrsn.ShowDialog()
                     myrptfrmArzTarazPrsn.Dispose()
-                Case Enter.rptArzHesabHa
+                Case الماس.Enter.rptArzHesabHa
                     Dim myrptfrmArzHesabHa As New ارزی.rptfrmArzHesabHa
                     myrptfrmArzHesabHa.ShowDialog()
                     myrptfrmArzHesabHa.Dispose()
-                Case Enter.rptAccHsbPrsn
+                Case الماس.Enter.rptAccHsbPrsn
                     Dim myrptfrmAccHsbPrsn As New مالی.rptfrmAccHsbPrsn(0)
                     myrptfrmAccHsbPrsn.ShowDialog()
                     myrptfrmAccHsbPrsn.Dispose()
-                Case Enter.rptAccHsbGroup
+                Case الماس.Enter.rptAccHsbGroup
                     Dim myrptfrmAccHsbPrsn As New مالی.rptfrmAccHsbPrsn(1)
                     myrptfrmAccHsbPrsn.ShowDialog()
                     myrptfrmAccHsbPrsn.Dispose()
-                Case Enter.rptArzHsbTafPrsn
+                Case الماس.Enter.rptArzHsbTafPrsn
                     Dim myrptfrmArzHsbTafPrsn As New ارزی.rptfrmArzHsbTafPrsn
                     myrptfrmArzHsbTafPrsn.ShowDialog()
                     myrptfrmArzHsbTafPrsn.Dispose()
-                Case Enter.rptArzHsbPrsn
+                Case الماس.Enter.rptArzHsbPrsn
                     Dim myrptfrmArzHsbPrsn As New ارزی.rptfrmArzHsbPrsn
                     myrptfrmArzHsbPrsn.ShowDialog()
                     myrptfrmArzHsbPrsn.Dispose()
-                Case Enter.rptAccRizMon
+                Case الماس.Enter.rptAccRizMon
                     Dim myrptfrmAccRizMon As New مالی.rptfrmAccRizMon
                     myrptfrmAccRizMon.ShowDialog()
                     myrptfrmAccRizMon.Dispose()
-                Case Enter.rptAccRizTaf
+                Case الماس.Enter.rptAccRizTaf
                     Dim myrptfrmAccRizTaf As New مالی.rptfrmAccRizTaf
                     myrptfrmAccRizTaf.ShowDialog()
                     myrptfrmAccRizTaf.Dispose()
-                Case Enter.rptAccKolMonTaf
+                Case الماس.Enter.rptAccKolMonTaf
                     Dim myrptfrmAccKolMonTaf As New مالی.rptfrmAccKolMonTaf("1")
                     myrptfrmAccKolMonTaf.ShowDialog()
                     myrptfrmAccKolMonTaf.Dispose()
-                Case Enter.rptStrMojFirst
+                Case الماس.Enter.rptStrMojFirst
                     Dim myrptfrmStrMojFirst As New انبار.rptfrmStrMojFirst
                     myrptfrmStrMojFirst.ShowDialog()
                     myrptfrmStrMojFirst.Dispose()
-                Case Enter.rptStrFMonth
+                Case الماس.Enter.rptStrFMonth
                     ' rptfrmStrFMonth is shared: 0 here and 1 for rptStrEtlafate.
                     Dim myrptfrmStrFMonth As New انبار.rptfrmStrFMonth(0)
                     myrptfrmStrFMonth.ShowDialog()
                     myrptfrmStrFMonth.Dispose()
-                Case Enter.rptAccAmarChecksPrsn
+                Case الماس.Enter.rptAccAmarChecksPrsn
                     Dim myrptfrmAccAmarChecksPrsn As New مالی.rptfrmAccAmarChecksPrsn
                     myrptfrmAccAmarChecksPrsn.ShowDialog()
                     myrptfrmAccAmarChecksPrsn.Dispose()
-                Case Enter.rptAccViewHsb
+                Case الماس.Enter.rptAccViewHsb
                     Dim myrptfrmAccViewHsb As New مالی.rptfrmAccViewHsb
                     myrptfrmAccViewHsb.ShowDialog()
                     myrptfrmAccViewHsb.Dispose()
-                Case Enter.rptStrUnderSefaresh
+                Case الماس.Enter.rptStrUnderSefaresh
                     Dim myrptfrmStrUnderSefaresh As New انبار.rptfrmStrUnderSefaresh
                     myrptfrmStrUnderSefaresh.ShowDialog()
                     myrptfrmStrUnderSefaresh.Dispose()
-                Case Enter.rptStrRakedKala
+                Case الماس.Enter.rptStrRakedKala
                     Dim myrptfrmStrRakedKala As New انبار.rptfrmStrRakedKala
                     myrptfrmStrRakedKala.ShowDialog()
                     myrptfrmStrRakedKala.Dispose()
-                Case Enter.rptStrSoodoZian
+                Case الماس.Enter.rptStrSoodoZian
                     Dim myrptfrmStrSoodoZian As New انبار.rptfrmStrSoodoZian
                     myrptfrmStrSoodoZian.ShowDialog()
                     myrptfrmStrSoodoZian.Dispose()
-                Case Enter.rptStrResaneeKharid
+                Case الماس.Enter.rptStrResaneeKharid
                     Dim myrptfrmStrSoodFactor As New انبار.rptfrmStrSoodFactor
                     myrptfrmStrSoodFactor.ShowDialog()
                     myrptfrmStrSoodFactor.Dispose()
-                Case Enter.rptStrKhasKala
+                Case الماس.Enter.rptStrKhasKala
                     Dim myrptfrmStrKhasKala As New انبار.rptfrmStrKhasKala
                     myrptfrmStrKhasKala.ShowDialog()
                     myrptfrmStrKhasKala.Dispose()
-                Case Enter.rptStrCompVS
+                Case الماس.Enter.rptStrCompVS
                     Dim myrptfrmStrCompVS As New انبار.rptfrmStrCompVS
                     myrptfrmStrCompVS.ShowDialog()
                     myrptfrmStrCompVS.Dispose()
-                Case Enter.rptStrTolidMasraf
+                Case الماس.Enter.rptStrTolidMasraf
                     ' rptfrmStrAmarTolidMasraf takes 0 for rptStrTolidMasraf and 1 for
                     ' rptStrForoshMosalsal.
                     Dim myrptfrmStrAmarTolidMasraf As New انبار.rptfrmStrAmarTolidMasraf(0)
                     myrptfrmStrAmarTolidMasraf.ShowDialog()
                     myrptfrmStrAmarTolidMasraf.Dispose()
-                Case Enter.rptStrForoshMosalsal
+                Case الماس.Enter.rptStrForoshMosalsal
                     Dim myrptfrmStrAmarTolidMasraf As New انبار.rptfrmStrAmarTolidMasraf(1)
                     myrptfrmStrAmarTolidMasraf.ShowDialog()
                     myrptfrmStrAmarTolidMasraf.Dispose()
-                Case Enter.rptCode
+                Case الماس.Enter.rptCode
                     If rptMISCodes Is Nothing Then
                         ' The accDefineCodes form is kept in rptMISCodes as a single MDI child,
                         ' opened with frmName.definebil.
@@ -499,26 +500,26 @@ Partial Public Class sysMain
                     Else
                         rptMISCodes.Activate()
                     End If
-                Case Enter.bankCheckM
+                Case الماس.Enter.bankCheckM
                     ' rptfrmCbnCheckDP takes 0 for bankCheckM and 1 for bankCheckP.
                     Dim myrptfrmCbnCheckDP As New نقد_و_بانک.rptfrmCbnCheckDP(0)
                     myrptfrmCbnCheckDP.ShowDialog()
                     myrptfrmCbnCheckDP.Dispose()
-                Case Enter.bankCheckP
+                Case الماس.Enter.bankCheckP
                     Dim myrptfrmCbnCheckDP As New نقد_و_بانک.rptfrmCbnCheckDP(1)
                     myrptfrmCbnCheckDP.ShowDialog()
                     myrptfrmCbnCheckDP.Dispose()
-                Case Enter.rptAccHesabHa
+                Case الماس.Enter.rptAccHesabHa
                     ' One class serves two commands: Type.Tafsili here and Type.Grohi for
                     ' rptAccGHesabHa.
                     Dim myrptfrmAccHesabHa As New مالی.rptfrmAccHesabHa(مالی.rptfrmAccHesabHa.Type.Tafsili)
                     myrptfrmAccHesabHa.ShowDialog()
                     myrptfrmAccHesabHa.Dispose()
-                Case Enter.rptAccGHesabHa
+                Case الماس.Enter.rptAccGHesabHa
                     Dim myrptfrmAccHesabHa As New مالی.rptfrmAccHesabHa(مالی.rptfrmAccHesabHa.Type.Grohi)
                     myrptfrmAccHesabHa.ShowDialog()
                     myrptfrmAccHesabHa.Dispose()
-                Case Enter.misPrsnPeriod
+                Case الماس.Enter.misPrsnPeriod
                     If rptMISPeriodPerson Is Nothing Then
                         ' misPrsnKalaPriod backs three commands, each with its own field and
                         ' frmName value (MISPrsnPriod, MISHsbPeriod, MISKalaPriod). All three can
@@ -529,7 +530,7 @@ Partial Public Class sysMain
                     Else
                         rptMISPeriodPerson.Activate()
                     End If
-                Case Enter.misHsbPeriodGrp
+                Case الماس.Enter.misHsbPeriodGrp
                     If rptMISPeriodGrp Is Nothing Then
                         rptMISPeriodGrp = New misGrpHsbPrsn()
                         rptMISPeriodGrp.MdiParent = Me
@@ -537,7 +538,7 @@ Partial Public Class sysMain
                     Else
                         rptMISPeriodGrp.Activate()
                     End If
-                Case Enter.misTarazPrsn
+                Case الماس.Enter.misTarazPrsn
                     If rptMISTarazPrsn Is Nothing Then
                         rptMISTarazPrsn = New misTarazPrsn
                         rptMISTarazPrsn.MdiParent = Me
@@ -545,7 +546,7 @@ Partial Public Class sysMain
                     Else
                         rptMISTarazPrsn.Activate()
                     End If
-                Case Enter.misHsbPeriodACC
+                Case الماس.Enter.misHsbPeriodACC
                     If rptMISPeriodACC Is Nothing Then
                         rptMISPeriodACC = New misPrsnKalaPriod(misPrsnKalaPriod.frmName.MISHsbPeriod, "")
                         rptMISPeriodACC.MdiParent = Me
@@ -553,7 +554,7 @@ Partial Public Class sysMain
                     Else
                         rptMISPeriodACC.Activate()
                     End If
-                Case Enter.misKalaPerioD
+                Case الماس.Enter.misKalaPerioD
                     If rptMISPeriodKala Is Nothing Then
                         rptMISPeriodKala = New misPrsnKalaPriod(misPrsnKalaPriod.frmName.MISKalaPriod, "")
                         rptMISPeriodKala.MdiParent = Me
@@ -561,11 +562,11 @@ Partial Public Class sysMain
                     Else
                         rptMISPeriodKala.Activate()
                     End If
-                Case Enter.rptSerialCheck
+                Case الماس.Enter.rptSerialCheck
                     Dim myrptSerialPeriodCheck As New نقد_و_بانک.rptfrmSerialCheck
                     myrptSerialPeriodCheck.ShowDialog()
                     myrptSerialPeriodCheck.Dispose()
-                Case Enter.MISDay
+                Case الماس.Enter.MISDay
                     If rptMISDay Is Nothing Then
                         rptMISDay = New مدیریت.misDay
                         rptMISDay.MdiParent = Me
@@ -573,31 +574,31 @@ Partial Public Class sysMain
                     Else
                         rptMISDay.Activate()
                     End If
-                Case Enter.rptStrPorsant
+                Case الماس.Enter.rptStrPorsant
                     Dim myrptfrmStrPorsant As New انبار.rptfrmStrPorsant
                     myrptfrmStrPorsant.ShowDialog()
                     myrptfrmStrPorsant.Dispose()
-                Case Enter.rptStrVaredSadere
+                Case الماس.Enter.rptStrVaredSadere
                     Dim myrptfrmStrVaredeSadere As New انبار.rptfrmStrVaredeSadere
                     myrptfrmStrVaredeSadere.ShowDialog()
                     myrptfrmStrVaredeSadere.Dispose()
-                Case Enter.rptStrForoshSarmayegozar
+                Case الماس.Enter.rptStrForoshSarmayegozar
                     Dim myrptfrmStrForosh As New انبار.rptfrmStrForosh
                     myrptfrmStrForosh.ShowDialog()
                     myrptfrmStrForosh.Dispose()
-                Case Enter.rptFomatedNewspaper
+                Case الماس.Enter.rptFomatedNewspaper
                     Dim myrptNewspaper As New مالی.rptfrmAccNewsKol
                     myrptNewspaper.ShowDialog()
                     myrptNewspaper.Dispose()
-                Case Enter.rptSepararisoodoZianMahi
+                Case الماس.Enter.rptSepararisoodoZianMahi
                     Dim myrptSererisoodoZiaran As New مالی.dlgAccSQR
                     myrptSererisoodoZiaran.ShowDialog()
                     myrptSererisoodoZiaran.Dispose()
-                Case Enter.rptNesbatTaraz
+                Case الماس.Enter.rptNesbatTaraz
                     Dim myrptfrmAccTarazSanad As New مالی.rptfrmAccTarazSanad
                     myrptfrmAccTarazSanad.ShowDialog()
                     myrptfrmAccTarazSanad.Dispose()
-                Case Enter.misCheckMange
+                Case الماس.Enter.misCheckMange
                     If rptAccMangeCheck Is Nothing Then
                         rptAccMangeCheck = New مدیریت.misManageCheck
                         rptAccMangeCheck.MdiParent = Me
@@ -605,35 +606,35 @@ Partial Public Class sysMain
                     Else
                         rptAccMangeCheck.Activate()
                     End If
-                Case Enter.rptAccCheckHsb
+                Case الماس.Enter.rptAccCheckHsb
                     Dim myrptfrmAccCheckHsb As New مدیریت.rptfrmAccCheckHsb
                     myrptfrmAccCheckHsb.ShowDialog()
                     myrptfrmAccCheckHsb.Dispose()
-                Case Enter.rptForoshNaqdi
+                Case الماس.Enter.rptForoshNaqdi
                     Dim myrptfrmCbnForoshNghd As New نقد_و_بانک.rptfrmCbnForoshNghd
                     myrptfrmCbnForoshNghd.ShowDialog()
                     myrptfrmCbnForoshNghd.Dispose()
-                Case Enter.bankCheckNaqd
+                Case الماس.Enter.bankCheckNaqd
                     Dim myrptfrmCbnNghdCheck As New نقد_و_بانک.rptfrmCbnNghdCheck
                     myrptfrmCbnNghdCheck.ShowDialog()
                     myrptfrmCbnNghdCheck.Dispose()
-                Case Enter.rptStrAsnad
+                Case الماس.Enter.rptStrAsnad
                     Dim myrptfrmStrAsnadAnbar As New انبار.rptfrmStrAsnadAnbar
                     myrptfrmStrAsnadAnbar.ShowDialog()
                     myrptfrmStrAsnadAnbar.Dispose()
-                Case Enter.rptStrKardexprsn
+                Case الماس.Enter.rptStrKardexprsn
                     Dim myrptfrmStrKardeXprsn As New انبار.rptfrmStrKardeXprsn
                     myrptfrmStrKardeXprsn.ShowDialog()
                     myrptfrmStrKardeXprsn.Dispose()
-                Case Enter.rptStrHaghgholamal
+                Case الماس.Enter.rptStrHaghgholamal
                     Dim myrptfrmStrHagholamalKar As New انبار.rptfrmStrHagholamalKar
                     myrptfrmStrHagholamalKar.ShowDialog()
                     myrptfrmStrHagholamalKar.Dispose()
-                Case Enter.rptStrEtlafate
+                Case الماس.Enter.rptStrEtlafate
                     Dim myrptfrmStrFMonth As New انبار.rptfrmStrFMonth(1)
                     myrptfrmStrFMonth.ShowDialog()
                     myrptfrmStrFMonth.Dispose()
-                Case Enter.rptCbnVam
+                Case الماس.Enter.rptCbnVam
                     Dim myrptfrmCbnVam As New نقد_و_بانک.rptfrmCbnVam(0)
                     myrptfrmCbnVam.ShowDialog()
                     myrptfrmCbnVam.Dispose()

@@ -9,6 +9,7 @@ Namespace CrystalDecisions.Windows.Forms
         ''' <summary>The report shown; a ReportDocument, or anything else (then printing writes nothing).</summary>
         Public Property ReportSource() As Object
         Public Property ActiveViewIndex() As Integer
+        Public Property BorderStyle() As Global.System.Windows.Forms.BorderStyle
         Public Property DisplayGroupTree() As Boolean
         Public Property ShowCloseButton() As Boolean
         Public Property ShowExportButton() As Boolean

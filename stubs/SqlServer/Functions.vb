@@ -16,6 +16,29 @@ Namespace SqlServer
             Next
         End Sub
 
+        <Runtime.InteropServices.DllImport("libsqlite3.so.0")>
+        Private Function sqlite3_create_function_v2(db As IntPtr, name As Byte(), nArg As Integer, eTextRep As Integer, pApp As IntPtr, xFunc As IntPtr, xStep As IntPtr, xFinal As IntPtr, xDestroy As IntPtr) As Integer
+        End Function
+
+        ' SQLite allows only deterministic functions in computed columns; the functions that read
+        ' no data are registered again on the connection with that flag (SQLITE_DETERMINISTIC).
+        Public Sub MarkDeterministic(c As SqliteConnection)
+            Dim nonPublic = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            Dim base = GetType(SqliteConnection).GetField("_sql", nonPublic).GetValue(c)
+            Dim t = base.GetType()
+            While t.GetField("_functionsArray", nonPublic) Is Nothing : t = t.BaseType : End While
+            Dim handle = DirectCast(GetType(Runtime.InteropServices.CriticalHandle).GetField("handle", nonPublic).GetValue(t.GetField("_sql", nonPublic).GetValue(base)), IntPtr)
+            For Each f As SqliteFunction In CType(t.GetField("_functionsArray", nonPublic).GetValue(base), SqliteFunction())
+                Dim a = DirectCast(f.GetType().GetCustomAttributes(GetType(SqliteFunctionAttribute), False)(0), SqliteFunctionAttribute)
+                If {"t_udf", "t_newid", "t_object_id", "t_db_id"}.Contains(a.Name) Then Continue For
+                Dim fp = Runtime.InteropServices.Marshal.GetFunctionPointerForDelegate(DirectCast(GetType(SqliteFunction).GetField("_InvokeFunc", nonPublic).GetValue(f), [Delegate]))
+                Dim name = Text.Encoding.UTF8.GetBytes(a.Name & ChrW(0))
+                For Each enc In {4, 1}  ' UTF-16 and UTF-8, as Mono.Data.Sqlite registers them
+                    sqlite3_create_function_v2(handle, name, a.Arguments, enc Or &H800, IntPtr.Zero, fp, IntPtr.Zero, IntPtr.Zero, IntPtr.Zero)
+                Next
+            Next
+        End Sub
+
         Public Function Arg(a As Object) As Object
             Return If(TypeOf a Is DBNull, Nothing, a)
         End Function

@@ -153,6 +153,7 @@ Namespace SqlServer
             _attached.Clear()
             Conn = New SqliteConnection("Data Source=" & f & ";Version=3;")
             Conn.Open()
+            SqlFunctions.MarkDeterministic(Conn)
             CurrentDb = Path.GetFileNameWithoutExtension(f)
             Raw("PRAGMA busy_timeout=10000")
             Raw(CatalogDdl)
@@ -791,7 +792,7 @@ Namespace SqlServer
             If detail.Contains("syntax error") Then
                 Dim q1 = detail.IndexOf(""""c)
                 Dim q2 = If(q1 >= 0, detail.IndexOf(""""c, q1 + 1), -1)
-                Dim near = If(q2 > q1, detail.Substring(q1 + 1, q2 - q1 - 1), "")
+                Dim near = If(q2 > q1, detail.Substring(q1 + 1, q2 - q1 - 1), "").Trim("`"c)
                 Return New TSqlException(102, "Incorrect syntax near '" & near & "'.")
             End If
             If detail.Contains("already exists") Then
@@ -815,7 +816,7 @@ Namespace SqlServer
         Private Shared Function ExtractQuoted(s As String) As String
             Dim p = s.Split(" "c)
             For Each w In p
-                If w.Length > 0 AndAlso w <> "table" AndAlso w <> "index" AndAlso w <> "view" AndAlso w <> "trigger" Then Return w.Trim(""""c)
+                If w.Length > 0 AndAlso w <> "table" AndAlso w <> "index" AndAlso w <> "view" AndAlso w <> "trigger" Then Return w.Trim(""""c, "`"c)
             Next
             Return s
         End Function

@@ -418,7 +418,7 @@ Namespace SqlServer
         Private Function TempTables() As List(Of String)
             Dim r As New List(Of String)
             Using cmd = Conn.CreateCommand()
-                cmd.CommandText = "SELECT name FROM temp.sqlite_master WHERE type = 'table'"
+                cmd.CommandText = "SELECT name FROM temp.sqlite_master WHERE type = 'table' AND name NOT LIKE 'sqlite!_%' ESCAPE '!'"
                 Using rd = cmd.ExecuteReader()
                     While rd.Read() : r.Add(rd.GetString(0)) : End While
                 End Using

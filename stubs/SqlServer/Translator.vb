@@ -180,7 +180,8 @@ Namespace SqlServer
 
         Public Shared Function Q(name As String) As String
             If name = "*" Then Return "*"
-            Return """" & name.Replace("""", """""") & """"
+            ' backquotes: SQLite takes a "name" it cannot resolve for a string, SQL Server reports it (207)
+            Return "`" & name.Replace("`", "``") & "`"
         End Function
 
         Public Shared Function Lit(s As String) As String
@@ -203,6 +204,8 @@ Namespace SqlServer
             If first.IsWord("INSERT") Then
                 Dim rest = nodes.Skip(1).ToList()
                 If rest.Count > 0 AndAlso rest(0).IsWord("INTO") Then rest.RemoveAt(0)
+                ' the table name is not a function call, even when its column list follows it
+                If rest.Count > 0 AndAlso rest(0).Kind = NodeKind.Fn Then Return "INSERT INTO " & NameText(rest(0).Parts) & " (" & Seq(rest(0).Args.Children) & ") " & Seq(rest.Skip(1).ToList())
                 Return "INSERT INTO " & Seq(rest)
             End If
             If first.IsWord("SELECT") Then
@@ -512,7 +515,7 @@ Namespace SqlServer
                 End If
             End If
             Dim r2 As New List(Of Node)(item)
-            r2.Add(New Node With {.Kind = NodeKind.Raw, .RawText = "AS """""})
+            r2.Add(New Node With {.Kind = NodeKind.Raw, .RawText = "AS ``"})
             Return r2
         End Function
 

@@ -1,0 +1,60 @@
+Namespace Component_Library
+
+    ''' <summary>
+    ''' A table style coloured by a scheme. The scheme given in the designer keeps the designer's
+    ''' colours; a scheme set later (e.g. green for purchase invoices) colours the headers, the
+    ''' selection, the alternate rows and the grid lines.
+    ''' </summary>
+    Public Class DataGridTableStyleControl
+        Inherits DataGridTableStyle
+
+        Public Enum Scheme
+            custom
+            Blue
+            BlueOcean
+            Green
+            OliveDrab
+            OliveGreen
+            Orange
+            Brown
+            Past
+            Scheme2
+            RedWine
+            Konsooli
+            Skin
+            BLACK
+            Black250
+            TrackingDatabase
+        End Enum
+
+        Private _scheme As Scheme = Scheme.custom
+        Private _schemeSet As Boolean
+        Private _first() As Color
+
+        Public Property SchemeColor() As Scheme
+            Get
+                Return _scheme
+            End Get
+            Set(ByVal value As Scheme)
+                _scheme = value
+                If Not _schemeSet Then
+                    _schemeSet = True
+                    _first = New Color() {HeaderBackColor, HeaderForeColor, SelectionBackColor, SelectionForeColor, AlternatingBackColor, GridLineColor}
+                    Return
+                End If
+                Dim c As Color = SchemeColors.Accent(value.ToString())
+                If c.IsEmpty Then
+                    HeaderBackColor = _first(0) : HeaderForeColor = _first(1)
+                    SelectionBackColor = _first(2) : SelectionForeColor = _first(3)
+                    AlternatingBackColor = _first(4) : GridLineColor = _first(5)
+                Else
+                    HeaderBackColor = c : HeaderForeColor = SchemeColors.Contrast(c)
+                    SelectionBackColor = SchemeColors.Shade(c, 0.25) : SelectionForeColor = SchemeColors.Contrast(SelectionBackColor)
+                    AlternatingBackColor = SchemeColors.Tint(c, 0.85) : GridLineColor = SchemeColors.Tint(c, 0.5)
+                End If
+            End Set
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,19 @@
+Namespace الماس.انبار
+''' <summary>
+''' Dialog shown by sysMain.OpenForms; the number the menu entry passes picks the title. Its own
+''' work is not part of this program: it opens empty, titled with its menu entry.
+''' </summary>
+Public Class rptfrmStrFMonth
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New(ByVal frm As Integer)
+        Select Case frm
+            Case 0 ' Enter.rptStrFMonth
+                Me.Text = "فروش ماهانه"
+            Case 1 ' Enter.rptStrEtlafate
+                Me.Text = "اتلافات"
+        End Select
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,14 @@
+Namespace الماس.حقوق_و_دستمزد
+''' <summary>
+''' Dialog shown by clsOpenEmp ("rptElhaghSavabegh"). Its own work is not part of this program: it
+''' opens empty, titled with its menu entry.
+''' </summary>
+Public Class rptEmpSavabgh
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "گزارش الحاق سوابق"
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,14 @@
+Namespace الماس.سیستمی
+''' <summary>
+''' Screen opened inside the main window by clsOpenSYS. Its own work is not part of this program: it
+''' opens empty, titled with its menu entry.
+''' </summary>
+Public Class sysFixCoding
+    Inherits clsForm
+
+    Public Sub New()
+        Me.Text = "بررسي خطاهاي سرفصلهاي حسابداري"
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,14 @@
+Namespace الماس.سیستمی
+''' <summary>
+''' Screen opened inside the main window by clsOpenSYS. Its own work is not part of this program: it
+''' opens empty, titled with its menu entry.
+''' </summary>
+Public Class sysSetCalendar
+    Inherits clsForm
+
+    Public Sub New()
+        Me.Text = "تنظيمات تقويم"
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,14 @@
+Namespace الماس.مدیریت
+''' <summary>
+''' Screen opened inside the main window by clsOpenMIS. Its own work is not part of this program: it
+''' opens empty, titled with its menu entry.
+''' </summary>
+Public Class misKalaFOC
+    Inherits clsForm
+
+    Public Sub New()
+        Me.Text = "کالاهای FOC"
+    End Sub
+
+End Class
+End Namespace

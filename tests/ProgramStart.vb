@@ -1,0 +1,44 @@
+Namespace الماس.Tests
+    ''' <summary>
+    ''' Starts the program once per test run, as My.MyApplication does: the main window's Load asks
+    ''' for the login (answered with a shipped user, whose password is his name) and the fiscal year (the one the
+    ''' dialog proposes). The SQL Server stand-in is started on a fresh data folder by tests/run.
+    ''' </summary>
+    Public Module ProgramStart
+        Public Main As sysMain
+
+        ''' <summary>
+        ''' Starts the program logged in as user (the administrator unless told otherwise); a run
+        ''' already logged in as that user goes on with the same main window.
+        ''' </summary>
+        Public Sub Start(Optional ByVal user As String = "admin")
+            If Main IsNot Nothing AndAlso clsGeneralModule.sysLogin.UserName = user Then Return
+            If Main IsNot Nothing Then Main.Hide()
+            UI.Answer(Function(f) TypeOf f Is Forms_Library.Login,
+                      Sub(f)
+                          f.Controls("txtUserName").Text = user
+                          f.Controls("txtPassword").Text = user
+                          UI.Click(f, "btnOK")
+                      End Sub)
+            UI.Answer(Function(f) TypeOf f Is سیستمی.sysChoseYear, Sub(f) UI.Click(f, "btnOK"))
+            Main = New sysMain
+            Main.Show()
+        End Sub
+
+        ''' <summary>Clicks the menu entry whose key is key, as a user does after log-in.</summary>
+        Public Sub OpenMenu(ByVal key As String)
+            Dim item = FindItem(Main.Controls.OfType(Of MenuStrip).First.Items, key)
+            If item Is Nothing Then Throw New ArgumentException("no menu entry " & key)
+            item.PerformClick()
+        End Sub
+
+        Private Function FindItem(ByVal items As ToolStripItemCollection, ByVal key As String) As ToolStripMenuItem
+            For Each it In items.OfType(Of ToolStripMenuItem)()
+                If key.Equals(it.Tag) Then Return it
+                Dim found = FindItem(it.DropDownItems, key)
+                If found IsNot Nothing Then Return found
+            Next
+            Return Nothing
+        End Function
+    End Module
+End Namespace
