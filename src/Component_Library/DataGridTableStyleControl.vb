@@ -27,6 +27,14 @@ Namespace Component_Library
             TrackingDatabase
         End Enum
 
+        ''' <summary>
+        ''' Mono's grid refuses a second style with the mapping name of another, the empty name
+        ''' too; until the form names its table, each style has a name of its own.
+        ''' </summary>
+        Public Sub New()
+            MappingName = "style" & Guid.NewGuid().ToString("N")
+        End Sub
+
         Private _scheme As Scheme = Scheme.custom
         Private _schemeSet As Boolean
         Private _first() As Color

@@ -248,6 +248,7 @@ CREATE TABLE dbo.Prn_Msg (
     [C_Mab] bit NOT NULL DEFAULT 0,
     [TedadArz] bit NOT NULL DEFAULT 0,
     [RialYaArz] bit NOT NULL DEFAULT 0,
+    [keyboardlang] bit NOT NULL DEFAULT 0,
     PRIMARY KEY CLUSTERED (Uch, ID)
 )
 GO
