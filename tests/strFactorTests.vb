@@ -1,0 +1,41 @@
+Imports System.Data.SqlClient
+
+Namespace الماس.Tests
+    ''' <summary>
+    ''' Invoices and warehouse documents (strFactor) cannot be built: the form's row table is named
+    ''' by a hidden string (strFactor.vb: New DataTable(LoadRes(13484))), and a grid refuses a table
+    ''' with no name. What of issue 15 runs without the form is its goods picker.
+    ''' </summary>
+    Public Class strFactorTests
+        Private Shared Function Find(ByVal f As Control, ByVal name As String) As Control
+            Return f.Controls.Find(name, True)(0)
+        End Function
+
+        ''' <summary>
+        ''' The goods picker (dlgStrMenuKala) as the goods ledger opens it (misPrsnKalaPriod, goods mode:
+        ''' the code box's drop-down button): it drops down under the box and lists the goods, with the
+        ''' blank row it adds (its Load reads the goods groups as a second result).
+        ''' </summary>
+        <Fact>
+        Public Sub GoodsPickerListsTheGoods()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       Dim cmd As New SqlCommand("INSERT INTO Kala (Code, KCODE, KNAME, KFANI, KOMDE) VALUES (@p0, @p0, @p1, N'F-209', 7000)", clsGeneralModule.DBYear)
+                       cmd.Parameters.AddWithValue("@p0", 209)
+                       cmd.Parameters.AddWithValue("@p1", "کالای 209")
+                       cmd.ExecuteNonQuery()
+                       ProgramStart.OpenMenu(Enter.misKalaPerioD)
+                       Dim ledger = ProgramStart.Main.ActiveMdiChild
+                       Find(ledger, "cmbPrsn").Controls.OfType(Of Button)().First().PerformClick()
+                       Dim popup = Application.OpenForms.OfType(Of Component_Library.Popup)().Single()
+                       Dim picker = CType(popup.Controls(0), dlgStrMenuKala)
+                       Dim goods = CType(CType(Find(picker, "grdKala"), DataGrid).DataSource, DataView)
+                       Assert.Equal(1, goods.Table.Select("KCODE = 209 AND KNAME = 'کالای 209' AND KFANI = 'F-209'").Length)
+                       Assert.Equal(1, goods.Table.Select("KCODE = 0 AND KNAME = ''").Length)
+                       Assert.Equal(Nothing, picker.returnCode)
+                       popup.Dispose()
+                       ledger.Dispose()
+                   End Sub)
+        End Sub
+    End Class
+End Namespace
