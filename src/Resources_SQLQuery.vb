@@ -9,7 +9,10 @@ Namespace الماس
 Public NotInheritable Class Resources_SQLQuery
     ''' <summary>Read by btnEdit_Click: column 0 the voucher is attached to another, column 1 its kind.</summary>
     Public Const SelFlgWFK_Sanad As String = "SELECT Attached, Kind FROM Sanad WHERE NSanad = "
-    ''' <summary>Option A_AddChek: the voucher's cheque lines go into the year's cheque list.</summary>
+    ''' <summary>
+    ''' Option A_AddChek (Prn_Msg, off): the voucher's cheques into the year's cheque list. A saved
+    ''' line keeps no cheque (sp_insertItem1 takes none), so the procedure named is not written.
+    ''' </summary>
     Public Const AddNewChekInCurrentYear As String = "EXEC sp_AddChekSanad @NSanad = "
     Public Const AddNewRecordInJournalY As String = "EXEC sp_SanadJournal @Kind = 'Y', @NSanad = "
     Public Const AddNewRecordInJournalP As String = "EXEC sp_SanadJournal @Kind = 'B', @NSanad = "

@@ -203,7 +203,7 @@ Public Class accChecksShow
             With dv.Table
                 ' This finds exact matches only, on the current sort column. Any exception from
                 ' the filter text is swallowed by the empty Catch below.
-                dr = .Select(curSort & " = """ & t & """")
+                dr = .Select(curSort & " = '" & t & "'")
 
                 If dr.Length > 0 Then
                     grdHdr.UnSelect(grdHdr.CurrentRowIndex)
@@ -229,7 +229,7 @@ Public Class accChecksShow
         End If
 
         With dv.Table
-            dr = .Select(curSort & " = """ & t & """")
+            dr = .Select(curSort & " = '" & t & "'")
 
             ' This moves to the next match and stops at the last one without wrapping around.
             If dr.Length > 0 And h + 1 < dr.Length Then

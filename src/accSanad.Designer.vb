@@ -159,6 +159,7 @@ Partial Class accSanad
         Me.colCode.Format = ""
         Me.colCode.FormatInfo = Nothing
         Me.colCode.HeaderText = "کد حساب"
+        ' Mended (with colShrh, colBed, colBes): the grid shows the line columns btnOK_Click saves (FN).
         Me.colCode.MappingName = "شماره_کدحساب"
         Me.colCode.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.AccCode
         Me.colCode.MaxFixLength = 0

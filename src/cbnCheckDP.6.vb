@@ -345,7 +345,7 @@ Namespace الماس
 
         End Sub
         ''' <summary>
-        ''' Index 0 searches by number on F_No, and index 1 searches by date on F_t_Date. Clearing
+        ''' Index 0 searches by number on Num1, and index 1 searches by date on Datee. Clearing
         ''' the text fires TextChanged, which exits at once on the empty value.
         ''' </summary>
         Private Sub cmbField_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbField.SelectedIndexChanged
@@ -353,11 +353,11 @@ Namespace الماس
                 Case 0
                     Me.txtValue.MaskType = Component_Library.MaskTextBox.Type.Number
                     txtValue.Text = ""
-                    dv1.Sort = "F_No"
+                    dv1.Sort = "Num1"
                 Case 1
                     Me.txtValue.MaskType = Component_Library.MaskTextBox.Type.Date
                     txtValue.Text = "   /  /"
-                    dv1.Sort = "F_t_Date"
+                    dv1.Sort = "Datee"
             End Select
         End Sub
     End Class

@@ -3,6 +3,12 @@ Namespace الماس
 Partial Public Class cbnKhadamat
     Inherits clsForm
 
+    ''' <summary>
+    ''' The designer binds the controls' style setting (tControlsStyle) to this property of the form,
+    ''' which the base form (clsForm) lacks; the form keeps the value.
+    ''' </summary>
+    Public Property LinearGradient As Component_Library.CustomLabel.LinearGradients
+
     Private Sub cbnKhadamat_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The designer's commands get the year connection, as cbnDP's do.
         cmdSetEditKhadamat.Connection = DBYear

@@ -635,7 +635,7 @@ Public Module clsGeneralModule
         Adapter.Fill(T)
         For Each drw As DataRow In T.Rows
             cmd.CommandText += "update Ghest set GhestN = N'" & _
-             drw("GhestN").ToString.Replace("ي", "ی").Replace("ك", "ک").Replace("'", "''") & "' WHERE ID='" & drw("GhestN").ToString.Replace("'", "''") & "'" & vbCrLf
+             drw("GhestN").ToString.Replace("ي", "ی").Replace("ك", "ک").Replace("'", "''") & "' WHERE ID='" & drw("Id").ToString.Replace("'", "''") & "'" & vbCrLf
         Next
         If cmd.CommandText <> "" Then cmd.ExecuteNonQuery()
         Class_Library.MessageBox.ShowMessage("تبدیل انجام شد.", Class_Library.MessageBox.MessageDlgType.Information)

@@ -84,9 +84,10 @@ Partial Public Class misPrsnKalaPriod
         End If
         Dim x As String
         ' x is set only for non-master users. For a master manager it stays Nothing, which VB
-        ' treats as equal to "", so nothing is appended.
+        ' treats as equal to "", so nothing is appended. (Mended: a stray letter after the spaces
+        ' made the person look-up of other users fail.)
         If sysLogin.UserKind <> UserKind.MasterManager Then
-            x = "                 Ý  "
+            x = "                   "
         End If
         Dim sCom As New SqlCommand("", DBYear)
         ' The lookup table depends on the form mode. The account-group mode only accepts ids

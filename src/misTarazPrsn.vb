@@ -9,6 +9,11 @@ Namespace الماس
 Public Class misTarazPrsn
     Inherits clsForm
     ''' <summary>
+    ''' The designer binds the title shadow setting (tShadow) to this property of the form, which
+    ''' the base form (clsForm) lacks; the form keeps the value.
+    ''' </summary>
+    Public Property Shadow As Color
+    ''' <summary>
     ''' The table name is used as the table style's MappingName, and the designer column styles only
     ''' apply when the two match.
     ''' </summary>

@@ -39,6 +39,9 @@ Namespace الماس.Tests
 
         Private Sub Pump()
             AddHandler Application.Idle, AddressOf OnIdle
+            ' An exception a handler lets through is kept as a message instead of Mono's error dialog.
+            Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+            AddHandler Application.ThreadException, Sub(s, e) Messages.Add(e.Exception.Message)
             For Each act In Work.GetConsumingEnumerable()
                 act()
             Next

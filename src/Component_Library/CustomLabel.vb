@@ -61,6 +61,10 @@ Namespace Component_Library
             End Set
         End Property
 
+        ' Skin colours that a form's designer binds to the settings; the label keeps them.
+        Public Property SkinColor1 As Color
+        Public Property SkinColor2 As Color
+
         Public Property Shadow() As Color
             Get
                 Return _shadow

@@ -233,6 +233,39 @@ Namespace Component_Library
             FitColumns()
         End Sub
 
+        Private _list As System.ComponentModel.IBindingList
+
+        ''' <summary>
+        ''' The grid watches its list before binding to it: when a list is filled again (Reset) or
+        ''' gets its first row, Mono's DataGrid moves to that row before it has made room for the
+        ''' rows, fails, and (the DataView swallowing the failure) never learns of them; binding
+        ''' again first makes the room.
+        ''' </summary>
+        Public Shadows Property DataSource() As Object
+            Get
+                Return MyBase.DataSource
+            End Get
+            Set(ByVal value As Object)
+                If _list IsNot Nothing Then RemoveHandler _list.ListChanged, AddressOf List_ListChanged
+                Dim list As Object = value
+                If TypeOf list Is System.ComponentModel.IListSource Then list = CType(list, System.ComponentModel.IListSource).GetList()
+                _list = TryCast(list, System.ComponentModel.IBindingList)
+                If _list IsNot Nothing Then AddHandler _list.ListChanged, AddressOf List_ListChanged
+                MyBase.DataSource = value
+            End Set
+        End Property
+
+        Private Sub List_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+            If e.ListChangedType = System.ComponentModel.ListChangedType.Reset OrElse
+               (e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso _list.Count = 1) Then
+                Dim source As Object = MyBase.DataSource
+                MyBase.DataSource = Nothing
+                MyBase.DataSource = source
+                ' binding again is no move of the user's: CurrentRowChange waits for one
+                _lastRow = CurrentRowIndex
+            End If
+        End Sub
+
         Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
             _lastRow = -2
             MyBase.OnDataSourceChanged(e)

@@ -6,7 +6,7 @@ Namespace Component_Library
     ''' (the form opens its list under TextBox); ComboBox cells are chosen from cmbList. txt is
     ''' the edited value (numbers without separators); txtEnter is raised when a cell is entered,
     ''' txtKeyDown/txtKeyPress/txtChange while typing, and txtLeave when the cell is left, after its
-    ''' value is written to the row.
+    ''' value is written to the row (a value the handler then gives to txt is written in its place).
     ''' </summary>
     Public Class DataGridTextBoxColumnControl
         Inherits DataGridTextBoxColumn
@@ -252,7 +252,16 @@ Namespace Component_Library
             Dim ok As Boolean = MyBase.Commit(dataSource, rowNum)
             If _editing Then
                 _editing = False
+                Dim written As String = _box.Text
                 RaiseEvent txtLeave(Me, EventArgs.Empty)
+                ' A value the handler gives to txt (a code padded to its level, a refused number
+                ' cleared) becomes the cell's.
+                If ok AndAlso _box.Text <> written Then
+                    If MaskRules.IsNumber(_kind) Then _box.Text = MaskRules.Unformat(_box.Text)
+                    Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
+                    If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = False
+                    ok = MyBase.Commit(dataSource, rowNum)
+                End If
             End If
             Return ok
         End Function

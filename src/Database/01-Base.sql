@@ -10,6 +10,8 @@
 --   YearDB14051  the year database of fiscal year 1405, daftar 1 (05-Year.sql, then 10-*.sql).
 --                A year database is named 'YearDB' + year + daftar code; TBL_DaftarInfo.DBName holds it.
 --                sysChoseYear puts it in sysLogin.DBName and opens DBYear on ConnString & DBName.
+--   DB_Staff     the payroll database (20-Payroll.sql): sysChoseYear also opens
+--                clsGeneralModule.DBEMP on ConnString & 'DB_Staff'.
 --
 -- Connections: Login.connString (clsGeneralModule.ConnString) is
 --   'Data Source=<Server>,<Port>;User ID=<User>;Password=<Password>;Initial Catalog='

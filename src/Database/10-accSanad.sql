@@ -8,7 +8,7 @@
 -- The voucher screen saves a voucher in one transaction: sp_InsHdrSanad (new) or sp_EditHdr and
 -- sp_DelItem (edit), then sp_insertItem1 for each line of the grid, then sp_SanadJournal. It loads
 -- one with sp_getSanadMovaghat (lines) and "SELECT NSanad, Date, Status FROM Sanad" (header).
--- Accounts are the rows of Account (10-strFactor.sql): ACC_CODE (2 characters a general heading,
+-- Accounts are the rows of Account (07-strFactor.sql): ACC_CODE (2 characters a general heading,
 -- 4 a subsidiary one, up to 8 a detail account), ACC_TITLE, ACC_VSTAT.
 USE YearDB14051
 GO

@@ -165,12 +165,16 @@ SELECT no AS PCheck_M_No, Knd AS PCheck_M_Kind, Cod AS PCheck_M_Cod, [Date] AS P
 FROM dbo.enteghal
 GO
 
--- The printed transfer (rptCbnEnteghal): one row per transfer row, by No and Kind.
+-- The printed transfer (rptCbnEnteghal): one row per transfer row, by No and Kind, with the
+-- accounts' titles.
 CREATE VIEW dbo.vw_rptCbnEnteghal AS
 SELECT h.no AS No, h.Knd AS Kind, h.[Date] AS [Date], h.MarkaxName AS Markaz, h.SndCod AS Sanad,
-       d.Radif, d.Acc1, d.NameAcc1, d.Acc2, d.NameAcc2, d.Mablagh, d.Sharh
+       d.Radif, d.Acc1, ISNULL(t1.title_tafzil, d.NameAcc1) AS NameAcc1, d.Acc2,
+       ISNULL(t2.title_tafzil, d.NameAcc2) AS NameAcc2, d.Mablagh, d.Sharh
 FROM dbo.enteghal h
 INNER JOIN dbo.enteghal_d d ON d.cod = h.Cod AND d.Knd = h.Knd
+LEFT JOIN dbo.tafzil t1 ON t1.code_tafzil = d.Acc1
+LEFT JOIN dbo.tafzil t2 ON t2.code_tafzil = d.Acc2
 GO
 
 -- Previous and next transfer number of a kind (btnPreview/btnNext); NULL at either end.

@@ -2,13 +2,15 @@
 -- (misPrsnKalaPriod), the balances of the person groups and their persons (misGrpHsbPrsn) and the
 -- trial balance of persons (misTarazPrsn).
 --
--- The reports read what the documents write: invoices (Factor, FactorItm: 10-strFactor.sql),
--- receipts and payments (Daryaft: 10-cbnDP.sql), services (10-cbnKhadamat.sql) and accounting
--- vouchers (10-accSanad.sql). This script reads those tables, so it runs after the other 10-*.sql.
+-- The reports read what the documents write: invoices (Factor, FactorItm: 07-strFactor.sql),
+-- receipts and payments (Daryaft: 10-cbnDP.sql), services (Khadamat: 10-cbnKhadamat.sql) and
+-- accounting vouchers (Sanad, SanadMovaghat: 10-accSanad.sql). This script reads those tables, so
+-- it runs after them (its views need them on a SQL Server).
 --
--- A person is a code shared by the documents: the invoice's party (Factor.acc_2, Account.Sanadcode),
--- the customer of receipts and services (Daryaft.Acc_Moshtari, Khadamat.Kh_Moshtari, Customer.Cus_Code)
--- and the detail account of a voucher line (SanadMovaghat.Tafsili). V_PrsnGardesh gives one row per document a person takes part in, debit
+-- A person is a code shared by the documents: the invoice's party (Factor.acc_2,
+-- Account.Sanadcode), the customer of receipts and services (Daryaft.Acc_Moshtari,
+-- Khadamat.Kh_Moshtari, Customer.Cus_Code) and the detail account of a voucher line
+-- (SanadMovaghat.Tafsili). V_PrsnGardesh gives one row per document a person takes part in, debit
 -- (Bed: the person owes) or credit (Bes). Dates are Persian 'yyyy/mm/dd' text.
 USE YearDB14051
 GO
@@ -88,19 +90,19 @@ CREATE VIEW dbo.accTafzil AS
 SELECT G.PrsnId AS prsnDistMoeen, G.Date AS datey, G.Bed AS bed, G.Bes AS bes FROM dbo.V_PrsnGardesh G
 GO
 
--- Trial balance of persons (misTarazPrsn): one row per movement, which the screen filters by
--- person (حساب_تفضیلی), centre (مکان_عملیات), date (تاریخ: 'yymmdd', as its six-character date
--- boxes take it) and status (قطعیت: 1 final) and sums per person. @Anbar (null: all) keeps the
--- rows of that warehouse and the rows that have none.
+-- Trial balance of persons (misTarazPrsn): one row per movement of a person, which the screen
+-- filters by person (حساب_تفضیلی), centre (مکان_عملیات), date (تاریخ: 'yymmdd', as its
+-- six-character date boxes take it) and status (قطعیت: 1 final) and sums per person. @Anbar
+-- (null: all) keeps the rows of that warehouse and the rows that have none.
 CREATE FUNCTION dbo.fnTrazPrsnAna (@Anbar nvarchar(30))
 RETURNS TABLE
 AS
 RETURN (
-    SELECT G.PrsnId AS code, ISNULL(P.name, N'') AS Name, G.Bed, G.Bes,
+    SELECT G.PrsnId AS code, P.name AS Name, G.Bed, G.Bes,
            G.PrsnId AS [حساب_تفضیلی], G.Markaz AS [مکان_عملیات],
            SUBSTRING(G.Date, 3, 2) + SUBSTRING(G.Date, 6, 2) + SUBSTRING(G.Date, 9, 2) AS [تاریخ],
            G.Ghatei AS [قطعیت]
-    FROM dbo.V_PrsnGardesh G LEFT JOIN dbo.V_AccPrsnM P ON P.code = G.PrsnId
+    FROM dbo.V_PrsnGardesh G JOIN dbo.V_AccPrsnM P ON P.code = G.PrsnId
     WHERE @Anbar IS NULL OR G.Anbar IS NULL OR G.Anbar = @Anbar
 )
 GO
@@ -199,7 +201,8 @@ GO
 -- '<goods>','<from>','<to>','<start of the year>'. The rows of the documents that move stock
 -- (receipts: Mahmooleh quantity at Price; issues: Mghdar at Msrf), in date order, after the
 -- balance brought forward when a start date is given (its quantity counts in Avg only); Avg is
--- the running quantity and Mande the running value. VNum/VMab, SNum/SMab and MNum/MMab are the same figures under the grid's names.
+-- the running quantity and Mande the running value. VNum/VMab, SNum/SMab and MNum/MMab are the
+-- same figures under the grid's names; C6 takes the row number the screen writes.
 CREATE PROCEDURE dbo.misKalaPriod @anbar nvarchar(30), @code nvarchar(30), @from nvarchar(10), @to nvarchar(10), @dateF nvarchar(10)
 AS
 BEGIN
@@ -228,7 +231,7 @@ BEGIN
     WHERE I.shenase_kala = @code AND dbo.KindSign(F.kind) <> 0 AND (ISNULL(@anbar, N'') = N'' OR F.acc_1 = @anbar)
       AND (ISNULL(@from, N'') = N'' OR F.tarikh >= @from) AND (ISNULL(@to, N'') = N'' OR F.tarikh <= @to)
     ORDER BY F.tarikh, F.ID, I.row_no
-    SELECT R.n AS radif, R.Date, R.Date AS tarikh, R.S_No, R.S_No AS shFact, R.Kind, R.Kind AS nou, R.txt, R.txt AS prnSharh,
+    SELECT R.n AS radif, 0 AS C6, R.Date, R.Date AS tarikh, R.S_No, R.S_No AS shFact, R.Kind, R.Kind AS nou, R.txt, R.txt AS prnSharh,
            ISNULL(K.KNAME, N'') AS Kala, ISNULL(K.KNAME, N'') AS NameKala, @code AS RefKala, R.Anbar AS CbtKala, R.Vahed,
            R.InQ AS Mahmooleh, R.InP AS Price, R.OutQ AS Mghdar, R.OutP AS Msrf,
            R.InQ AS VNum, R.InQ * R.InP AS VMab, R.OutQ AS SNum, R.OutQ * R.OutP AS SMab,
@@ -242,7 +245,7 @@ END
 GO
 
 -- The warehouse database HB, which misPrsnKalaPriod reads a warehouse code's title (Kol) and the
--- code it filters by (Moeen, the invoices' warehouse code) from; the warehouse of 10-strFactor.sql.
+-- code it filters by (Moeen, the invoices' warehouse code) from; the warehouse of 07-strFactor.sql.
 CREATE DATABASE HB
 GO
 USE HB

@@ -123,6 +123,28 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("Transparent")> _
+        Public Property tColor1() As Global.System.Drawing.Color
+            Get
+                Return CType(Me("tColor1"), Global.System.Drawing.Color)
+            End Get
+            Set(ByVal value As Global.System.Drawing.Color)
+                Me("tColor1") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("Peru")> _
+        Public Property tColor2() As Global.System.Drawing.Color
+            Get
+                Return CType(Me("tColor2"), Global.System.Drawing.Color)
+            End Get
+            Set(ByVal value As Global.System.Drawing.Color)
+                Me("tColor2") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("LightSteelBlue")> _
         Public Property heColor() As Global.System.Drawing.Color
             Get
@@ -196,6 +218,28 @@ Namespace My
             End Get
             Set(ByVal value As Global.Component_Library.CustomLabel.LinearGradients)
                 Me("tControlsStyle") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("SteelBlue")> _
+        Public Property tSkinColor1() As Global.System.Drawing.Color
+            Get
+                Return CType(Me("tSkinColor1"), Global.System.Drawing.Color)
+            End Get
+            Set(ByVal value As Global.System.Drawing.Color)
+                Me("tSkinColor1") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("LightSteelBlue")> _
+        Public Property tSkinColor2() As Global.System.Drawing.Color
+            Get
+                Return CType(Me("tSkinColor2"), Global.System.Drawing.Color)
+            End Get
+            Set(ByVal value As Global.System.Drawing.Color)
+                Me("tSkinColor2") = value
             End Set
         End Property
     End Class

@@ -82,6 +82,13 @@ Namespace SqlServer
             Catch ex As SqliteException
                 Throw MapError(ex, "CREATE")
             End Try
+            ' as SQL Server, refuse a view whose tables or columns do not exist (yet)
+            Try
+                Raw("SELECT * FROM " & Translator.Q(name) & " LIMIT 0")
+            Catch ex As SqliteException
+                Raw("DROP VIEW " & Translator.Q(name))
+                Throw MapError(ex, "CREATE")
+            End Try
             Scalar("INSERT OR REPLACE INTO __objects(name, type, tbl, def) VALUES (@a0, 'V', NULL, @a1)", name, s.Text.TrimEnd())
         End Sub
 
