@@ -145,7 +145,7 @@ Public Module clsGeneralModule
 
     Public Function MinForFirstSanad() As Integer
         Dim myReader As SqlDataReader
-        Dim cmd As New SqlCommand("SELECT MIN(Val(No)) from Sanad where Status>=0", DBYear)
+        Dim cmd As New SqlCommand("SELECT MIN(0+(No)) from Sanad where Status>=0", DBYear)
         Try
             myReader = cmd.ExecuteReader
             myReader.Read()

@@ -73,5 +73,49 @@ Namespace الماس.Tests
                        Assert.Equal("The form has not defind yet!!!", UI.LastMessage())
                    End Sub)
         End Sub
+        ''' <summary>
+        ''' Every menu entry that opens a screen or a dialog opens it without an error: not the
+        ''' commands the dispatchers carry out themselves (MenuCommandsTests), nor the screens whose
+        ''' table is named by hidden text (strFactor, cbnEnteghal).
+        ''' </summary>
+        <Fact>
+        Public Sub EveryScreenEntryOfTheMenuOpensItsScreen()
+            Dim commands As String() = {"قفل سيستم", "انتخاب سال کاری", "حذف اطلاعات", "ðâ£¹", "تغيير رمز کاربر", "DelHghMonth", "ExportFiled", "SetPaymentFiles", "SortAccDocument"}
+            Dim hidden As String() = {Enter.str, Enter.BankAshkhasHa, Enter.BankHesabHa, Enter.BankPayCheckMukh}
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       Dim items As New List(Of ToolStripMenuItem)
+                       Dim walk As Action(Of ToolStripItemCollection) = Nothing
+                       walk = Sub(c)
+                                  For Each it In c.OfType(Of ToolStripMenuItem)()
+                                      If CStr(it.Tag) <> "" Then items.Add(it)
+                                      walk(it.DropDownItems)
+                                  Next
+                              End Sub
+                       walk(ProgramStart.Main.Controls.OfType(Of MenuStrip).First.Items)
+                       Dim failures As New List(Of String)
+                       For Each it In items
+                           Dim key = CStr(it.Tag)
+                           If commands.Any(Function(k) key.EndsWith(k)) OrElse hidden.Any(Function(k) key.StartsWith(k)) Then Continue For
+                           Dim dialogs = 0
+                           UI.Answer(Function(f) f.GetType.Name <> "frmMessage",
+                                     Sub(f)
+                                         dialogs += 1
+                                         f.Close()
+                                     End Sub)
+                           UI.Messages.Clear()
+                           Dim before = ProgramStart.Main.MdiChildren.Length
+                           it.PerformClick()
+                           UI.ClearAnswers()
+                           If (ProgramStart.Main.MdiChildren.Length = before AndAlso dialogs = 0) OrElse UI.Messages.Count > 0 Then
+                               failures.Add(key & ": " & String.Join(" | ", UI.Messages))
+                           End If
+                           For Each child In ProgramStart.Main.MdiChildren
+                               child.Close()
+                           Next
+                       Next
+                       Assert.Empty(failures)
+                   End Sub)
+        End Sub
     End Class
 End Namespace

@@ -22,6 +22,11 @@ Namespace الماس.Tests
                       End Sub)
             UI.Answer(Function(f) TypeOf f Is سیستمی.sysChoseYear, Sub(f) UI.Click(f, "btnOK"))
             Main = New sysMain
+            ' The main window is the default instance (My.Forms.sysMain) that code reaches by the
+            ' class's name, as My.MyApplication makes it.
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+            Dim forms = GetType(sysMain).Assembly.GetType("My.MyProject").GetProperty("Forms", flags).GetValue(Nothing)
+            forms.GetType.GetField("m_sysMain", flags).SetValue(forms, Main)
             Main.Show()
         End Sub
 

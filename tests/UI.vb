@@ -52,6 +52,11 @@ Namespace الماس.Tests
             Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(accept, act))
         End Sub
 
+        ''' <summary>Drops the answers that no dialog took.</summary>
+        Public Sub ClearAnswers()
+            Answers.Clear()
+        End Sub
+
         ''' <summary>The next message box is closed with the button whose DialogResult is result.</summary>
         Public Sub AnswerMessage(ByVal result As DialogResult)
             Answer(Function(f) f.GetType.Name = "frmMessage", Sub(f) f.DialogResult = result)

@@ -163,6 +163,20 @@ Namespace Component_Library
         End Property
 
         ''' <summary>
+        ''' The current row; -1 when the list has no rows, as the .NET grid gives it (Mono's grid
+        ''' keeps row 0 then).
+        ''' </summary>
+        Public Shadows Property CurrentRowIndex() As Integer
+            Get
+                If ListManager IsNot Nothing AndAlso ListManager.Count = 0 Then Return -1
+                Return MyBase.CurrentRowIndex
+            End Get
+            Set(ByVal value As Integer)
+                MyBase.CurrentRowIndex = value
+            End Set
+        End Property
+
+        ''' <summary>
         ''' The value of column col in the current row.
         ''' </summary>
         Public Function CurrentItem(ByVal col As Integer) As Object
@@ -269,6 +283,21 @@ Namespace Component_Library
         Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
             _lastRow = -2
             MyBase.OnDataSourceChanged(e)
+        End Sub
+
+        ''' <summary>
+        ''' Mono's grid edits the current cell when it is entered, even when it shows no row there
+        ''' (an empty read-only grid) and fails; then the grid is entered without the edit (and
+        ''' without raising Enter, which no screen handles on a grid).
+        ''' </summary>
+        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+            Dim cm As CurrencyManager = ListManager
+            If cm IsNot Nothing Then
+                Dim list As System.ComponentModel.IBindingList = TryCast(cm.List, System.ComponentModel.IBindingList)
+                Dim editRow As Integer = If(Not [ReadOnly] AndAlso list IsNot Nothing AndAlso list.AllowNew, 1, 0)
+                If MyBase.CurrentRowIndex >= cm.Count + editRow Then Return
+            End If
+            MyBase.OnEnter(e)
         End Sub
 
         Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
