@@ -64,6 +64,20 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
+        Public Sub F4ClosesTheActiveScreen()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       ProgramStart.OpenMenu(Enter.sys & "سوابق کاربران")
+                       Dim screen = ProgramStart.Main.ActiveMdiChild
+                       Assert.IsType(Of سیستمی.sysUserAction)(screen)
+                       Dim keyDown = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                       keyDown.Invoke(ProgramStart.Main, {New KeyEventArgs(Keys.F4)})
+                       Assert.True(screen.IsDisposed)
+                       Assert.DoesNotContain(screen, ProgramStart.Main.MdiChildren)
+                   End Sub)
+        End Sub
+
+        <Fact>
         Public Sub KeyWithoutScreenSaysNotDefined()
             UI.Run(Sub()
                        ProgramStart.Start()
