@@ -70,6 +70,7 @@ Partial Public Class sysMain
             frmChoseDBYEar = Nothing
         End If
         clsGeneralModule.sysInfo.today = clsGeneralModule.GetDate()
+        clsGeneralModule.sysInfo.backupPath = clsGeneralModule.LoadBackupPath()
         Me.ToolStripStatusLabelِDate.Text = clsGeneralModule.GetDate()
         ' Hour and minute are not zero-padded, so 9:05 shows as 9:5.
         Me.ToolStripStatusLabeltime.Text = Date.Now.Hour & ":" & Date.Now.Minute
@@ -89,7 +90,7 @@ Partial Public Class sysMain
         End Try
 
         Dim objEnvironmentSettings As New clsEnvironmentSettings
-        objEnvironmentSettings.LoadSettings(Me, clsGeneralModule.ProgramRegEdit)
+        objEnvironmentSettings.LoadSettings(Me, Application.StartupPath & "\Settings.xml")
         ' This is set after the saved settings are loaded, so the window always opens maximized
         ' whatever they hold.
         Me.WindowState = FormWindowState.Maximized

@@ -140,7 +140,7 @@ Partial Public Class sysMain
                      Windows.Forms.DialogResult.OK Then
             Me.NotifyIcon1.Visible = False
 
-            Application.Exit()
+            ExitApplication()
         End If
     End Sub
     '------------------------------------------------------------------------------
@@ -153,6 +153,18 @@ Partial Public Class sysMain
     End Sub
     '------------------------------------------------------------------------------
 
+    ' Application.Exit closes this window, whose Closing calls Application.Exit again: .NET ignores
+    ' a call made while one runs; Mono's runs it and would ask again for as long as the answer is OK.
+    Private Shared Exiting As Boolean
+    Private Sub ExitApplication()
+        If Exiting Then Exit Sub
+        Exiting = True
+        Try
+            Application.Exit()
+        Finally
+            Exiting = False
+        End Try
+    End Sub
     Private Sub sysMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         ' Any answer but OK cancels the close, and nothing below runs.
@@ -259,13 +271,13 @@ Partial Public Class sysMain
         ' until the mouse passes over it.
         Me.NotifyIcon1.Visible = False
 
-        Application.Exit()
+        ExitApplication()
 
     End Sub
     ''--------------------------------------
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picFentedor.Click
 
-        OpenForms("frmAbout")
+        OpenForms(الماس.Enter.sys & "درباره برنامه")
     End Sub
     '-------------------------------------------------------------------
     Private Sub tsb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -618,7 +630,7 @@ Partial Public Class sysMain
         frmCheckDP.برگهبانکToolStripMenuItem_Click()
     End Sub
     Private Sub tmnLockSystem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmnLockSystem.Click
-        OpenForms("frmLockSystem")
+        OpenForms(الماس.Enter.sys & "قفل سيستم")
     End Sub
 
     Private Sub tmnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmnExit.Click
@@ -627,7 +639,7 @@ Partial Public Class sysMain
     End Sub
 
     Private Sub tmnAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmnAbout.Click
-        OpenForms("frmAbout")
+        OpenForms(الماس.Enter.sys & "درباره برنامه")
     End Sub
 
     Private Sub MenuStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuStrip1.ItemClicked

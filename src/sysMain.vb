@@ -120,7 +120,7 @@ Partial Public Class sysMain
         Try
             ' Disposing the main window ends the whole program. Any exception from Exit is
             ' swallowed so that disposal always completes.
-            Application.Exit()
+            ExitApplication()
         Catch ex As Exception
         End Try
     End Sub
@@ -130,6 +130,10 @@ Partial Public Class sysMain
     Friend WithEvents frmHesabha As cbnEnteghal
 
     Private endReport As ToolStripItem
+
+    ' The states that clsEnvironmentSettings keeps in Settings.xml with the window's title (saved in
+    ' Dispose, loaded in frmMain_Load); the window shows no boxes of its own.
+    Public chkSelect, chkDefault, chkOption As New CheckBox
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.

@@ -78,6 +78,79 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
+        Public Sub TrayLockAndAboutOpenTheirScreens()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       Dim shown As New List(Of Type)
+                       UI.Answer(Function(f) TypeOf f Is Forms_Library.frmLockSystem,
+                                 Sub(f)
+                                     shown.Add(f.GetType)
+                                     f.Controls("txtPassword").Text = clsGeneralModule.sysLogin.Password
+                                     UI.Click(f, "btnOK")
+                                 End Sub)
+                       UI.Answer(Function(f) TypeOf f Is سیستمی.sysAbout,
+                                 Sub(f)
+                                     shown.Add(f.GetType)
+                                     f.DialogResult = DialogResult.Cancel
+                                 End Sub)
+                       ProgramStart.Main.tmnLockSystem.PerformClick()
+                       ProgramStart.Main.tmnAbout.PerformClick()
+                       Assert.Equal({GetType(Forms_Library.frmLockSystem), GetType(سیستمی.sysAbout)}, shown)
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub ExitAsksAndTheLayoutItSavesIsLoadedAtTheNextStart()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       Dim main = ProgramStart.Main
+                       UI.AnswerMessage(DialogResult.Cancel)
+                       main.Close()
+                       Assert.False(main.IsDisposed)
+                       main.Text = "layout " & Date.Now.Ticks
+                       main.chkOption.Checked = True
+                       ProgramStart.ExitProgram()
+                       Assert.True(main.IsDisposed)
+                       ProgramStart.Start()
+                       Assert.Equal(main.Text, ProgramStart.Main.Text)
+                       Assert.True(ProgramStart.Main.chkOption.Checked)
+                   End Sub)
+        End Sub
+
+        ''' <summary>
+        ''' The backup runs only against a server named as this computer; the stand-in serves
+        ''' 127.0.0.1 at a port, so before the exit the base connection is one that bank.hum would
+        ''' give with Server set to this computer's name.
+        ''' </summary>
+        <Fact>
+        Public Sub ExitZipsABackupOfTheYearDatabaseIntoTheBackupFolder()
+            Dim folder = IO.Path.Combine(IO.Path.GetTempPath, "almas-backup-" & Date.Now.Ticks)
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       Dim setPath = New SqlCommand("UPDATE [Backup] SET Path = @Path", clsGeneralModule.DBBase)
+                       setPath.Parameters.AddWithValue("@Path", folder)
+                       setPath.ExecuteNonQuery()
+                       ProgramStart.ExitProgram()
+                       ProgramStart.Start()
+                       Dim base = clsGeneralModule.DBBase
+                       Try
+                           clsGeneralModule.DBBase = New SqlConnection("Data Source=" & Environment.MachineName)
+                           UI.Messages.Clear()
+                           ProgramStart.ExitProgram()
+                       Finally
+                           clsGeneralModule.DBBase = base
+                           setPath.Parameters("@Path").Value = ""
+                           setPath.ExecuteNonQuery()
+                       End Try
+                       Assert.DoesNotContain(" بانک اطلاعاتی پشتیبان گیری نشد", UI.Messages)
+                       Dim zip = IO.Path.Combine(folder, clsGeneralModule.sysInfo.today.Replace("/", "_"), "YearDB14051.zip")
+                       Using gz As New IO.Compression.GZipStream(IO.File.OpenRead(zip), IO.Compression.CompressionMode.Decompress)
+                           Assert.NotEqual(-1, gz.ReadByte())
+                       End Using
+                   End Sub)
+        End Sub
+
+        <Fact>
         Public Sub KeyWithoutScreenSaysNotDefined()
             UI.Run(Sub()
                        ProgramStart.Start()

@@ -30,6 +30,32 @@ Namespace الماس.Tests
             Main.Show()
         End Sub
 
+        ''' <summary>
+        ''' Closes the main window as a user does, saying OK to its exit question (asked twice, as
+        ''' Application.Exit closes the window again); the next Start logs in anew.
+        ''' </summary>
+        Public Sub ExitProgram()
+            For i = 1 To 2
+                UI.Answer(Function(f) f.GetType.Name = "frmMessage" AndAlso f.Controls("lblText").Text = ExitQuestion,
+                          Sub(f) f.DialogResult = DialogResult.OK)
+            Next
+            Main.Close()
+            UI.ClearAnswers()
+            ' Application.Exit posts a quit message that ends the next modal loop at once: probe
+            ' dialogs take it, until one stays open until its timer closes it.
+            Do
+                Using probe As New Form, timer As New Timer With {.Interval = 200}
+                    AddHandler timer.Tick, Sub() probe.DialogResult = DialogResult.OK
+                    timer.Start()
+                    If probe.ShowDialog() = DialogResult.OK Then Exit Do
+                End Using
+            Loop
+            Main = Nothing
+        End Sub
+
+
+        Public Const ExitQuestion As String = "آیا عملیات خروج تایید میباشد"
+
         ''' <summary>Clicks the menu entry whose key is key, as a user does after log-in.</summary>
         Public Sub OpenMenu(ByVal key As String)
             Dim item = FindItem(Main.Controls.OfType(Of MenuStrip).First.Items, key)

@@ -34,7 +34,7 @@ Namespace الماس.Tests
                        Assert.Equal(1, goods.Table.Select("KCODE = 0 AND KNAME = ''").Length)
                        Assert.Equal(Nothing, picker.returnCode)
                        popup.Dispose()
-                       ledger.Dispose()
+                       ledger.Close()
                    End Sub)
         End Sub
     End Class

@@ -54,7 +54,7 @@ Public Class Login
             Next
         End If
         Dim Port As String = If(Environment.GetEnvironmentVariable("ALMAS_SQL_PORT"), GetSetting(Setting, "Port"))
-        _connString = "Data Source=" & GetSetting(Setting, "Server") & "," & Port & _
+        _connString = "Data Source=" & GetSetting(Setting, "Server") & If(Port = "", "", "," & Port) & _
                       ";User ID=" & GetSetting(Setting, "User") & ";Password=" & GetSetting(Setting, "Password") & ";Initial Catalog="
         BaseDB = GetSetting(Setting, "Database")
 
