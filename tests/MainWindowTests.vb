@@ -151,6 +151,32 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
+        Public Sub ToolbarRefreshRunsTheActiveScreensRefresh()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       ProgramStart.OpenMenu(Enter.misKalaPerioD)
+                       Dim ledger = ProgramStart.Main.ActiveMdiChild
+                       ledger.Controls.Find("cmbPrsn", True)(0).Text = ""
+                       UI.Messages.Clear()
+                       ProgramStart.Main.btnRefresh.PerformClick()
+                       ledger.Close()
+                       Assert.Equal(UI_Messages.EnterKalaCode, UI.LastMessage)
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub StartShowsTheStatusBarAndTheMasterManagersReminder()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       ProgramStart.ExitProgram()
+                       ProgramStart.Start()
+                       Dim items = ProgramStart.Main.StatusStrip1.Items
+                       Assert.Equal({"admin", "1405", "YearDB14051"}, {items(1).Text, items(9).Text, items(11).Text})
+                       Assert.Contains(clsOpenMIS.frmReminder, ProgramStart.Main.MdiChildren)
+                   End Sub)
+        End Sub
+
+        <Fact>
         Public Sub KeyWithoutScreenSaysNotDefined()
             UI.Run(Sub()
                        ProgramStart.Start()
