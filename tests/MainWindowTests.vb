@@ -177,6 +177,26 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
+        Public Sub ToolbarButtonOpensTheScreenTheUsersSettingNames()
+            UI.Run(Sub()
+                       ProgramStart.Start()
+                       Dim section = clsGeneralModule.sysLogin.UserID & "Frm"
+                       UI.Messages.Clear()
+                       ProgramStart.Main.tsb3.PerformClick()
+                       Assert.Equal("عمل مورد نظر قابل دسترسی نیست", UI.LastMessage)
+                       SaveSetting(clsGeneralModule.ProgramRegEdit, section, "33", Enter.sys & "سوابق کاربران")
+                       SaveSetting(clsGeneralModule.ProgramRegEdit, section, "333", "114")
+                       Try
+                           ProgramStart.Main.tsb3.PerformClick()
+                           Assert.IsType(Of سیستمی.sysUserAction)(ProgramStart.Main.ActiveMdiChild)
+                           ProgramStart.Main.ActiveMdiChild.Close()
+                       Finally
+                           DeleteSetting(clsGeneralModule.ProgramRegEdit, section)
+                       End Try
+                   End Sub)
+        End Sub
+
+        <Fact>
         Public Sub KeyWithoutScreenSaysNotDefined()
             UI.Run(Sub()
                        ProgramStart.Start()
