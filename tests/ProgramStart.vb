@@ -53,8 +53,7 @@ Namespace الماس.Tests
             Main = Nothing
         End Sub
 
-
-        Public Const ExitQuestion As String = "آیا عملیات خروج تایید میباشد"
+        Private Const ExitQuestion As String = "آیا عملیات خروج تایید میباشد"
 
         ''' <summary>Clicks the menu entry whose key is key, as a user does after log-in.</summary>
         Public Sub OpenMenu(ByVal key As String)

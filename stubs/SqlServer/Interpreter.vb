@@ -1129,9 +1129,9 @@ Namespace SqlServer
             Dim file = If(s.File(0).Kind = TokKind.Var, ToStr(VarValue(f, s.File(0).Value)), s.File(0).Value)
             Dim prefix = DbPrefix(target)
             If System.IO.File.Exists(file) Then System.IO.File.Delete(file)
-            Dim dir = Path.GetDirectoryName(Path.GetFullPath(file))
-            If Not Directory.Exists(dir) Then Throw New TSqlException(3201, "Cannot open backup device '" & file & "'. Operating system error 3(The system cannot find the path specified.).")
-            Raw("VACUUM " & If(prefix = "", "main", prefix.TrimEnd("."c)) & " INTO " & Translator.Lit(Path.GetFullPath(file)))
+            Dim full = Path.GetFullPath(file)
+            If Not Directory.Exists(Path.GetDirectoryName(full)) Then Throw New TSqlException(3201, "Cannot open backup device '" & file & "'. Operating system error 3(The system cannot find the path specified.).")
+            Raw("VACUUM " & If(prefix = "", "main", prefix.TrimEnd("."c)) & " INTO " & Translator.Lit(full))
             Dim pages = New FileInfo(file).Length \ 8192
             Sink.Info(New TSqlException(4035, "Processed " & pages & " pages for database '" & DbName(target) & "', file '" & DbName(target) & "' on file 1.") With {.Severity = 0})
             Sink.Info(New TSqlException(3014, "BACKUP DATABASE successfully processed " & pages & " pages in 0.010 seconds.") With {.Severity = 0})
