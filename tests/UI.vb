@@ -13,6 +13,8 @@ Namespace الماس.Tests
         Private ReadOnly Answers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
         Private ReadOnly Work As New BlockingCollection(Of Action)
         Private UIThread As Thread
+        ' An exception a handler let through while body ran (or since the last Run) fails that Run.
+        Private Thrown As Exception
 
         ''' <summary>Runs body on the UI thread and waits for it; an exception in body is thrown here.</summary>
         Public Sub Run(ByVal body As Action)
@@ -34,14 +36,16 @@ Namespace الماس.Tests
                          End Try
                      End Sub)
             If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("UI work did not finish")
+            If failure Is Nothing Then failure = Thrown
+            Thrown = Nothing
             If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         End Sub
 
         Private Sub Pump()
             AddHandler Application.Idle, AddressOf OnIdle
-            ' An exception a handler lets through is kept as a message instead of Mono's error dialog.
+            ' An exception a handler lets through fails the test instead of showing Mono's error dialog.
             Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
-            AddHandler Application.ThreadException, Sub(s, e) Messages.Add(e.Exception.Message)
+            AddHandler Application.ThreadException, Sub(s, e) If Thrown Is Nothing Then Thrown = e.Exception
             For Each act In Work.GetConsumingEnumerable()
                 act()
             Next
