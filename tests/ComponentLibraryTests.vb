@@ -36,6 +36,48 @@ Namespace الماس.Tests
                    End Sub)
         End Sub
 
+        Private Shared Function Proc(ByVal name As String, ByVal ParamArray values() As Object) As Integer
+            Dim cmd As New SqlCommand(name, clsGeneralModule.DBYear) With {.CommandType = CommandType.StoredProcedure}
+            cmd.Parameters.Add("@ret", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
+            For i As Integer = 0 To values.Length - 1 Step 2
+                cmd.Parameters.AddWithValue(CStr(values(i)), values(i + 1))
+            Next
+            cmd.ExecuteNonQuery()
+            Return CInt(cmd.Parameters("@ret").Value)
+        End Function
+
+        <Fact>
+        Public Sub GridShowsOnlyTheColumnsOfItsTableStyleAtTheirDesignerWidths()
+            UI.Run(Sub()
+                       ' a stored voucher of one line
+                       Execute(clsGeneralModule.DBYear, "IF NOT EXISTS (SELECT 1 FROM Account WHERE Acc = @p0) INSERT INTO Account (Acc, Sanadname, ACC_VSTAT) VALUES (@p0, @p1, 0)", "1101", "صندوق")
+                       Dim no = Proc("sp_InsHdrSanad", "@شماره_گزارش", -1, "@unitcode", "1405/03/10", "@Status", 1, "@شماره_سند", 0)
+                       Proc("sp_insertItem1", "@شماره_گزارش", no, "@شماره_کدحساب", 1101, "@شماره_وابسته", "", "@شرح", "اول", "@بدهکار_ارز", 0, "@بستانکار_ارز", 0,
+                            "@بدهکار_کل", 700, "@بستانکار_کل", 0, "@شرایط_سند", DBNull.Value, "@شماره_سند", DBNull.Value)
+
+                       ' a new voucher from the menu and the stored one as misPrsnKalaPriod opens it (its lines filled)
+                       ProgramStart.OpenMenu(Enter.accSanad)
+                       Dim fresh = CType(ProgramStart.Main.ActiveMdiChild, accSanad)
+                       Dim stored As New accSanad With {.MdiParent = ProgramStart.Main, .S_Sanad = no}
+                       stored.Show()
+                       Assert.Equal("اول", stored.grdSanad(0, 2))
+                       Dim widths() As Integer = {40, 110, 150, 179, 179}
+                       For Each f In {fresh, stored}
+                           Dim shown = f.grdSanad.TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle).ToArray()
+                           Assert.Equal(New DataGridColumnStyle() {f.colRecordNumber, f.colCode, f.colShrh, f.colBed, f.colBes}, shown)
+                           Assert.Equal(shown.Length, f.grdSanad.VisibleColumnCount)
+                           ' fitted to the grid's width in the designer's proportions
+                           Dim ratio = shown.Sum(Function(c) c.Width) / widths.Sum()
+                           For i As Integer = 0 To widths.Length - 1
+                               Assert.InRange(shown(i).Width, CInt(widths(i) * ratio) - 2, CInt(widths(i) * ratio) + 2)
+                           Next
+                       Next
+                       stored.Close()
+                       UI.AnswerMessage(DialogResult.No)
+                       fresh.Close()
+                   End Sub)
+        End Sub
+
         <Fact>
         Public Sub MoneyBoxShowsTheAmountWithSeparatorsAndDecimalsAndIsReadBackAsANumber()
             UI.Run(Sub()

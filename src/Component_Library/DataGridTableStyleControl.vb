@@ -35,6 +35,20 @@ Namespace Component_Library
             MappingName = "style" & Guid.NewGuid().ToString("N")
         End Sub
 
+        ''' <summary>
+        ''' When the form names its table after binding, Mono's grid gives this style a column for
+        ''' every column of the table besides its own; as on .NET, a style with columns keeps only
+        ''' its own (an empty one keeps the table's).
+        ''' </summary>
+        Protected Overrides Sub OnMappingNameChanged(ByVal e As EventArgs)
+            Dim own As New List(Of DataGridColumnStyle)(GridColumnStyles.Cast(Of DataGridColumnStyle)())
+            MyBase.OnMappingNameChanged(e)
+            If own.Count = 0 Then Return
+            For i As Integer = GridColumnStyles.Count - 1 To 0 Step -1
+                If Not own.Contains(GridColumnStyles(i)) Then GridColumnStyles.RemoveAt(i)
+            Next
+        End Sub
+
         Private _scheme As Scheme = Scheme.custom
         Private _schemeSet As Boolean
         Private _first() As Color
