@@ -73,7 +73,7 @@ Namespace الماس
                 For Each dRowItm As DataRow In Me.dtSanad.Rows
                     If dRowItm("X_SharhJozeFa") Is DBNull.Value Then dRowItm("X_SharhJozeFa") = ""
                     If dRowItm("X_Sharh") Is DBNull.Value Then dRowItm("X_Sharh") = ""
-                    If dRowItm("M_Bed") Is DBNull.Value Then dRowItm("M_Bed") = ""
+                    If dRowItm(FN.M_ArzBed) Is DBNull.Value Then dRowItm(FN.M_ArzBed) = ""
                     Me.cmdInsITM.Parameters(FN.N_SanadShomare).Value = Sanad
                     Me.cmdInsITM.Parameters(FN.N_Radif).Value = dRowItm(FN.N_Radif)
                     Me.cmdInsITM.Parameters(FN.N_HesabCode).Value = Trim(dRowItm(FN.N_HesabCode))

@@ -93,12 +93,32 @@ Namespace الماس.Tests
             Return f
         End Function
 
+        ''' <summary>
+        ''' Types text into cell (row, col) key by key, as the user does: the cell's edit box gets each
+        ''' key's KeyDown and KeyPress and takes the character unless a handler refused it; an empty
+        ''' text clears the cell.
+        ''' </summary>
+        Private Shared Sub KeyIn(ByVal f As accSanad, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
+            f.grdSanad.FocusCell(row, col)
+            Dim column = CType(f.grdSanad.TableStyles(0).GridColumnStyles(col), Component_Library.DataGridTextBoxColumnControl)
+            If text = "" Then column.txt = "" : Return
+            Dim box = column.TextBox
+            box.SelectAll()
+            For Each c In text
+                Dim k As Keys = If(AscW(c) < 128, CType(AscW(Char.ToUpper(c)), Keys), Keys.None)
+                GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {New KeyEventArgs(k)})
+                Dim e As New KeyPressEventArgs(c)
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {e})
+                If Not e.Handled Then box.SelectedText = e.KeyChar
+            Next
+        End Sub
+
         ''' <summary>Types a line into row row of the grid, as the user does cell by cell.</summary>
         Private Shared Sub TypeLine(ByVal f As accSanad, ByVal row As Integer, ByVal code As String, ByVal desc As String, ByVal bed As String, ByVal bes As String)
-            f.grdSanad.FocusCell(row, 1) : f.colCode.txt = code
-            f.grdSanad.FocusCell(row, 2) : f.colShrh.txt = desc
-            If bed <> "" Then f.grdSanad.FocusCell(row, 3) : f.colBed.txt = bed
-            If bes <> "" Then f.grdSanad.FocusCell(row, 4) : f.colBes.txt = bes
+            KeyIn(f, row, 1, code)
+            KeyIn(f, row, 2, desc)
+            If bed <> "" Then KeyIn(f, row, 3, bed)
+            If bes <> "" Then KeyIn(f, row, 4, bes)
             f.grdSanad.FocusCell(row, 1)
         End Sub
 

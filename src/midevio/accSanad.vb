@@ -74,8 +74,8 @@ Partial Public Class accSanad
 
         NewRow.Item("تفضيلي") = "-"
         NewRow.Item("جزء") = "-"
-        NewRow.Item("بدهکار") = 0
-        NewRow.Item("بستانکار") = 0
+        NewRow.Item(FN.M_Bed) = 0
+        NewRow.Item(FN.M_Bes) = 0
         NewRow.Item("کد_شرح") = ""
 
         dtSanad.Rows.Add(NewRow)
@@ -99,8 +99,8 @@ Partial Public Class accSanad
 
             dtSanad.Rows(0).Item("تفضيلي") = "-"
             dtSanad.Rows(0).Item("جزء") = "-"
-            dtSanad.Rows(0).Item("بدهکار") = 0
-            dtSanad.Rows(0).Item("بستانکار") = 0
+            dtSanad.Rows(0).Item(FN.M_Bed) = 0
+            dtSanad.Rows(0).Item(FN.M_Bes) = 0
             dtSanad.Rows(0).Item("کد_شرح") = ""
             dtSanad.Rows(0).Item("عنوان_آرتيکل") = ""
 
