@@ -105,7 +105,7 @@ Namespace الماس.Tests
             Dim box = column.TextBox
             box.SelectAll()
             For Each c In text
-                Dim k As Keys = If(AscW(c) < 128, CType(AscW(Char.ToUpper(c)), Keys), Keys.None)
+                Dim k As Keys = If(AscW(c) < 128 AndAlso (Char.IsLetterOrDigit(c) OrElse c = " "c), CType(AscW(Char.ToUpper(c)), Keys), Keys.None)
                 GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {New KeyEventArgs(k)})
                 Dim e As New KeyPressEventArgs(c)
                 GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {e})
