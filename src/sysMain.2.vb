@@ -213,6 +213,7 @@ Partial Public Class sysMain
                 End If
             Case Keys.F4
                 tsbClose_Click(Nothing, Nothing)
+                e.Handled = True
             Case Keys.F1
                 btnHelp_Click(Nothing, Nothing)
             Case Else
