@@ -12,6 +12,8 @@ Namespace الماس.Tests
     ''' </summary>
     Public Class misReportsTests
         Private Const Warehouse As String = "1-1-1-1"
+        ''' <summary>The code the goods ledger's warehouse box takes for Warehouse (HB.dbo.Anbar).</summary>
+        Private Const WarehouseCode As String = "01"
         Private Const YearStart As String = "1405/01/01"
         Private Const YearEnd As String = "1405/12/29"
 
@@ -109,6 +111,14 @@ Namespace الماس.Tests
         ''' <summary>Calls a handler of the form, as its control's event does.</summary>
         Private Shared Sub Handler(ByVal f As Object, ByVal name As String)
             f.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {Nothing, Nothing})
+        End Sub
+
+        ''' <summary>Types text into a picker box key by key, as a user does (its length and mask apply).</summary>
+        Private Shared Sub TypeInto(ByVal box As Control, ByVal text As String)
+            Dim inner = box.Controls(0)
+            For Each ch In text
+                GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(inner, {Message.Create(inner.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+            Next
         End Sub
 
         ''' <summary>Opens a screen as the main window's OpenForms does for the key.</summary>
@@ -346,8 +356,8 @@ Namespace الماس.Tests
                        Assert.Equal({"نقل از قبل", "فاکتور فروش"}, Column(f, "dtCbtPrsn", "nou").Select(Function(k) If(k = "", "نقل از قبل", k)).ToArray)
                        Assert.Equal({"10", "6"}, Column(f, "dtCbtPrsn", "Avg"))
                        Assert.Equal("6", Ctl(f, "txtNAvg").Text)
-                       ' the warehouse filter: its title from the warehouse database
-                       Ctl(f, "cmbAnbar").Text = Warehouse
+                       ' the warehouse filter: its code typed into the box, its title from the warehouse database
+                       TypeInto(Ctl(f, "cmbAnbar"), WarehouseCode)
                        Handler(f, "cmbAnbar_Leave")
                        Assert.Equal("انبار مرکزی", Ctl(f, "txtAnbar").Text)
                        Assert.Equal({"10", "6"}, Column(f, "dtCbtPrsn", "Avg"))

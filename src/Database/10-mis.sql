@@ -245,7 +245,8 @@ END
 GO
 
 -- The warehouse database HB, which misPrsnKalaPriod reads a warehouse code's title (Kol) and the
--- code it filters by (Moeen, the invoices' warehouse code) from; the warehouse of 07-strFactor.sql.
+-- code it filters by (Moeen, the invoices' warehouse code) from; the warehouse of 07-strFactor.sql
+-- under a two-digit code, as the screen's warehouse box takes it.
 CREATE DATABASE HB
 GO
 USE HB
@@ -258,7 +259,7 @@ CREATE TABLE dbo.Anbar (
     Tafzili2 nvarchar(30) NOT NULL DEFAULT N''
 )
 GO
-INSERT INTO dbo.Anbar (Code, Kol, Moeen) VALUES (N'1-1-1-1', N'انبار مرکزی', N'1-1-1-1')
+INSERT INTO dbo.Anbar (Code, Kol, Moeen) VALUES (N'01', N'انبار مرکزی', N'1-1-1-1')
 GO
 
 -- The places (centres) misTarazPrsn filters by: the centre of 01-Base.sql, whose code the
