@@ -225,7 +225,12 @@ Public Class misGrpHsbPrsn
         ' The grid shows a group's persons under the member "daryaft.pardahtdaryaft" (the group
         ' table, then the relation). (Mended here and below: the member was compared with
         ' "patdaryaft1", which the grid never has.)
+        ' Mono's grid reads a table style's relations (the link from a group to its persons) only
+        ' when the style is named while the grid shows its table, and cannot move to a table whose
+        ' style is named before: the groups' style is named again after each binding, the persons'
+        ' style once the grid shows them.
         If Me.grdGrpHsb.DataMember.ToString = "daryaft.pardahtdaryaft" Then
+            grdGrpHsb.TableStyles(1).MappingName = dtPrsn.TableName
 
             grdGrpHsb.SetColumnSize = Component_Library.DataGridControl.SetSizeType.RowHightSet1
             grdGrpHsb.Width -= 1
@@ -241,6 +246,11 @@ Public Class misGrpHsbPrsn
             btnOKPrsn.Visible = True
 
         Else
+            If grdGrpHsb.DataMember = dtGrpPrsn.TableName Then
+                grdGrpHsb.TableStyles(1).MappingName = ""
+                grdGrpHsb.TableStyles(0).MappingName = ""
+                grdGrpHsb.TableStyles(0).MappingName = dtGrpPrsn.TableName
+            End If
             grdGrpHsb.SetColumnSize = Component_Library.DataGridControl.SetSizeType.UnChanged
             If dtGrpPrsn.Rows.Count > 0 Then grdGrpHsb.Width += 1
             txtMande.Text = IIf(Mande < 0, Float2Money(Str(Mande * -1)) & " بس", IIf(Mande = 0, " ", Float2Money(Mande) & " بد"))

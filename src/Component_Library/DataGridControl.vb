@@ -280,6 +280,33 @@ Namespace Component_Library
             End If
         End Sub
 
+        Private _cm As CurrencyManager
+        Private _count As Integer
+
+        ''' <summary>
+        ''' SetDataBinding watches the list as DataSource does, through its position: when it moves
+        ''' in a list that had no rows and now has some, the grid is bound again before Mono's
+        ''' DataGrid moves there (its handler comes after this one).
+        ''' </summary>
+        Public Shadows Sub SetDataBinding(ByVal dataSource As Object, ByVal dataMember As String)
+            If _cm IsNot Nothing Then RemoveHandler _cm.PositionChanged, AddressOf Cm_PositionChanged
+            _cm = CType(BindingContext(dataSource, dataMember), CurrencyManager)
+            _count = _cm.Count
+            AddHandler _cm.PositionChanged, AddressOf Cm_PositionChanged
+            MyBase.SetDataBinding(dataSource, dataMember)
+        End Sub
+
+        Private Sub Cm_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If _count = 0 AndAlso _cm.Count > 0 Then
+                Dim source As Object = MyBase.DataSource
+                Dim member As String = DataMember
+                MyBase.SetDataBinding(Nothing, "")
+                MyBase.SetDataBinding(source, member)
+                _lastRow = CurrentRowIndex
+            End If
+            _count = _cm.Count
+        End Sub
+
         Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
             _lastRow = -2
             MyBase.OnDataSourceChanged(e)
