@@ -377,6 +377,8 @@ Namespace الماس.Tests
                        Ctl(f, "cmbToGrp").Text = "16"
                        Handler(f, "txtCodeT_Leave")
                        Assert.Equal("گروه ۱۶", Ctl(f, "txtFGrp").Text)
+                       ' the button takes the focus as a user clicks it
+                       Ctl(f, "btnOK").Focus()
                        UI.Click(f, "btnOK")
                        Assert.Equal({"16"}, Column(f, "dtGrpPrsn", "کد"))
                        Assert.Equal({Money(1000)}, Column(f, "dtGrpPrsn", "جمع بدهکار"))
@@ -385,24 +387,33 @@ Namespace الماس.Tests
                        Assert.Equal({" بد"}, Column(f, "dtGrpPrsn", "وضع"))
                        Assert.Equal({"1606"}, Column(f, "dtPrsn", "Code"))
                        Assert.Equal({Money(600)}, Column(f, "dtPrsn", "mande"))
-                       ' up to a date before the receipt
-                       Ctl(f, "txtDateTo").Text = "1405/06/01"
-                       UI.Click(f, "btnOK")
-                       Assert.Equal({Money(1000)}, Column(f, "dtGrpPrsn", "مانده"))
 
-                       ' the group's persons, and a person's ledger from there
+                       ' the group's persons from its row, as a user opens them after one refresh: the
+                       ' row header's + shows the link under the row, and the link opens them
                        CloseLedger()
                        Dim grid = CType(Ctl(f, "grdGrpHsb"), DataGrid)
-                       ' Mono's DataGrid.NavigateTo (the grid's relation link) fails with a
-                       ' NullReferenceException, so the grid is given the member the link gives
-                       grid.SetDataBinding(Member(f, "myDataSet"), "daryaft.pardahtdaryaft")
+                       Dim mouseDown = GetType(DataGrid).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                       Dim cell = grid.GetCellBounds(0, 0)
+                       mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X - 3, cell.Y + cell.Height \ 2, 0)})
+                       Assert.True(grid.IsExpanded(0))
+                       mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Bottom + 3, 0)})
+                       Assert.Equal("daryaft.pardahtdaryaft", grid.DataMember)
                        Assert.True(Ctl(f, "btnOKPrsn").Visible)
-                       grid.CurrentRowIndex = 0
-                       UI.Click(f, "btnOKPrsn")
+                       Assert.Equal("1606", grid(0, 1))
+                       ' a person's ledger: a double-click on the person, and the button
+                       GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
                        Dim ledger = ProgramStart.Main.rptMISPeriodPerson
                        Assert.Equal("1606", Ctl(ledger, "cmbPrsn").Text)
                        Assert.Equal("شخص ۱۶۰۶", Ctl(ledger, "txtPrsnName").Text)
                        ledger.Close()
+                       UI.Click(f, "btnOKPrsn")
+                       Assert.Equal("1606", Ctl(ProgramStart.Main.rptMISPeriodPerson, "cmbPrsn").Text)
+                       ProgramStart.Main.rptMISPeriodPerson.Close()
+
+                       ' up to a date before the receipt
+                       Ctl(f, "txtDateTo").Text = "1405/06/01"
+                       UI.Click(f, "btnOK")
+                       Assert.Equal({Money(1000)}, Column(f, "dtGrpPrsn", "مانده"))
                        f.Close()
                    End Sub)
         End Sub
