@@ -128,7 +128,7 @@ Partial Public Class cbnDP
     ''' Stores the chosen line type (0 cash, otherwise cheque) in the current row and sets which
     ''' columns and boxes may be edited; a read-only grid is left untouched.
     ''' </summary>
-    Private Sub colType_cmbTextChanged(ByVal selectedIndex As Integer, ByVal text As String)
+    Private Sub colType_cmbTextChanged(ByVal selectedIndex As Integer, ByVal text As String) Handles colKindDP.cmbTextChanged
         If grdNghdBnk.ReadOnly Then Exit Sub
 
         dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)("Type") = selectedIndex
@@ -201,7 +201,7 @@ Partial Public Class cbnDP
         Dim R As DataRow = dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)
         txtNoJary.Text = R("NoJari").ToString
         txtBank.Text = R("ChkMob").ToString
-        txtSharh.Text = R("LineDesc").ToString
+        txtSharh.Text = R("comment").ToString
         lblArzSymbol.Text = R("LineArzYYYY").ToString
         lblArzSymbol.Tag = R("ArzCode").ToString
         txtMabD.Text = R("Mablagh").ToString

@@ -90,15 +90,47 @@ Namespace الماس.Tests
             col.txt = digits
         End Sub
 
-        ''' <summary>Types the account code and the amount of a line and presses Enter in the amount.</summary>
-        Private Shared Sub EnterLine(ByVal f As cbnDP, ByVal row As Integer, ByVal acc As String, ByVal amount As String)
+        ''' <summary>
+        ''' Types the account code and the amount of a line and presses Enter in the amount; then types
+        ''' the description, where the focus stays, or goes back to the line's first cell.
+        ''' </summary>
+        Private Shared Sub EnterLine(ByVal f As cbnDP, ByVal row As Integer, ByVal acc As String, ByVal amount As String, Optional ByVal desc As String = Nothing)
             Dim g = Grid(f)
             g.FocusCell(row, CInt(Member(f, "nCode")))
             If acc <> "" Then Keys_(f, Column(f, "colCode"), acc)
             g.FocusCell(row, CInt(Member(f, "nMab")))
             Column(f, "colMab").txt = amount
             Handler(f, "grdNghdBnk_EnterKeyPressed", New Message, Keys.Enter)
-            g.FocusCell(row, 0)
+            If desc IsNot Nothing Then Describe(f, desc) Else g.FocusCell(row, 0)
+        End Sub
+
+        ''' <summary>Types a line's description below the grid, where Enter in the amount left the focus.</summary>
+        Private Shared Sub Describe(ByVal f As cbnDP, ByVal desc As String)
+            Dim box = CType(Member(f, "txtSharh"), Control)
+            Assert.True(box.Focused)
+            box.Text = desc
+        End Sub
+
+        ''' <summary>Chooses the kind of a line (0 cash, 1 cheque) in the list of its kind cell, as a user does.</summary>
+        Private Shared Sub ChooseKind(ByVal f As cbnDP, ByVal row As Integer, ByVal index As Integer)
+            Dim g = Grid(f)
+            Dim col = Column(f, "colKindDP")
+            g.FocusCell(row, g.TableStyles(CInt(Member(f, "styleIndx"))).GridColumnStyles.IndexOf(col))
+            Assert.True(col.cmbList.Visible)
+            col.cmbList.SelectedIndex = index
+        End Sub
+
+        ''' <summary>Opens the cheque dialog from the cheque cell (F11, as its button does), fills it and says OK.</summary>
+        Private Shared Sub EnterCheque(ByVal f As cbnDP, ByVal row As Integer, ByVal no As String, ByVal dueDate As String, ByVal bank As String)
+            Grid(f).FocusCell(row, CInt(Member(f, "nCheck")))
+            UI.Answer(Function(d) TypeOf d Is مالی.accCheck,
+                      Sub(d)
+                          CType(Member(d, "txtCheck"), Control).Text = no
+                          CType(Member(d, "txtDateC"), Control).Text = dueDate
+                          CType(Member(d, "txtBankName"), Control).Text = bank
+                          CType(Member(d, "btnOK"), Button).PerformClick()
+                      End Sub)
+            Handler(f, "column_txtKeyDown", Column(f, "colCheck"), New KeyEventArgs(Keys.F11))
         End Sub
 
         ''' <summary>Adds a line with the row button and chooses its kind in the kind cell.</summary>
@@ -153,6 +185,66 @@ Namespace الماس.Tests
                        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101")))
                        Assert.Equal(100000.0, CDbl(Scalar("SELECT CAST(Mablagh AS float) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101 AND KSTNo = @p0", Bank)))
                        Assert.Equal(CustomerAccount, Scalar("SELECT AccMoshtari FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101 AND KSTNo = @p0", Cash))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub ReceiptWithACashAndAChequeLineIsSavedAndLoadedWithItsCheque()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankDaryaft, 105, Customer)
+                       EnterLine(f, 0, Cash, "250000")
+                       NewLine(f, 1)
+                       ' the amount is typed before the cheque kind locks it
+                       EnterLine(f, 1, Bank, "100000")
+                       ChooseKind(f, 1, 1)
+                       EnterCheque(f, 1, "778899", "1405/06/30", "ملت مرکزی")
+                       Assert.Equal("ثبت صورت وضعیت شماره105با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(0, CInt(Scalar("SELECT [Type] FROM daryaft_nghd_bank WHERE kind = 1 AND No = 105 AND KSTNo = @p0", Cash)))
+                       Assert.Equal(1, CInt(Scalar("SELECT [Type] FROM daryaft_nghd_bank WHERE kind = 1 AND No = 105 AND [NoCheck] = N'778899' AND KSTNo = @p0", Bank)))
+                       f.Close()
+
+                       f = Load(Enter.BankDaryaft, 105)
+                       Dim kindCol = Grid(f).TableStyles(0).GridColumnStyles.IndexOf(Column(f, "colKindDP"))
+                       Assert.Equal("حواله بانکی", Grid(f)(1, kindCol))
+                       Assert.Equal("778899", Grid(f)(1, CInt(Member(f, "nCheck"))))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub TheLinesDescriptionsAreStoredAndKeptByAnEdit()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankDaryaft, 106, Customer)
+                       EnterLine(f, 0, Cash, "250000", "naghd")
+                       NewLine(f, 1)
+                       ' the last description is typed right before the save
+                       EnterLine(f, 1, Bank, "100000", "havale")
+                       Assert.Equal("ثبت صورت وضعیت شماره106با موفقيت انجام شد.", Save(f))
+                       Assert.Equal("naghd", Scalar("SELECT comment FROM daryaft_nghd_bank WHERE kind = 1 AND No = 106 AND KSTNo = @p0", Cash))
+                       Assert.Equal("havale", Scalar("SELECT comment FROM daryaft_nghd_bank WHERE kind = 1 AND No = 106 AND KSTNo = @p0", Bank))
+                       f.Close()
+
+                       f = Load(Enter.BankDaryaft, 106)
+                       Assert.Equal("naghd", Text(f, "txtSharh"))
+                       UI.Click(f, "btnEdit")
+                       EnterLine(f, 0, "", "260000")
+                       Assert.Equal("اصلاح صورت وضعیت شماره106با موفقيت انجام شد.", Save(f))
+                       Assert.Equal("naghd", Scalar("SELECT comment FROM daryaft_nghd_bank WHERE kind = 1 AND No = 106 AND KSTNo = @p0", Cash))
+                       Assert.Equal("havale", Scalar("SELECT comment FROM daryaft_nghd_bank WHERE kind = 1 AND No = 106 AND KSTNo = @p0", Bank))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub PaymentByChequeIsSaved()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankPardakht, 203, Customer)
+                       EnterLine(f, 0, Bank, "50000")
+                       ChooseKind(f, 0, 1)
+                       EnterCheque(f, 0, "990011", "1405/07/15", "ملت مرکزی")
+                       Assert.Equal("ثبت صورت وضعیت شماره203با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(1, CInt(Scalar("SELECT [Type] FROM daryaft_nghd_bank WHERE kind = 2 AND No = 203 AND [NoCheck] = N'990011'")))
                        f.Close()
                    End Sub)
         End Sub
@@ -215,10 +307,7 @@ Namespace الماس.Tests
                        EnterLine(f, 0, Cash, "1000")
                        NewLine(f, 1)
                        For row = 0 To 1
-                           g.FocusCell(row, 0)
-                           ' a cheque line: the kind column raises no event for its choice (Component_Library
-                           ' has none), so its handler is called as the choice would call it
-                           Handler(f, "colType_cmbTextChanged", 1, "حواله بانکی")
+                           ChooseKind(f, row, 1)
                            g.FocusCell(row, nCheck)
                            UI.Messages.Clear()
                            Keys_(f, colCheck, "445566")

@@ -3,7 +3,8 @@ Namespace Component_Library
     ''' <summary>
     ''' A grid column edited in a text box that takes only what its MaskType allows. Cells of
     ''' CellType Button, PopupComboBox, lst, Code and Search get a button that raises btnClick
-    ''' (the form opens its list under TextBox); ComboBox cells are chosen from cmbList. txt is
+    ''' (the form opens its list under TextBox); ComboBox cells are chosen from cmbList, and the
+    ''' choice raises cmbTextChanged with the chosen item's index and text. txt is
     ''' the edited value (numbers without separators); txtEnter is raised when a cell is entered,
     ''' txtKeyDown/txtKeyPress/txtChange while typing, and txtLeave when the cell is left, after its
     ''' value is written to the row (a value the handler then gives to txt is written in its place).
@@ -54,6 +55,7 @@ Namespace Component_Library
         Public Event txtChange(ByVal sender As Object, ByVal e As EventArgs)
         Public Event txtLeave(ByVal sender As Object, ByVal e As EventArgs)
         Public Event btnClick(ByVal sender As Object, ByVal e As EventArgs)
+        Public Event cmbTextChanged(ByVal selectedIndex As Integer, ByVal text As String)
 
         Private WithEvents _box As TextBox
         Private WithEvents _button As Button
@@ -301,6 +303,7 @@ Namespace Component_Library
             If _loading OrElse _list.SelectedIndex < 0 Then Return
             _box.Text = _list.Text
             If _list.Visible Then MarkEdited()
+            RaiseEvent cmbTextChanged(_list.SelectedIndex, _list.Text)
         End Sub
 
         Private Sub _list_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles _list.KeyDown

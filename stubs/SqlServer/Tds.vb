@@ -212,7 +212,7 @@ Namespace SqlServer
             Select Case t.Type
                 Case TyInt1 : Return CLng(U8())
                 Case TyBit : Return CLng(U8())
-                Case TyInt2 : Return CLng(CShort(U16()))
+                Case TyInt2 : Return CLng((U16() << 16) >> 16)
                 Case TyInt4 : Return CLng(I32())
                 Case TyInt8 : Return I64()
                 Case TyFlt4 : Pos += 4 : Return CDbl(BitConverter.ToSingle(_b, Pos - 4))
@@ -226,7 +226,7 @@ Namespace SqlServer
                         Case TyIntN
                             Select Case n
                                 Case 1 : Return CLng(U8())
-                                Case 2 : Return CLng(CShort(U16()))
+                                Case 2 : Return CLng((U16() << 16) >> 16)
                                 Case 4 : Return CLng(I32())
                                 Case Else : Return I64()
                             End Select
