@@ -298,7 +298,7 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
-        Public Sub ARepeatedChequeNumberIsRefused()
+        Public Sub ARepeatedChequeNumberIsRefusedOrWarnedOf()
             UI.Run(Sub()
                        Dim f = NewDocument(Enter.BankDaryaft, 103, Customer)
                        Dim g = Grid(f)
@@ -316,6 +316,24 @@ Namespace الماس.Tests
                        Assert.Equal("445566", Lines(f).Rows(0)("NoCheck"))
                        Assert.Equal("تکرار شماره چک ", UI.LastMessage)
                        Assert.Equal("", Lines(f).Rows(1)("NoCheck").ToString)
+                       CloseUnsaved(f)
+
+                       ' a number another receipt holds is kept, with the warning that names that receipt
+                       f = NewDocument(Enter.BankDaryaft, 107, Customer)
+                       EnterLine(f, 0, Bank, "1000")
+                       ChooseKind(f, 0, 1)
+                       EnterCheque(f, 0, "556677", "1405/08/01", "ملت")
+                       Assert.Equal("ثبت صورت وضعیت شماره107با موفقيت انجام شد.", Save(f))
+                       f.Close()
+                       f = NewDocument(Enter.BankDaryaft, 108, Customer)
+                       EnterLine(f, 0, Bank, "2000")
+                       ChooseKind(f, 0, 1)
+                       Grid(f).FocusCell(0, nCheck)
+                       UI.Messages.Clear()
+                       Keys_(f, Column(f, "colCheck"), "556677")
+                       Grid(f).FocusCell(0, 0)
+                       Assert.Equal("شماره چک 556677 در پرداختهای  وصول نشده  به شماره    -  107 - استفاده شده است.", UI.LastMessage)
+                       Assert.Equal("556677", Lines(f).Rows(0)("NoCheck"))
                        CloseUnsaved(f)
                    End Sub)
         End Sub

@@ -330,9 +330,9 @@ GROUP BY d.kind
 GO
 
 -- Cheques and tracking numbers already used in documents (duplicate cheque warning); NoDaftar is
--- the document number.
+-- the document number; NoHsb "" for a line without one (colCheck_txtLeave reads it as text).
 CREATE VIEW dbo.qrytChequ AS
-SELECT l.[NoCheck], l.No AS NoDaftar, l.kindCheck, CAST(l.No AS nvarchar(20)) AS NoCrJary, l.NoHsb,
+SELECT l.[NoCheck], l.No AS NoDaftar, l.kindCheck, CAST(l.No AS nvarchar(20)) AS NoCrJary, ISNULL(l.NoHsb, N'') AS NoHsb,
        l.Mablagh AS mabCheck, l.[Date] AS tarCheck, l.NoJary, l.mabCheckD, l.symbol, l.bankName,
        l.kindCheckNameC, l.noSerial, l.kindCheck AS kindCheckC
 FROM dbo.daryaft_nghd_bank l
