@@ -36,24 +36,12 @@ Namespace الماس.Tests
                    End Sub)
         End Sub
 
-        Private Shared Function Proc(ByVal name As String, ByVal ParamArray values() As Object) As Integer
-            Dim cmd As New SqlCommand(name, clsGeneralModule.DBYear) With {.CommandType = CommandType.StoredProcedure}
-            cmd.Parameters.Add("@ret", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
-            For i As Integer = 0 To values.Length - 1 Step 2
-                cmd.Parameters.AddWithValue(CStr(values(i)), values(i + 1))
-            Next
-            cmd.ExecuteNonQuery()
-            Return CInt(cmd.Parameters("@ret").Value)
-        End Function
-
         <Fact>
         Public Sub GridShowsOnlyTheColumnsOfItsTableStyleAtTheirDesignerWidths()
             UI.Run(Sub()
                        ' a stored voucher of one line
                        Execute(clsGeneralModule.DBYear, "IF NOT EXISTS (SELECT 1 FROM Account WHERE Acc = @p0) INSERT INTO Account (Acc, Sanadname, ACC_VSTAT) VALUES (@p0, @p1, 0)", "1101", "صندوق")
-                       Dim no = Proc("sp_InsHdrSanad", "@شماره_گزارش", -1, "@unitcode", "1405/03/10", "@Status", 1, "@شماره_سند", 0)
-                       Proc("sp_insertItem1", "@شماره_گزارش", no, "@شماره_کدحساب", 1101, "@شماره_وابسته", "", "@شرح", "اول", "@بدهکار_ارز", 0, "@بستانکار_ارز", 0,
-                            "@بدهکار_کل", 700, "@بستانکار_کل", 0, "@شرایط_سند", DBNull.Value, "@شماره_سند", DBNull.Value)
+                       Dim no = accSanadTests.NewVoucher("1101|اول|700|0")
 
                        ' a new voucher from the menu and the stored one as misPrsnKalaPriod opens it (its lines filled)
                        ProgramStart.OpenMenu(Enter.accSanad)

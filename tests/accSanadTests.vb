@@ -42,7 +42,7 @@ Namespace الماس.Tests
         End Function
 
         ''' <summary>A stored voucher of Date1 whose lines are "account|description|debit|credit"; returns its number.</summary>
-        Private Shared Function NewVoucher(ByVal ParamArray lines() As String) As Integer
+        Friend Shared Function NewVoucher(ByVal ParamArray lines() As String) As Integer
             Dim no = Proc("sp_InsHdrSanad", "@شماره_گزارش", -1, "@unitcode", Date1, "@Status", 1, "@شماره_سند", 0)
             For Each line In lines
                 Dim p = line.Split("|"c)

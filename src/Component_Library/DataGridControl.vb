@@ -272,12 +272,18 @@ Namespace Component_Library
         Private Sub List_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
             If e.ListChangedType = System.ComponentModel.ListChangedType.Reset OrElse
                (e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso _list.Count = 1) Then
-                Dim source As Object = MyBase.DataSource
-                MyBase.DataSource = Nothing
-                MyBase.DataSource = source
-                ' binding again is no move of the user's: CurrentRowChange waits for one
-                _lastRow = CurrentRowIndex
+                Rebind()
             End If
+        End Sub
+
+        ''' <summary>Binds the grid again to its source and member, which makes room for the rows.</summary>
+        Private Sub Rebind()
+            Dim source As Object = MyBase.DataSource
+            Dim member As String = DataMember
+            MyBase.SetDataBinding(Nothing, "")
+            MyBase.SetDataBinding(source, member)
+            ' binding again is no move of the user's: CurrentRowChange waits for one
+            _lastRow = CurrentRowIndex
         End Sub
 
         Private _cm As CurrencyManager
@@ -297,13 +303,7 @@ Namespace Component_Library
         End Sub
 
         Private Sub Cm_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
-            If _count = 0 AndAlso _cm.Count > 0 Then
-                Dim source As Object = MyBase.DataSource
-                Dim member As String = DataMember
-                MyBase.SetDataBinding(Nothing, "")
-                MyBase.SetDataBinding(source, member)
-                _lastRow = CurrentRowIndex
-            End If
+            If _count = 0 AndAlso _cm.Count > 0 Then Rebind()
             _count = _cm.Count
         End Sub
 
