@@ -455,7 +455,7 @@ Partial Public Class cbnDP
         Me.colCheck.Format = ""
         Me.colCheck.FormatInfo = Nothing
         Me.colCheck.HeaderText = "چک/فیش/رسید/سپرده"
-        Me.colCheck.MappingName = "Number"
+        Me.colCheck.MappingName = "NoCheck"
         Me.colCheck.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.Alpha
         Me.colCheck.MaxFixLength = 0
         Me.colCheck.MaxFloatLength = 0

@@ -120,8 +120,8 @@ Namespace الماس.Tests
             col.cmbList.SelectedIndex = index
         End Sub
 
-        ''' <summary>Opens the cheque dialog from the cheque cell (F11, as its button does), fills it and says OK.</summary>
-        Private Shared Sub EnterCheque(ByVal f As cbnDP, ByVal row As Integer, ByVal no As String, ByVal dueDate As String, ByVal bank As String)
+        ''' <summary>Opens the cheque dialog from the cheque cell (F11, or the cell's button), fills it and says OK.</summary>
+        Private Shared Sub EnterCheque(ByVal f As cbnDP, ByVal row As Integer, ByVal no As String, ByVal dueDate As String, ByVal bank As String, Optional ByVal byButton As Boolean = False)
             Grid(f).FocusCell(row, CInt(Member(f, "nCheck")))
             UI.Answer(Function(d) TypeOf d Is مالی.accCheck,
                       Sub(d)
@@ -130,7 +130,16 @@ Namespace الماس.Tests
                           CType(Member(d, "txtBankName"), Control).Text = bank
                           CType(Member(d, "btnOK"), Button).PerformClick()
                       End Sub)
-            Handler(f, "column_txtKeyDown", Column(f, "colCheck"), New KeyEventArgs(Keys.F11))
+            If byButton Then
+                Grid(f).Controls.OfType(Of Button).Single(Function(b) b.Visible).PerformClick()
+            Else
+                Handler(f, "column_txtKeyDown", Column(f, "colCheck"), New KeyEventArgs(Keys.F11))
+            End If
+        End Sub
+
+        ''' <summary>Leaves the grid for the named control of the form, as a click there does.</summary>
+        Private Shared Sub ClickInto(ByVal f As cbnDP, ByVal name As String)
+            CType(Member(f, name), Control).Focus()
         End Sub
 
         ''' <summary>Adds a line with the row button and chooses its kind in the kind cell.</summary>
@@ -335,6 +344,60 @@ Namespace الماس.Tests
                        Assert.Equal("شماره چک 556677 در پرداختهای  وصول نشده  به شماره    -  107 - استفاده شده است.", UI.LastMessage)
                        Assert.Equal("556677", Lines(f).Rows(0)("NoCheck"))
                        CloseUnsaved(f)
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub AChequeNumberRepeatedThroughTheDialogIsRefusedOnceAndNotSaved()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankDaryaft, 109, Customer)
+                       Dim nCheck = CInt(Member(f, "nCheck"))
+                       EnterLine(f, 0, Bank, "5000")
+                       NewLine(f, 1)
+                       EnterLine(f, 1, Bank, "6000")
+                       ' line 1 through the cell's button, line 2 through F11, then a click in the description box
+                       ChooseKind(f, 0, 1)
+                       EnterCheque(f, 0, "888001", "1405/08/01", "ملت", byButton:=True)
+                       ChooseKind(f, 1, 1)
+                       UI.Messages.Clear()
+                       EnterCheque(f, 1, "888001", "1405/08/02", "ملت")
+                       ClickInto(f, "txtSharh")
+                       Assert.Equal({"تکرار شماره چک "}, UI.Messages)
+                       Assert.Equal("888001", Lines(f).Rows(0)("NoCheck"))
+                       Assert.Equal("", Lines(f).Rows(1)("NoCheck").ToString)
+                       Assert.Equal("", Grid(f)(1, nCheck).ToString)
+                       ClickInto(f, "btnSave")
+                       Assert.Equal("ثبت صورت وضعیت شماره109با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 109 AND NoCheck = N'888001'")))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub ATypedChequeNumberRepeatedIsRefusedOnceAndNotSaved()
+            UI.Run(Sub()
+                       ' typed into both lines: one message, and no more on the clicks that follow
+                       Dim f = NewDocument(Enter.BankDaryaft, 110, Customer)
+                       Dim nCheck = CInt(Member(f, "nCheck"))
+                       EnterLine(f, 0, Bank, "5000")
+                       NewLine(f, 1)
+                       EnterLine(f, 1, Bank, "6000")
+                       UI.Messages.Clear()
+                       For row = 0 To 1
+                           ChooseKind(f, row, 1)
+                           Grid(f).FocusCell(row, nCheck)
+                           Keys_(f, Column(f, "colCheck"), "999001")
+                           ClickInto(f, "txtSharh")
+                       Next
+                       Assert.Equal("", Lines(f).Rows(1)("NoCheck").ToString)
+                       Assert.Equal("", Grid(f)(1, nCheck).ToString)
+                       ClickInto(f, "txtSharh")
+                       ClickInto(f, "btnRowDel")
+                       ClickInto(f, "btnSave")
+                       Assert.Equal({"تکرار شماره چک "}, UI.Messages)
+                       Assert.Equal("ثبت صورت وضعیت شماره110با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 110 AND NoCheck = N'999001'")))
+                       f.Close()
                    End Sub)
         End Sub
 

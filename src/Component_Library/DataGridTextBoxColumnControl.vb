@@ -71,6 +71,8 @@ Namespace Component_Library
         Private _editing As Boolean
         Private _editRow As Integer = -1
         Private _loading As Boolean
+        Private _leaving As CurrencyManager
+        Private _leavingRow As Integer
 
         Public Sub New()
             MyBase.New()
@@ -151,7 +153,8 @@ Namespace Component_Library
 
         ''' <summary>
         ''' The value being edited, numbers without thousands separators. Setting it while a cell
-        ''' is edited makes it the value written to the cell when the cell is left.
+        ''' is edited makes it the value written to the cell when the cell is left; setting it in
+        ''' txtLeave writes it to the cell at once.
         ''' </summary>
         Public Property txt() As String
             Get
@@ -161,6 +164,14 @@ Namespace Component_Library
             Set(ByVal value As String)
                 _box.Text = value
                 If _box.Visible Then MarkEdited()
+                ' Written before the handler goes on: a focus it then gives the grid edits the
+                ' cell again with the cell's value.
+                If _leaving IsNot Nothing Then
+                    If MaskRules.IsNumber(_kind) Then _box.Text = MaskRules.Unformat(_box.Text)
+                    Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
+                    If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = False
+                    MyBase.Commit(_leaving, _leavingRow)
+                End If
             End Set
         End Property
 
@@ -254,16 +265,15 @@ Namespace Component_Library
             Dim ok As Boolean = MyBase.Commit(dataSource, rowNum)
             If _editing Then
                 _editing = False
-                Dim written As String = _box.Text
-                RaiseEvent txtLeave(Me, EventArgs.Empty)
                 ' A value the handler gives to txt (a code padded to its level, a refused number
                 ' cleared) becomes the cell's.
-                If ok AndAlso _box.Text <> written Then
-                    If MaskRules.IsNumber(_kind) Then _box.Text = MaskRules.Unformat(_box.Text)
-                    Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
-                    If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = False
-                    ok = MyBase.Commit(dataSource, rowNum)
-                End If
+                If ok Then _leaving = dataSource
+                _leavingRow = rowNum
+                Try
+                    RaiseEvent txtLeave(Me, EventArgs.Empty)
+                Finally
+                    _leaving = Nothing
+                End Try
             End If
             Return ok
         End Function
