@@ -402,6 +402,22 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
+        Public Sub APaymentTakesATypedChequeNumber()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankPardakht, 204, Customer)
+                       EnterLine(f, 0, Bank, "50000")
+                       ChooseKind(f, 0, 1)
+                       Grid(f).FocusCell(0, CInt(Member(f, "nCheck")))
+                       Keys_(f, Column(f, "colCheck"), "990022")
+                       ClickInto(f, "txtSharh")
+                       Assert.Equal("990022", Lines(f).Rows(0)("NoCheck"))
+                       Assert.Equal("ثبت صورت وضعیت شماره204با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(1, CInt(Scalar("SELECT [Type] FROM daryaft_nghd_bank WHERE kind = 2 AND No = 204 AND [NoCheck] = N'990022'")))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
         Public Sub SaveIsRefusedInAClosedYearOrWithoutTheRightToAdd()
             UI.Run(Sub()
                        Dim f = NewDocument(Enter.BankDaryaft, 104, Customer)
