@@ -174,6 +174,9 @@ Public Class misGrpHsbPrsn
                                         strWhere & " group by accGroupPrsn.code,accgroupprsn.name order by accgroupprsn.code"
             ' Child rows are cleared before parent rows, and the parent table is filled first,
             ' because the relation made in SetDataTable ties every group1 value to a parent "کد".
+            ' A group's persons are closed first («بستن جزئیات»): the grid paints the group row it
+            ' came from above them, which the clearing removes.
+            If Me.grdGrpHsb.DataMember.ToString = "daryaft.pardahtdaryaft" Then grdGrpHsb.NavigateBack()
             dtPrsn.Clear()
             dtGrpPrsn.Clear()
             dtpAdp.Fill(dtGrpPrsn)

@@ -427,6 +427,61 @@ Namespace الماس.Tests
                        f.Close()
                    End Sub)
         End Sub
+
+        <Fact>
+        Public Sub ClosingThePersonsOfAGroupShowsTheGroupsWithFreshRows()
+            UI.Run(Sub()
+                       NewPerson("1609", "شخص ۱۶۰۹", "10716009")
+                       NewGoods(1609, "کالای ۱۶۰۹")
+                       NewInvoice(10, "1405/08/01", "1609", 1609, 5, 200)
+                       Scalar("INSERT INTO accGroupPrsn (code, name) VALUES (N'19', N'گروه ۱۹')")
+                       Scalar("INSERT INTO accPrsnGroup (code, group1) VALUES (N'1609', N'19')")
+                       ProgramStart.OpenMenu(Enter.misHsbPeriodGrp)
+                       Dim f = ProgramStart.Main.rptMISPeriodGrp
+                       Ctl(f, "cmbFGrp").Text = "19"
+                       Handler(f, "txtCode_Leave")
+                       Ctl(f, "cmbToGrp").Text = "19"
+                       Handler(f, "txtCodeT_Leave")
+                       Ctl(f, "btnOK").Focus()
+                       UI.Click(f, "btnOK")
+                       Dim grid = CType(Ctl(f, "grdGrpHsb"), DataGrid)
+                       ' the persons of the group through the row's + and its link, painted as shown
+                       Dim mouseDown = GetType(DataGrid).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                       Dim showPersons = Sub()
+                                             Dim cell = grid.GetCellBounds(0, 0)
+                                             mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X - 3, cell.Y + cell.Height \ 2, 0)})
+                                             mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Bottom + 3, 0)})
+                                             grid.Refresh()
+                                             Assert.Equal("daryaft.pardahtdaryaft", grid.DataMember)
+                                         End Sub
+                       showPersons()
+                       NewReceipt(1, "1405/08/02", "1609", 400)
+                       ' «بستن جزئیات» shows the groups again, with the receipt
+                       Assert.Equal("بستن جزئیات", Ctl(f, "btnOK").Text)
+                       UI.Click(f, "btnOK")
+                       grid.Refresh()
+                       Assert.Equal("daryaft", grid.DataMember)
+                       Assert.False(Ctl(f, "btnOKPrsn").Visible)
+                       Assert.Equal("19", grid(0, 1))
+                       Assert.Equal(Money(600), grid(0, 5))
+                       ' the toolbar's refresh from the persons view does the same
+                       showPersons()
+                       NewReceipt(1, "1405/08/03", "1609", 100)
+                       ProgramStart.Main.btnRefresh.PerformClick()
+                       grid.Refresh()
+                       Assert.Equal("daryaft", grid.DataMember)
+                       Assert.Equal(Money(500), grid(0, 5))
+                       ' the screen closes from the persons view and opens again
+                       showPersons()
+                       grid.Focus()
+                       f.Close()
+                       Assert.Null(ProgramStart.Main.rptMISPeriodGrp)
+                       ProgramStart.OpenMenu(Enter.misHsbPeriodGrp)
+                       Assert.NotSame(f, ProgramStart.Main.rptMISPeriodGrp)
+                       Assert.True(ProgramStart.Main.rptMISPeriodGrp.Visible)
+                       ProgramStart.Main.rptMISPeriodGrp.Close()
+                   End Sub)
+        End Sub
 #End Region
 
 #Region "trial balance of persons"
