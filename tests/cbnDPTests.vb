@@ -142,6 +142,14 @@ Namespace الماس.Tests
             CType(Member(f, name), Control).Focus()
         End Sub
 
+        ''' <summary>Makes a line a cheque line and types its number into the cheque cell, then clicks into the description box.</summary>
+        Private Shared Sub TypeCheque(ByVal f As cbnDP, ByVal row As Integer, ByVal no As String)
+            ChooseKind(f, row, 1)
+            Grid(f).FocusCell(row, CInt(Member(f, "nCheck")))
+            Keys_(f, Column(f, "colCheck"), no)
+            ClickInto(f, "txtSharh")
+        End Sub
+
         ''' <summary>Adds a line with the row button and chooses its kind in the kind cell.</summary>
         Private Shared Sub NewLine(ByVal f As cbnDP, ByVal row As Integer)
             Grid(f)(row - 1, 1) = "نقدي"
@@ -383,12 +391,8 @@ Namespace الماس.Tests
                        NewLine(f, 1)
                        EnterLine(f, 1, Bank, "6000")
                        UI.Messages.Clear()
-                       For row = 0 To 1
-                           ChooseKind(f, row, 1)
-                           Grid(f).FocusCell(row, nCheck)
-                           Keys_(f, Column(f, "colCheck"), "999001")
-                           ClickInto(f, "txtSharh")
-                       Next
+                       TypeCheque(f, 0, "999001")
+                       TypeCheque(f, 1, "999001")
                        Assert.Equal("", Lines(f).Rows(1)("NoCheck").ToString)
                        Assert.Equal("", Grid(f)(1, nCheck).ToString)
                        ClickInto(f, "txtSharh")
@@ -406,10 +410,7 @@ Namespace الماس.Tests
             UI.Run(Sub()
                        Dim f = NewDocument(Enter.BankPardakht, 204, Customer)
                        EnterLine(f, 0, Bank, "50000")
-                       ChooseKind(f, 0, 1)
-                       Grid(f).FocusCell(0, CInt(Member(f, "nCheck")))
-                       Keys_(f, Column(f, "colCheck"), "990022")
-                       ClickInto(f, "txtSharh")
+                       TypeCheque(f, 0, "990022")
                        Assert.Equal("990022", Lines(f).Rows(0)("NoCheck"))
                        Assert.Equal("ثبت صورت وضعیت شماره204با موفقيت انجام شد.", Save(f))
                        Assert.Equal(1, CInt(Scalar("SELECT [Type] FROM daryaft_nghd_bank WHERE kind = 2 AND No = 204 AND [NoCheck] = N'990022'")))

@@ -154,6 +154,30 @@ Namespace الماس.Tests
             Environment.SetEnvironmentVariable("STANDIN_OUTPUT_DIR", folder)
             Return folder
         End Function
+
+        ''' <summary>Opens the group balances from the menu for one group and shows them, as a user clicks the button.</summary>
+        Private Shared Function OpenGroup(ByVal group As String) As Form
+            ProgramStart.OpenMenu(Enter.misHsbPeriodGrp)
+            Dim f = ProgramStart.Main.rptMISPeriodGrp
+            Ctl(f, "cmbFGrp").Text = group
+            Handler(f, "txtCode_Leave")
+            Ctl(f, "cmbToGrp").Text = group
+            Handler(f, "txtCodeT_Leave")
+            ' the button takes the focus as a user clicks it
+            Ctl(f, "btnOK").Focus()
+            UI.Click(f, "btnOK")
+            Return f
+        End Function
+
+        ''' <summary>Opens the persons of the grid's first group: the row header's + shows the link under the row, and the link opens them.</summary>
+        Private Shared Sub ShowPersons(ByVal grid As DataGrid)
+            Dim mouseDown = GetType(DataGrid).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim cell = grid.GetCellBounds(0, 0)
+            mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X - 3, cell.Y + cell.Height \ 2, 0)})
+            Assert.True(grid.IsExpanded(0))
+            mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Bottom + 3, 0)})
+            Assert.Equal("daryaft.pardahtdaryaft", grid.DataMember)
+        End Sub
 #End Region
 
 #Region "ledger of a person"
@@ -380,16 +404,8 @@ Namespace الماس.Tests
                        NewReceipt(1, "1405/06/02", "1606", 400)
                        Scalar("INSERT INTO accGroupPrsn (code, name) VALUES (N'16', N'گروه ۱۶')")
                        Scalar("INSERT INTO accPrsnGroup (code, group1) VALUES (N'1606', N'16')")
-                       ProgramStart.OpenMenu(Enter.misHsbPeriodGrp)
-                       Dim f = ProgramStart.Main.rptMISPeriodGrp
-                       Ctl(f, "cmbFGrp").Text = "16"
-                       Handler(f, "txtCode_Leave")
-                       Ctl(f, "cmbToGrp").Text = "16"
-                       Handler(f, "txtCodeT_Leave")
+                       Dim f = OpenGroup("16")
                        Assert.Equal("گروه ۱۶", Ctl(f, "txtFGrp").Text)
-                       ' the button takes the focus as a user clicks it
-                       Ctl(f, "btnOK").Focus()
-                       UI.Click(f, "btnOK")
                        Assert.Equal({"16"}, Column(f, "dtGrpPrsn", "کد"))
                        Assert.Equal({Money(1000)}, Column(f, "dtGrpPrsn", "جمع بدهکار"))
                        Assert.Equal({Money(400)}, Column(f, "dtGrpPrsn", "جمع بستانکار"))
@@ -402,12 +418,7 @@ Namespace الماس.Tests
                        ' row header's + shows the link under the row, and the link opens them
                        CloseLedger()
                        Dim grid = CType(Ctl(f, "grdGrpHsb"), DataGrid)
-                       Dim mouseDown = GetType(DataGrid).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
-                       Dim cell = grid.GetCellBounds(0, 0)
-                       mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X - 3, cell.Y + cell.Height \ 2, 0)})
-                       Assert.True(grid.IsExpanded(0))
-                       mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Bottom + 3, 0)})
-                       Assert.Equal("daryaft.pardahtdaryaft", grid.DataMember)
+                       ShowPersons(grid)
                        Assert.True(Ctl(f, "btnOKPrsn").Visible)
                        Assert.Equal("1606", grid(0, 1))
                        ' a person's ledger: a double-click on the person, and the button
@@ -436,25 +447,11 @@ Namespace الماس.Tests
                        NewInvoice(10, "1405/08/01", "1609", 1609, 5, 200)
                        Scalar("INSERT INTO accGroupPrsn (code, name) VALUES (N'19', N'گروه ۱۹')")
                        Scalar("INSERT INTO accPrsnGroup (code, group1) VALUES (N'1609', N'19')")
-                       ProgramStart.OpenMenu(Enter.misHsbPeriodGrp)
-                       Dim f = ProgramStart.Main.rptMISPeriodGrp
-                       Ctl(f, "cmbFGrp").Text = "19"
-                       Handler(f, "txtCode_Leave")
-                       Ctl(f, "cmbToGrp").Text = "19"
-                       Handler(f, "txtCodeT_Leave")
-                       Ctl(f, "btnOK").Focus()
-                       UI.Click(f, "btnOK")
+                       Dim f = OpenGroup("19")
                        Dim grid = CType(Ctl(f, "grdGrpHsb"), DataGrid)
                        ' the persons of the group through the row's + and its link, painted as shown
-                       Dim mouseDown = GetType(DataGrid).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
-                       Dim showPersons = Sub()
-                                             Dim cell = grid.GetCellBounds(0, 0)
-                                             mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X - 3, cell.Y + cell.Height \ 2, 0)})
-                                             mouseDown.Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Bottom + 3, 0)})
-                                             grid.Refresh()
-                                             Assert.Equal("daryaft.pardahtdaryaft", grid.DataMember)
-                                         End Sub
-                       showPersons()
+                       ShowPersons(grid)
+                       grid.Refresh()
                        NewReceipt(1, "1405/08/02", "1609", 400)
                        ' «بستن جزئیات» shows the groups again, with the receipt
                        Assert.Equal("بستن جزئیات", Ctl(f, "btnOK").Text)
@@ -465,14 +462,16 @@ Namespace الماس.Tests
                        Assert.Equal("19", grid(0, 1))
                        Assert.Equal(Money(600), grid(0, 5))
                        ' the toolbar's refresh from the persons view does the same
-                       showPersons()
+                       ShowPersons(grid)
+                       grid.Refresh()
                        NewReceipt(1, "1405/08/03", "1609", 100)
                        ProgramStart.Main.btnRefresh.PerformClick()
                        grid.Refresh()
                        Assert.Equal("daryaft", grid.DataMember)
                        Assert.Equal(Money(500), grid(0, 5))
                        ' the screen closes from the persons view and opens again
-                       showPersons()
+                       ShowPersons(grid)
+                       grid.Refresh()
                        grid.Focus()
                        f.Close()
                        Assert.Null(ProgramStart.Main.rptMISPeriodGrp)
