@@ -70,5 +70,25 @@ Namespace الماس.Tests
             Next
             Return Nothing
         End Function
+
+        ''' <summary>Runs SQL on the year database the program opened, values as @p0, @p1 …; returns the first value.</summary>
+        Public Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+            Dim cmd As New SqlClient.SqlCommand(sql, clsGeneralModule.DBYear)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Function
+
+        ''' <summary>Runs a stored procedure of the year database with name/value pairs; returns its RETURN value.</summary>
+        Public Function Proc(ByVal name As String, ByVal ParamArray pairs() As Object) As Integer
+            Dim cmd As New SqlClient.SqlCommand(name, clsGeneralModule.DBYear) With {.CommandType = CommandType.StoredProcedure}
+            cmd.Parameters.Add("@ret", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
+            For i As Integer = 0 To pairs.Length - 1 Step 2
+                cmd.Parameters.AddWithValue(CStr(pairs(i)), pairs(i + 1))
+            Next
+            cmd.ExecuteNonQuery()
+            Return CInt(cmd.Parameters("@ret").Value)
+        End Function
     End Module
 End Namespace

@@ -93,7 +93,12 @@ Namespace الماس.Tests
 
         ''' <summary>Clicks the named button of a form, as a user does.</summary>
         Public Sub Click(ByVal f As Control, ByVal name As String)
-            CType(f.Controls.Find(name, True)(0), Button).PerformClick()
+            CType(Ctl(f, name), Button).PerformClick()
         End Sub
+
+        ''' <summary>The named control of a form, however deep it sits.</summary>
+        Public Function Ctl(ByVal f As Control, ByVal name As String) As Control
+            Return f.Controls.Find(name, True)(0)
+        End Function
     End Module
 End Namespace

@@ -15,14 +15,6 @@ Namespace الماس.Tests
                    End Sub)
         End Sub
 
-        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-            Dim cmd As New SqlCommand(sql, clsGeneralModule.DBYear)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Function
-
         ''' <summary>A received cheque, as the details dialog stores it.</summary>
         Private Shared Sub AddCheque(ByVal no As String, ByVal chequeDate As String, ByVal amount As Double, ByVal title As String)
             Scalar("INSERT INTO Mab_Account (Acc_Code, Acc_Date, Mab_Code, cus_code, Acc_Name, Bnk_Shobe, Acc_kind) VALUES (@p0, @p1, @p2, N'801', @p3, N'ملت', 1)",
@@ -36,10 +28,6 @@ Namespace الماس.Tests
         ''' <summary>A field of the details dialog (its fields are Friend and unnamed).</summary>
         Private Shared Function Box(ByVal d As Form, ByVal name As String) As Control
             Return CType(GetType(مالی.accCheck).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Control)
-        End Function
-
-        Private Shared Function Ctl(ByVal f As Control, ByVal name As String) As Control
-            Return f.Controls.Find(name, True)(0)
         End Function
 
         Private Shared Function Open() As accChecksShow

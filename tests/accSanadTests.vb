@@ -23,24 +23,6 @@ Namespace الماس.Tests
         End Sub
 
 #Region "helpers"
-        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-            Dim cmd As New SqlCommand(sql, clsGeneralModule.DBYear)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Function
-
-        Private Shared Function Proc(ByVal name As String, ByVal ParamArray values() As Object) As Integer
-            Dim cmd As New SqlCommand(name, clsGeneralModule.DBYear) With {.CommandType = CommandType.StoredProcedure}
-            cmd.Parameters.Add("@ret", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
-            For i As Integer = 0 To values.Length - 1 Step 2
-                cmd.Parameters.AddWithValue(CStr(values(i)), values(i + 1))
-            Next
-            cmd.ExecuteNonQuery()
-            Return CInt(cmd.Parameters("@ret").Value)
-        End Function
-
         ''' <summary>A stored voucher of Date1 whose lines are "account|description|debit|credit"; returns its number.</summary>
         Friend Shared Function NewVoucher(ByVal ParamArray lines() As String) As Integer
             Dim no = Proc("sp_InsHdrSanad", "@شماره_گزارش", -1, "@unitcode", Date1, "@Status", 1, "@شماره_سند", 0)

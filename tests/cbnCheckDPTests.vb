@@ -23,23 +23,11 @@ Namespace الماس.Tests
                    End Sub)
         End Sub
 
-        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-            Dim cmd As New SqlCommand(sql, clsGeneralModule.DBYear)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Function
-
         Private Shared Function Field(ByVal f As Form, ByVal name As String) As Object
             ' a WithEvents field is a property
             Dim fi = GetType(cbnCheckDP).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
             If fi IsNot Nothing Then Return fi.GetValue(f)
             Return GetType(cbnCheckDP).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-        End Function
-
-        Private Shared Function Ctl(ByVal f As Control, ByVal name As String) As Control
-            Return f.Controls.Find(name, True)(0)
         End Function
 
         ''' <summary>Opens the screen from the menu, as OpenForms does for the key.</summary>

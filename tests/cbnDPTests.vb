@@ -32,14 +32,6 @@ Namespace الماس.Tests
         End Sub
 
 #Region "helpers"
-        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-            Dim cmd As New SqlCommand(sql, clsGeneralModule.DBYear)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Function
-
         ''' <summary>A field or property of the form that the test assembly cannot name.</summary>
         Private Shared Function Member(ByVal f As Object, ByVal name As String) As Object
             Dim p = f.GetType.GetProperty(name, Flags)

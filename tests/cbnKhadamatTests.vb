@@ -20,21 +20,9 @@ Namespace الماس.Tests
                    End Sub)
         End Sub
 
-        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-            Dim cmd As New SqlCommand(sql, clsGeneralModule.DBYear)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Function
-
         Private Shared Sub Handler(ByVal f As Form, ByVal name As String)
             GetType(cbnKhadamat).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {Nothing, Nothing})
         End Sub
-
-        Private Shared Function Ctl(ByVal f As Control, ByVal name As String) As Control
-            Return f.Controls.Find(name, True)(0)
-        End Function
 
         Private Shared Function Open() As cbnKhadamat
             ProgramStart.OpenMenu(Enter.BankKhadamat)

@@ -22,25 +22,6 @@ Namespace الماس.Tests
         End Sub
 
 #Region "helpers"
-        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-            Dim cmd As New SqlCommand(sql, clsGeneralModule.DBYear)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Function
-
-        ''' <summary>Runs a stored procedure with name/value pairs; returns its RETURN value.</summary>
-        Private Shared Function Proc(ByVal name As String, ByVal ParamArray pairs() As Object) As Integer
-            Dim cmd As New SqlCommand(name, clsGeneralModule.DBYear) With {.CommandType = CommandType.StoredProcedure}
-            cmd.Parameters.Add("@ret", SqlDbType.Int).Direction = ParameterDirection.ReturnValue
-            For i As Integer = 0 To pairs.Length - 1 Step 2
-                cmd.Parameters.AddWithValue(CStr(pairs(i)), pairs(i + 1))
-            Next
-            cmd.ExecuteNonQuery()
-            Return CInt(cmd.Parameters("@ret").Value)
-        End Function
-
         ''' <summary>A person under one code: the customer of receipts and services (moshtaryan) and
         ''' the party of invoices (Account.Sanadcode), with its ledger account acc.</summary>
         Private Shared Sub NewPerson(ByVal code As String, ByVal name As String, ByVal acc As String)
@@ -90,10 +71,6 @@ Namespace الماس.Tests
                      "@شرایط_سند", 0, "@شماره_سند", 1)
             Next
             Return no
-        End Function
-
-        Private Shared Function Ctl(ByVal f As Control, ByVal name As String) As Control
-            Return f.Controls.Find(name, True)(0)
         End Function
 
         Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
