@@ -104,6 +104,15 @@ Namespace الماس.Tests
             f.grdSanad.FocusCell(row, 1)
         End Sub
 
+        ''' <summary>Tab pressed in cell (row, col) as its edit box gets it: the key moves the edit on, then its character reaches the same box.</summary>
+        Private Shared Sub TabOut(ByVal f As accSanad, ByVal row As Integer, ByVal col As Integer)
+            f.grdSanad.FocusCell(row, col)
+            Dim box = CType(f.grdSanad.TableStyles(0).GridColumnStyles(col), Component_Library.DataGridTextBoxColumnControl).TextBox
+            For Each m In {Message.Create(box.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero), Message.Create(box.Handle, &H102, New IntPtr(9), IntPtr.Zero)}
+                GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {m})
+            Next
+        End Sub
+
         ''' <summary>A new voucher dated Date1 with the lines typed (each "account|description|debit|credit").</summary>
         Private Shared Function TypeVoucher(ByVal ParamArray typed() As String) As accSanad
             Dim f = OpenNew()
@@ -138,6 +147,21 @@ Namespace الماس.Tests
                        Assert.Equal("سند شماره " & no, f.Text)
                        Assert.True(f.grdSanad.ReadOnly)
                        Assert.True(f.btnEdit.Visible)
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub ACreditLeftWithTabIsNotCopiedIntoOtherLines()
+            UI.Run(Sub()
+                       Dim f = TypeVoucher("1101|خرید لوازم|5000|", "2101|خرید لوازم||5000")
+                       TabOut(f, 1, 4)
+                       TabOut(f, 0, 2)
+                       TabOut(f, 0, 3)
+                       TabOut(f, 0, 4)
+                       Assert.Equal("5,000", f.lblBes.Text)
+                       UI.Click(f, "btnSave")
+                       Assert.Equal("1101|خرید لوازم|5000|0;2101|خرید لوازم|0|5000", StoredLines(CInt(f.txtSanad.Text)))
                        f.Close()
                    End Sub)
         End Sub

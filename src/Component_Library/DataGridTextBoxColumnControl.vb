@@ -296,6 +296,14 @@ Namespace Component_Library
         End Sub
 
         Private Sub _box_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles _box.KeyPress
+            ' The character of a key that moved the edit on (Tab) reaches the box after it was hidden;
+            ' it is not typed here, and the box is not left marked as edited for a later commit.
+            If Not _box.Visible Then
+                Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
+                If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = True
+                e.Handled = True
+                Return
+            End If
             RaiseEvent txtKeyPress(Me, e)
             If Not e.Handled AndAlso Not _box.ReadOnly Then MaskRules.FilterKey(_kind, _box, e, _maxFix, _maxFloat)
         End Sub
