@@ -96,6 +96,11 @@ Namespace الماس.Tests
             CType(Ctl(f, name), Button).PerformClick()
         End Sub
 
+        ''' <summary>A window message (a key's WM_KEYDOWN or WM_CHAR) as the control's window gets it.</summary>
+        Public Sub Send(ByVal c As Control, ByVal msg As Integer, ByVal wParam As Integer)
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, msg, New IntPtr(wParam), IntPtr.Zero)})
+        End Sub
+
         ''' <summary>The named control of a form, however deep it sits.</summary>
         Public Function Ctl(ByVal f As Control, ByVal name As String) As Control
             Return f.Controls.Find(name, True)(0)

@@ -108,9 +108,8 @@ Namespace الماس.Tests
         Private Shared Sub TabOut(ByVal f As accSanad, ByVal row As Integer, ByVal col As Integer)
             f.grdSanad.FocusCell(row, col)
             Dim box = CType(f.grdSanad.TableStyles(0).GridColumnStyles(col), Component_Library.DataGridTextBoxColumnControl).TextBox
-            For Each m In {Message.Create(box.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero), Message.Create(box.Handle, &H102, New IntPtr(9), IntPtr.Zero)}
-                GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {m})
-            Next
+            UI.Send(box, &H100, Keys.Tab)
+            UI.Send(box, &H102, 9)
         End Sub
 
         ''' <summary>A new voucher dated Date1 with the lines typed (each "account|description|debit|credit").</summary>

@@ -94,7 +94,7 @@ Namespace الماس.Tests
         Private Shared Sub TypeInto(ByVal box As Control, ByVal text As String)
             Dim inner = box.Controls(0)
             For Each ch In text
-                GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(inner, {Message.Create(inner.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+                UI.Send(inner, &H102, AscW(ch))
             Next
         End Sub
 

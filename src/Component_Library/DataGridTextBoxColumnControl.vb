@@ -168,8 +168,7 @@ Namespace Component_Library
                 ' cell again with the cell's value.
                 If _leaving IsNot Nothing Then
                     If MaskRules.IsNumber(_kind) Then _box.Text = MaskRules.Unformat(_box.Text)
-                    Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
-                    If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = False
+                    SetNavigating(False)
                     MyBase.Commit(_leaving, _leavingRow)
                 End If
             End Set
@@ -202,9 +201,17 @@ Namespace Component_Library
         ''' Tells the grid and the text box that the cell's value was changed.
         ''' </summary>
         Private Sub MarkEdited()
-            Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
-            If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = False
+            SetNavigating(False)
             If _grid IsNot Nothing AndAlso DataGridTableStyle IsNot Nothing Then ColumnStartedEditing(_box)
+        End Sub
+
+        ''' <summary>
+        ''' Marks the box as holding an edit the grid's commit writes (False) or as only showing the
+        ''' cell (True).
+        ''' </summary>
+        Private Sub SetNavigating(ByVal value As Boolean)
+            Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
+            If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = value
         End Sub
 
         Protected Overrides Sub SetDataGridInColumn(ByVal value As DataGrid)
@@ -299,8 +306,7 @@ Namespace Component_Library
             ' The character of a key that moved the edit on (Tab) reaches the box after it was hidden;
             ' it is not typed here, and the box is not left marked as edited for a later commit.
             If Not _box.Visible Then
-                Dim gridBox As DataGridTextBox = TryCast(_box, DataGridTextBox)
-                If gridBox IsNot Nothing Then gridBox.IsInEditOrNavigateMode = True
+                SetNavigating(True)
                 e.Handled = True
                 Return
             End If
