@@ -537,7 +537,7 @@ Partial Public Class cbnDP
         Me.colMab.Format = ""
         Me.colMab.FormatInfo = Nothing
         Me.colMab.HeaderText = "مبلغ"
-        Me.colMab.MappingName = "Maeda"
+        Me.colMab.MappingName = "Mablagh"
         Me.colMab.MaskType = Component_Library.DataGridTextBoxColumnControl.Type.Money
         Me.colMab.MaxFixLength = 0
         Me.colMab.MaxFloatLength = 0

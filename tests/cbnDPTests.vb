@@ -96,6 +96,18 @@ Namespace الماس.Tests
             If desc IsNot Nothing Then Describe(f, desc) Else g.FocusCell(row, 0)
         End Sub
 
+        ''' <summary>Types an amount into a line's amount cell as its edit box gets the keys, and leaves the cell with Tab.</summary>
+        Private Shared Sub TypeAmount(ByVal f As cbnDP, ByVal row As Integer, ByVal amount As String)
+            Grid(f).FocusCell(row, CInt(Member(f, "nMab")))
+            Dim box = Column(f, "colMab").TextBox
+            box.SelectAll()
+            For Each ch In amount
+                UI.Send(box, &H102, AscW(ch))
+            Next
+            UI.Send(box, &H100, Keys.Tab)
+            UI.Send(box, &H102, 9)
+        End Sub
+
         ''' <summary>Types a line's description below the grid, where Enter in the amount left the focus.</summary>
         Private Shared Sub Describe(ByVal f As cbnDP, ByVal desc As String)
             Dim box = CType(Member(f, "txtSharh"), Control)
@@ -194,6 +206,22 @@ Namespace الماس.Tests
                        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101")))
                        Assert.Equal(100000.0, CDbl(Scalar("SELECT CAST(Mablagh AS float) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101 AND KSTNo = @p0", Bank)))
                        Assert.Equal(CustomerAccount, Scalar("SELECT AccMoshtari FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101 AND KSTNo = @p0", Cash))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub AnAmountTypedIntoALineAndLeftWithTabIsCountedAndStored()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankDaryaft, 112, Customer)
+                       EnterLine(f, 0, Cash, "5000")
+                       NewLine(f, 1)
+                       EnterLine(f, 1, Bank, "7000")
+                       TypeAmount(f, 0, "4321")
+                       Assert.Equal("11,321", Text(f, "lblSum"))
+                       Assert.Equal("ثبت صورت وضعیت شماره112با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(4321.0, CDbl(Scalar("SELECT CAST(Mablagh AS float) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 112 AND KSTNo = @p0", Cash)))
+                       Assert.Equal(11321.0, CDbl(Scalar("SELECT Mablagh FROM Daryaft WHERE kind = 1 AND No = 112")))
                        f.Close()
                    End Sub)
         End Sub
