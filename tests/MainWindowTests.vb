@@ -85,8 +85,7 @@ Namespace الماس.Tests
                        Dim screen = ProgramStart.Main.rptMISPeriodKala
                        ' F4 as the goods-code box's text box receives it: the windows' key preview first
                        Dim box = screen.Controls.Find("cmbPrsn", True)(0).Controls(0)
-                       Dim key = Message.Create(box.Handle, &H100, New IntPtr(Keys.F4), IntPtr.Zero)
-                       GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {key})
+                       UI.Send(box, &H100, Keys.F4)
                        Assert.True(screen.IsDisposed)
                        Assert.Null(ProgramStart.Main.rptMISPeriodKala)
                        Assert.Null(GetType(misPrsnKalaPriod).GetField("_PopupMenuKala", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(screen))
