@@ -116,8 +116,10 @@ Partial Public Class cbnDP
         dtNghdBnk.Columns.Add("Column24")
         ' The other line columns come from the database.
         Call New SqlDataAdapter("SELECT * FROM daryaft_nghd_bank WHERE 1 = 0", DBYear).Fill(dtNghdBnk)
-        ' A new line's NoHsb is empty text, as colCheck_txtLeave reads it; a receipt's cheque fills it.
+        ' A new line's NoHsb and KSTNo are empty text, as colCheck_txtLeave and the save's check of an
+        ' empty last line read them; a receipt's cheque fills NoHsb.
         dtNghdBnk.Columns("NoHsb").DefaultValue = ""
+        dtNghdBnk.Columns("KSTNo").DefaultValue = ""
 
         dvNghdBnk.Table = dtNghdBnk
         ' Rows cannot be added or removed through the grid itself. Row changes must be made by

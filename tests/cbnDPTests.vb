@@ -227,6 +227,26 @@ Namespace الماس.Tests
         End Sub
 
         <Fact>
+        Public Sub AClearedAmountIsRefusedAndAnEmptyLastLineDroppedAtTheSave()
+            UI.Run(Sub()
+                       Dim f = NewDocument(Enter.BankDaryaft, 113, Customer)
+                       EnterLine(f, 0, Cash, "5000")
+                       TypeAmount(f, 0, vbBack)
+                       Assert.Equal("43004", Save(f))
+                       Assert.Equal(CInt(Member(f, "nMab")), Grid(f).CurrentCell.ColumnNumber)
+                       Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Daryaft WHERE kind = 1 AND No = 113")))
+                       TypeAmount(f, 0, "1500")
+                       ' Enter in the description adds an empty line
+                       Handler(f, "cbnDP_KeyDown", Member(f, "txtSharh"), New KeyEventArgs(Keys.Return))
+                       Assert.Equal(2, Lines(f).Rows.Count)
+                       Assert.Equal("ثبت صورت وضعیت شماره113با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(1500.0, CDbl(Scalar("SELECT Mablagh FROM Daryaft WHERE kind = 1 AND No = 113")))
+                       Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 113")))
+                       f.Close()
+                   End Sub)
+        End Sub
+
+        <Fact>
         Public Sub ReceiptWithACashAndAChequeLineIsSavedAndLoadedWithItsCheque()
             UI.Run(Sub()
                        Dim f = NewDocument(Enter.BankDaryaft, 105, Customer)

@@ -263,7 +263,8 @@ Namespace Component_Library
             _list.Visible = False
             If _editing Then
                 If _box.Text = "" AndAlso _defaultValue <> "" Then
-                    _box.Text = _defaultValue
+                    ' A number cell's default is written as money text, the form of _Zero that the forms compare with.
+                    _box.Text = If(MaskRules.IsNumber(_kind), Class_Library.Functions.Float2Money(_defaultValue), _defaultValue)
                     MarkEdited()
                 ElseIf MaskRules.IsNumber(_kind) Then
                     _box.Text = MaskRules.Unformat(_box.Text)
