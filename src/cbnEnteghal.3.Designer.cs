@@ -17,7 +17,7 @@ namespace الماس
 			SqlCommand cmdBnk = new SqlCommand("SELECT     Markaz_Code, No, Markaz_Name, SanadNo, Date FROM  vwNoghdBnk" + " WHERE     (Pno = " + this.P_No.ToString() + ") AND NoType = " + Conversions.ToString((int)this.kind), clsGeneralModule.DBYear);
 			if (this.mformName == cbnEnteghal.frmName.Recycle)
 			{
-				cmdBnk.CommandText = "SELECT     Markaz_Code, No, Markaz_Name, SanadNo, Date FROM  vwNoghdBnkRecycle" + " WHERE     Pno = " + Conversions.ToString(this.R_No);
+				cmdBnk.CommandText = "SELECT     Markaz_Code, No, Markaz_Name, SanadNo, Date, NoType FROM  vwNoghdBnkRecycle" + " WHERE     Pno = " + Conversions.ToString(this.R_No);
 			}
 			SqlDataReader rdTemp = cmdBnk.ExecuteReader();
 			try
@@ -99,11 +99,13 @@ namespace الماس
 				}
 				this.txtRadif.Text = Conversions.ToString(this.dtNghdBnk.Rows.Count);
 			}
-			catch (SqlException ex)
+			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
 				rdTemp.Close();
+				Class_Library.MessageBox.ShowMessage(ex.Message, Class_Library.MessageBox.MessageDlgType.Error);
 				ProjectData.ClearProjectError();
+				return;
 			}
 			this.colMab_txtLeave(null, null);
 			this.grdNghdBnk_CurrentRowChange(null);
