@@ -1879,7 +1879,7 @@ namespace الماس
             // The year parameter is the active year plus one. With YearEmpActive at 1402, @YearNo
             // receives 1403.
             cmd.Parameters.AddWithValue("@YearNo", GeneralModule.YearEmpActive + 1);
-            cmd.Parameters.AddWithValue("@MonthNo", GeneralModule.YearEmpActive);
+            cmd.Parameters.AddWithValue("@MonthNo", GeneralModule.MonthEmpActive);
             System.Data.SqlClient.SqlTransaction tr = default(System.Data.SqlClient.SqlTransaction);
             try
             {
