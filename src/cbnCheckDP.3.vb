@@ -119,7 +119,7 @@ Partial Public Class cbnCheckDP
             da.Fill(dt2)
 
             Me.txtRadif.Text = Me.dt2.Rows.Count
-        Catch ex As SqlException
+        Catch ex As Exception
             mySQLreader.Close()
         End Try
 

@@ -93,10 +93,10 @@ Partial Public Class cbnDP
             ' marked as unchanged.
             checkChanged = False
 
-        Catch ex As SqlException
+        Catch ex As Exception
             drCheck.Close()
         End Try
-        ' These run after the Try, so they also run after a caught SqlException and refresh the
+        ' These run after the Try, so they also run after a caught exception and refresh the
         ' customer, sums and current row.
         txtMoshtari_Leave(Nothing, Nothing)
         colMab_txtLeave(Nothing, Nothing)

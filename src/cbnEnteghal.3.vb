@@ -141,9 +141,9 @@ Partial Public Class cbnEnteghal
                 rw("NameAcc2") = Title(rw("Acc2"))
             Next rw
             Me.txtRadif.Text = dtNghdBnk.Rows.Count
-        Catch ex As SqlException
-            ' Only SQL errors land here and others reach the caller. After one, the steps below
-            ' the Try still run on whatever the table holds.
+        Catch ex As Exception
+            ' Any error closes the reader, which would otherwise hold the shared connection. After
+            ' one, the steps below the Try still run on whatever the table holds.
             R.Close()
         End Try
         colMab_txtLeave(Nothing, Nothing)
