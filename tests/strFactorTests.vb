@@ -4,7 +4,7 @@ Namespace الماس.Tests
     ''' <summary>
     ''' Invoices and warehouse documents (strFactor) cannot be built: the form's row table is named
     ''' by a hidden string (strFactor.vb: New DataTable(LoadRes(13484))), and a grid refuses a table
-    ''' with no name. What of issue 15 runs without the form is its goods picker.
+    ''' with no name. What of these documents runs without the form is its goods picker.
     ''' </summary>
     Public Class strFactorTests
         Private Shared Function Find(ByVal f As Control, ByVal name As String) As Control
