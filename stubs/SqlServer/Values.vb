@@ -41,8 +41,7 @@ Namespace SqlServer
         End Function
 
         Public Function ConversionError(v As Object, typeName As String) As TSqlException
-            Dim e = New TSqlException(245, "Conversion failed when converting the " & If(TypeOf v Is String, "nvarchar value '" & CStr(v) & "'", "value") & " to data type " & typeName & ".")
-            Return e
+            Return New TSqlException(245, "Conversion failed when converting the " & If(TypeOf v Is String, "nvarchar value '" & CStr(v) & "'", "value") & " to data type " & typeName & ".")
         End Function
 
         ' number from a value (Long or Double); Nothing when not numeric
