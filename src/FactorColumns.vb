@@ -1,6 +1,6 @@
 Namespace الماس
 ''' <summary>
-''' Names strFactor (midevio/strFactor.vb) and انبار.dlgKAFactor use without a class name: the
+''' Names strFactor (strFactor.PriceAndAdjustments.vb) and انبار.dlgKAFactor use without a class name: the
 ''' columns of an invoice's rows (dtFactor) and of its additions and deductions (dtKA), as the
 ''' invoice tables and views of the year database give them (F2X&lt;id&gt;, F2&lt;id&gt;), and the
 ''' values written into them.

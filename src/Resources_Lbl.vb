@@ -1,6 +1,6 @@
 Namespace الماس
 ''' <summary>
-''' Titles accSanad gives itself after a save or on edit (accSanad.6.vb), each followed by the
+''' Titles accSanad gives itself after a save or on edit (accSanad.SaveEditNavigation.vb), each followed by the
 ''' voucher number; the same texts as the titles of its load (Class_Library.XStr).
 ''' </summary>
 Public NotInheritable Class Resources_Lbl

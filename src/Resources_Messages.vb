@@ -1,6 +1,6 @@
 Namespace الماس
 ''' <summary>
-''' Messages of accSanad's save and edit (accSanad.6.vb). SanadReg1/SanadNumberReg, the voucher
+''' Messages of accSanad's save and edit (accSanad.SaveEditNavigation.vb). SanadReg1/SanadNumberReg, the voucher
 ''' number and SanadReg2 make one sentence.
 ''' </summary>
 Public NotInheritable Class Resources_Messages

@@ -1,6 +1,6 @@
 Namespace الماس
 ''' <summary>
-''' SQL texts of accSanad's save and edit (accSanad.6.vb). Each ends where the code appends a
+''' SQL texts of accSanad's save and edit (accSanad.SaveEditNavigation.vb). Each ends where the code appends a
 ''' number. After a voucher is saved, its kind is recorded with sp_SanadJournal (10-accSanad.sql):
 ''' a new voucher N, a daily voucher R, the opening voucher Y, the closing voucher B, a voucher of
 ''' an archive year O; the opening and closing vouchers also go into the fiscal year's row of

@@ -1,6 +1,6 @@
 Namespace الماس
 ''' <summary>
-''' Texts accSanad takes by key (accSanad.5.vb): messages, the print's SQL and report parameter
+''' Texts accSanad takes by key (accSanad.ShortcutsPrintDelete.vb): messages, the print's SQL and report parameter
 ''' names, and the names of sp_DelSanad's parameters as cmdDelSanad declares them.
 ''' </summary>
 Public NotInheritable Class rsm

@@ -125,7 +125,7 @@ Partial Public Class sysMain
         End Try
     End Sub
 
-    ' frmD, frmP, frmKh, frmAshkhas, frmCheckDP and frmPCheckM are declared in sysMain.2.vb and sysMain.3.vb.
+    ' frmD, frmP, frmKh, frmAshkhas, frmCheckDP and frmPCheckM are declared in sysMain.MenuStatusBar.vb and sysMain.Startup.vb.
     Friend WithEvents frmFactor As strFactor
     Friend WithEvents frmHesabha As cbnEnteghal
 

@@ -25,7 +25,7 @@
 -- every reader asks for by name. rowAcc is also read by ordinal: 40 (company name on the voucher),
 -- 45/46 and 47/48 (flag and text pairs), 63 (manager's voucher layout); the columns at those
 -- positions are Manager, Signer1, Signer1V, Signer2, Signer2V and MngSanad.
--- Not faked: rowStr(1835), rowStr(1847), rowStr(1868) (strFactor.5.vb) would need 1869 columns; a
+-- Not faked: rowStr(1835), rowStr(1847), rowStr(1868) (strFactor.RowsAndPickers.vb) would need 1869 columns; a
 -- SQL Server table holds 1024 non-sparse columns, and SELECT * of a wide table returns its column
 -- set instead of the sparse columns, so no result of SELECT * FROM Prn_Msg has them.
 -- rowAcc(20530) (accSanad, through a constant) and rowStr(30612) are above the 4096 columns of any

@@ -126,7 +126,7 @@ CREATE TABLE dbo.KALA_ANALYST_CODE (
 )
 GO
 
--- Extra codes of a goods (a second code read by barcode, strFactor.7).
+-- Extra codes of a goods (a second code read by barcode, strFactor.GoodsCodeLookup.vb).
 CREATE TABLE dbo.KalaInfoTbl (
     CodeKalaInfo nvarchar(30) NOT NULL PRIMARY KEY,
     codeKala int NOT NULL
@@ -210,7 +210,7 @@ CREATE TABLE dbo.FactorKA (
 )
 GO
 
--- Pre-orders made from a consumption issue (strFactor.20 havalemasraf) and the production
+-- Pre-orders made from a consumption issue (strFactor.PreOrderConversion.vb havalemasraf) and the production
 -- analysis they are made of (Anbar_Kala: goods, value, count, batch size by ordinal).
 CREATE TABLE dbo.Anbar_PishSefaresh (
     Serial int NOT NULL,
