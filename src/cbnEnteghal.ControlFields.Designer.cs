@@ -94,7 +94,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(cmbKindC_Leave);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_cmbKindC != null)
                 {
                     _cmbKindC.Leave -= withEvent0;
@@ -186,7 +186,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(btnRowDel_Click);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_btnRowDel != null)
                 {
                     _btnRowDel.Click -= withEvent0;
@@ -212,7 +212,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(btnRowNew_Click);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_btnRowNew != null)
                 {
                     _btnRowNew.Click -= withEvent0;
@@ -237,7 +237,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(btnDelete_Click);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_btnDelete != null)
                 {
                     _btnDelete.Click -= withEvent0;
@@ -263,7 +263,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(btnEdit_Click);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_btnEdit != null)
                 {
                     _btnEdit.Click -= withEvent0;
@@ -288,7 +288,7 @@ namespace الماس
             [System.Diagnostics.DebuggerNonUserCode(), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining | System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                var withEvent0 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent0 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 var withEvent1 = new EventHandler(btnSave_Click);
                 if (_btnSave != null)
                 {
@@ -373,7 +373,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(btnSanad_Click);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_btnSanad != null)
                 {
                     _btnSanad.Click -= withEvent0;
@@ -407,7 +407,7 @@ namespace الماس
             set
             {
                 var withEvent0 = new EventHandler(txtNo_Leave);
-                var withEvent1 = new KeyEventHandler(cbnDP_KeyDown);
+                var withEvent1 = new KeyEventHandler(cbnEnteghal_KeyDown);
                 if (_txtNo != null)
                 {
                     _txtNo.Leave -= withEvent0;
@@ -431,7 +431,7 @@ namespace الماس
             [System.Diagnostics.DebuggerNonUserCode(), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining | System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                var withEvent0 = new Component_Library.PopupComboBox.KeyDownEventHandler(cbnDP_KeyDown);
+                var withEvent0 = new Component_Library.PopupComboBox.KeyDownEventHandler(cbnEnteghal_KeyDown);
                 if (_txtDate != null)
                 {
                     _txtDate.KeyDown -= withEvent0;

@@ -66,7 +66,7 @@ namespace الماس
             else if ((!colCode2.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == 4 && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46) { codeP2 = codeP2 + Conversions.ToString(e.KeyValue - 48); }
         }
 
-        [MethodImpl(MethodImplOptions.NoInlining)] private void cbnDP_KeyDown(object sender, KeyEventArgs e)
+        [MethodImpl(MethodImplOptions.NoInlining)] private void cbnEnteghal_KeyDown(object sender, KeyEventArgs e)
         {
             if (e.KeyCode == Keys.Insert & btnRowNew.Visible) btnRowNew_Click(null, null);
             else if (e.KeyCode == Keys.Insert & btnNew.Visible & btnNew.Enabled) btnNew_Click(null, null);

@@ -124,7 +124,7 @@ Partial Public Class cbnEnteghal
         End If
     End Sub
 
-    Private Sub cbnDP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMabD.KeyDown, txtSharh.KeyDown, btnNext.KeyDown, btnPreview.KeyDown, btnNew.KeyDown, _
+    Private Sub cbnEnteghal_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMabD.KeyDown, txtSharh.KeyDown, btnNext.KeyDown, btnPreview.KeyDown, btnNew.KeyDown, _
         MyBase.KeyDown, btnDelete.KeyDown, btnEdit.KeyDown, btnRowDel.KeyDown, btnRowNew.KeyDown, btnSanad.KeyDown, _
         btnSave.KeyDown, cmbKindC.KeyDown, txtDate.KeyDown, txtNo.KeyDown
         If e.KeyCode = Keys.Insert And btnRowNew.Visible Then

@@ -316,7 +316,7 @@ namespace الماس
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
-        private void cbnDP_Closing(object sender, CancelEventArgs e)
+        private void cbnEnteghal_Closing(object sender, CancelEventArgs e)
         {
             if (grdNghdBnk.ReadOnly == false && StringType.StrCmp(grdNghdBnk[0, 1].ToString(), "", false) != 0)
             {

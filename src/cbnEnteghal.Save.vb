@@ -197,7 +197,7 @@ Partial Public Class cbnEnteghal
         Return True
     End Function
 
-    Private Sub cbnDP_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub cbnEnteghal_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
 
         If Not grdNghdBnk.ReadOnly AndAlso grdNghdBnk.Item(0, 1).ToString <> "" Then

@@ -193,9 +193,9 @@ namespace الماس
         {
             // Handlers are attached before InitializeComponent runs, so they are already in place
             // when the designer code builds the controls.
-            this.KeyDown += new KeyEventHandler(cbnDP_KeyDown);
+            this.KeyDown += new KeyEventHandler(cbnEnteghal_KeyDown);
             Load += new EventHandler(cbnDaryaft_Load);
-            Closing += new CancelEventHandler(cbnDP_Closing);
+            Closing += new CancelEventHandler(cbnEnteghal_Closing);
             P_No = -1;
             R_No = -1;
             inEdit = false;
