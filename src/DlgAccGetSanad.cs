@@ -46,10 +46,11 @@ namespace الماس
 			// The number is passed as a parameter rather than joined into the SQL text.
 			SqlCommand command = new SqlCommand(PRyNfW6mjuaTGj2S0j.x2e4SAFyXo7xT4t2H1.x18ZyIKtY(87986) + "@Sanad", clsGeneralModule.DBYear);
 			command.Parameters.AddWithValue("@Sanad", this.txtSanad.Text);
-			// This runs outside the try, so a failure while opening the reader is not caught here
-			// and reaches the caller.
-			SqlDataReader sqlDataReader = command.ExecuteReader();
+			// The reader is opened inside the try, so a failure while opening it is handled
+			// below.
+			SqlDataReader sqlDataReader = null;
 			try {
+				sqlDataReader = command.ExecuteReader();
 				if (!sqlDataReader.Read()) {
 					MessageBox.ShowMessage(PRyNfW6mjuaTGj2S0j.x2e4SAFyXo7xT4t2H1.x18ZyIKtY(88234), MessageBox.MessageDlgType.Error);
 					sqlDataReader.Close();
@@ -74,7 +75,9 @@ namespace الماس
 				if (ex.Number == 50000) {
 					MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Error);
 				}
-				sqlDataReader.Close();
+				if (sqlDataReader != null) {
+					sqlDataReader.Close();
+				}
 				result = false;
 				ProjectData.ClearProjectError();
 			}
