@@ -126,11 +126,11 @@ namespace الماس
 						lblTitle.Text = "تکرار سند پرداخت به شماره " + ((System.Windows.Forms.TextBox)txtNo).Text;
 					}
 				}
-				System.Data.SqlClient.SqlDataAdapter MyDA = new System.Data.SqlClient.SqlDataAdapter("SELECT  dbo.A_DP.Price AS[Price], dbo.A_DP.NaghdBank, dbo.A_DP.Mab, dbo.A_DP.No, dbo.A_DP.Date, dbo.A_DP.Kind, " + "dbo.A_DP.Nahvecheck AS Check, " + "dbo.A_DP.Code AS CodeHesab,  dbo.A_DP.NoPayan, " + "dbo.A_DP.M_Date1, dbo.A_DP.M_Date2, dbo.A_DP.M_Date3, dbo.A_DP.Alarm, dbo.A_DP.XNumber, dbo.A_DP.AccSanadNumber, dbo.A_DP.Source, dbo.A_DP.Sharh,  " + "dbo.VA.Title,  dbo.A_DP.BankCode FROM  dbo.A_DP LEFT OUTER JOIN dbo.VA ON dbo.A_DP.Code = dbo.VA.Code WHERE  dbo.A_DP.No=" + Conversions.ToString(P_No) + "  and dbo.A_DP.Kind=" + Conversions.ToString(kind), clsGeneralModule.DBYear);
+				System.Data.SqlClient.SqlDataAdapter MyDA = new System.Data.SqlClient.SqlDataAdapter("SELECT  dbo.A_DP.Price AS[Price], dbo.A_DP.NaghdBank, dbo.A_DP.Mab, dbo.A_DP.No, dbo.A_DP.Date, dbo.A_DP.Kind, " + "dbo.A_DP.Nahvecheck AS [Check], " + "dbo.A_DP.Code AS CodeHesab,  dbo.A_DP.NoPayan, " + "dbo.A_DP.M_Date1, dbo.A_DP.M_Date2, dbo.A_DP.M_Date3, dbo.A_DP.Alarm, dbo.A_DP.XNumber, dbo.A_DP.AccSanadNumber, dbo.A_DP.Source, dbo.A_DP.Sharh,  " + "dbo.VA.Title,  dbo.A_DP.BankCode FROM  dbo.A_DP LEFT OUTER JOIN dbo.VA ON dbo.A_DP.Code = dbo.VA.Code WHERE  dbo.A_DP.No=" + Conversions.ToString(P_No) + "  and dbo.A_DP.Kind=" + Conversions.ToString(kind), clsGeneralModule.DBYear);
 				if (mformName == frmName.RecycleDP)
 				{
 					// The returned-voucher query filters only on R_No, with no Kind condition.
-					MyDA.SelectCommand.CommandText = "SELECT     dbo.A_DP.Price AS[Price], dbo.A_DP.NaghdBank, dbo.A_DP.Mab, dbo.A_DP.No, dbo.A_DP.Date, dbo.A_DP.Kind, " + "dbo.A_DP.Nahvecheck AS Check, " + "dbo.A_DP.Code AS CodeHesab,  dbo.A_DP.NoPayan, " + "dbo.A_DP.M_Date1, dbo.A_DP.M_Date2, dbo.A_DP.M_Date3, dbo.A_DP.Alarm, dbo.A_DP.XNumber, dbo.A_DP.AccSanadNumber, dbo.A_DP.Source, dbo.A_DP.Sharh,  " + "dbo.VA.Title,  dbo.A_DP.BankCode FROM   dbo.A_DP LEFT OUTER JOIN dbo.VA ON dbo.A_DP.Code = dbo.VA.Code  WHERE   dbo.A_DP.No=" + Conversions.ToString(R_No);
+					MyDA.SelectCommand.CommandText = "SELECT     dbo.A_DP.Price AS[Price], dbo.A_DP.NaghdBank, dbo.A_DP.Mab, dbo.A_DP.No, dbo.A_DP.Date, dbo.A_DP.Kind, " + "dbo.A_DP.Nahvecheck AS [Check], " + "dbo.A_DP.Code AS CodeHesab,  dbo.A_DP.NoPayan, " + "dbo.A_DP.M_Date1, dbo.A_DP.M_Date2, dbo.A_DP.M_Date3, dbo.A_DP.Alarm, dbo.A_DP.XNumber, dbo.A_DP.AccSanadNumber, dbo.A_DP.Source, dbo.A_DP.Sharh,  " + "dbo.VA.Title,  dbo.A_DP.BankCode FROM   dbo.A_DP LEFT OUTER JOIN dbo.VA ON dbo.A_DP.Code = dbo.VA.Code  WHERE   dbo.A_DP.No=" + Conversions.ToString(R_No);
 				}
 				dtNghdBnk.Clear();
 				MyDA.Fill(dtNghdBnk);
@@ -152,6 +152,7 @@ namespace الماس
 			catch (System.Data.SqlClient.SqlException Exc)
 			{
 				reader.Close();
+				Class_Library.MessageBox.ShowMessage(Exc.Message, Class_Library.MessageBox.MessageDlgType.Error);
 			}
 
 			// These calls rebuild the party title, the totals and the current-row details from the
