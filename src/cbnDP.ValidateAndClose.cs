@@ -49,7 +49,7 @@ public partial class cbnDP : clsForm {
 			return false;
 		}
 		
-		if (mformName == frmName.Pardakht & Operators.CompareString(txtMoshtari.Text, "", false) == 0) {
+		if (mformName == frmName.Pardakht & Operators.CompareString(txtMoshtariTitle.Text, "", false) == 0) {
 			Class_Library.MessageBox.ShowMessage("ﺪﻨﺸﻧ ﻲﻓﺮﻌﻣ ﻎﻟﺎﺒﻣ ﺖﻴﻟﻮﻣ ﻢﻌﺘﻓ ﺎﻬﻨﻳﺪﺼﻟ ﻪﻴﺑ ﺪﻳﺎﺑ", Class_Library.MessageBox.MessageDlgType.Error);
 			txtMoshtari.Focus();
 			return false;
