@@ -31,7 +31,7 @@ namespace الماس
 			{
 				DataSet MyDS = new DataSet();
 				//'---آدرس شماره تلفن مشتری را پیدا می کند.
-				SqlDataAdapter MyCommand = new SqlDataAdapter("SELECT tblSanad_P.D_No, tblSanad_P.Mashtari,tblMoshtari.Address,tblmoshtari.mobile FROM tblMoshtari, tblFamily, tblSanad_P , tblSanad_P_K WHERE tblSanad_P.P_No = @P_No AND tblSanad_P_K.kind = @kind AND tblSanad_P.Mashtari = tblMoshtari.Code AND tblMoshtari.Code = @Moshtari AND tblSanad_P_K.P_No = tblSanad_P.P_No AND tblMoshtari.Kind_Cod = tblFamily.Code", clsGeneralModule.DBYear);
+				SqlDataAdapter MyCommand = new SqlDataAdapter("SELECT tblSanad_P.D_No, tblSanad_P.Mashtari,tblMoshtari.Address,tblmoshtari.mobile,tblMoshtari.Name FROM tblMoshtari, tblFamily, tblSanad_P , tblSanad_P_K WHERE tblSanad_P.P_No = @P_No AND tblSanad_P_K.kind = @kind AND tblSanad_P.Mashtari = tblMoshtari.Code AND tblMoshtari.Code = @Moshtari AND tblSanad_P_K.P_No = tblSanad_P.P_No AND tblMoshtari.Kind_Cod = tblFamily.Code", clsGeneralModule.DBYear);
 				MyCommand.SelectCommand.Parameters.AddWithValue("@P_No", P_No);
 				// Casting the enum sends the kind as its integer value, which matches how the kind
 				// column is compared in SQL.
@@ -41,7 +41,7 @@ namespace الماس
 				MyCommand.SelectCommand.Parameters.AddWithValue("@Moshtari", txtMoshtari.Text);
 				MyCommand.Fill(MyDS);
 
-				if (Operators.CompareString(MyDS.Tables[1].Rows[0][0].ToString(), "", false) == 0)
+				if (Operators.CompareString(MyDS.Tables[0].Rows[0]["mobile"].ToString(), "", false) == 0)
 				{
 					Class_Library.MessageBox.ShowMessage("اين مشتري فاقد شماره تلفن همراه مي باشد", Class_Library.MessageBox.MessageDlgType.Error);
 					return;
@@ -54,11 +54,11 @@ namespace الماس
 				//'-------درج در ليست پيامک های ارسال نشده
 				string sDate = clsGeneralModule.sysInfo.today.Substring(0, 10) + " ساعت: " + Conversions.ToString(DateTime.Now.Hour) + " - دقیقه: ";
 				DateTime local = DateTime.Now;
-				string caption = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(sendMessage + " - تاریخ ارسال:", Interaction.IIf(Operators.CompareString(" - تاریخ ارسال:" + txtDate.Text, clsGeneralModule.sysInfo.today, false) > 0, (object) " - مرحله 1 ", (object) " - مرحله 0 ")), (object) (" - " + txtDate.Text + " - ")), MyDS.Tables[0].Rows[0]["Name"]));
+				string caption = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(sendMessage + " - تاریخ ارسال:", Interaction.IIf(Operators.CompareString(txtDate.Text, clsGeneralModule.sysInfo.today, false) > 0, (object) " - مرحله 1 ", (object) " - مرحله 0 ")), (object) (" - " + txtDate.Text + " - ")), MyDS.Tables[0].Rows[0]["Name"]));
 				// Send is stored as 0 so the row lands in the unsent list. Nothing is sent from
 				// here.
 				SqlCommand MyCommand7 = new SqlCommand("INSERT INTO tblSmsMessages(Send,TellNo, Caption, MsgDate) VALUES(0 , @TellNo, @Caption, @MsgDate)", clsGeneralModule.DBYear);
-				MyCommand7.Parameters.AddWithValue("@TellNo", MyDS.Tables[1].Rows[0][0].ToString());
+				MyCommand7.Parameters.AddWithValue("@TellNo", MyDS.Tables[0].Rows[0]["mobile"].ToString());
 				MyCommand7.Parameters.AddWithValue("@Caption", caption);
 				// MsgDate is today's date plus the hour and minute of the queuing moment, not the
 				// voucher date.
