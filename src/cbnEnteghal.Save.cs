@@ -12,9 +12,12 @@ namespace الماس
 
     public partial class cbnEnteghal : clsForm
     {
+        private bool lastSaveSucceeded;
+
         [MethodImpl(MethodImplOptions.NoInlining)]
         private void btnSave_Click(object sender, EventArgs e)
         {
+            lastSaveSucceeded = false;
             if (P_No == -1 && clsGeneralModule.sysAccess.U_ADD == false)
             {
                 Class_Library.MessageBox.ShowMessage("شما مجوز ثبت سند را ندارید", Class_Library.MessageBox.MessageDlgType.Error);
@@ -161,6 +164,7 @@ namespace الماس
                 }
 
                 trans.Commit();
+                lastSaveSucceeded = true;
 
                 ExitFromEditPayment();
 
@@ -331,6 +335,11 @@ namespace الماس
                             else
                             {
                                 btnSave_Click(null, null);
+                                if (lastSaveSucceeded == false)
+                                {
+                                    e.Cancel = true;
+                                    return;
+                                }
                             }
 
                             break;
