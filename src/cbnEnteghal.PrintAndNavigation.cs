@@ -19,7 +19,7 @@ namespace الماس
         [MethodImpl(MethodImplOptions.NoInlining)]
         private string InsertInto(int s_sanad, int radif, string acc, string shrh, string mabBed, string mabBes, string ArzBed, string ArzBes, string ArzType)
         {
-            return Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("INSERT INTO [#TMP] Values(" + Conversions.ToString(s_sanad) + "," + Conversions.ToString(radif) + "," + acc + Strings.Chr(39) + SqlText(shrh) + Strings.Chr(39) + "," + Functions.Money2Float(mabBed) + "," + Functions.Money2Float(mabBes) + "," + Conversions.ToString(P_No) + "," + Conversions.ToString(kind) + "," + ArzBed + "," + ArzBes + ",", Interaction.IIf(Operators.CompareString(ArzType, "", false) == 0, 0, "'" + SqlText(ArzType) + "'")), ")"));
+            return Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("INSERT INTO [#TMP] Values(" + Conversions.ToString(s_sanad) + "," + Conversions.ToString(radif) + "," + acc + "," + Strings.Chr(39) + SqlText(shrh) + Strings.Chr(39) + "," + Functions.Money2Float(mabBed) + "," + Functions.Money2Float(mabBes) + "," + Conversions.ToString(P_No) + "," + Conversions.ToString(kind) + "," + ArzBed + "," + ArzBes + ",", Interaction.IIf(Operators.CompareString(ArzType, "", false) == 0, 0, "'" + SqlText(ArzType) + "'")), ")"));
         }
 
         private static string SqlText(string value)
@@ -56,7 +56,7 @@ namespace الماس
             {
                 return "";
             }
-            return "Update Sanad SET Spec = 'انتقالی به سند شماره " + s_sanad + " صندوق - بانک' Where selected_kind = 14 and pay_No IN (" + text.Substring(0, text.Length - 2) + ")";
+            return "Update Sanad SET Spec = 'انتقالی به سند شماره " + s_sanad + " صندوق - بانک' Where selected_kind = 14 and pay_No IN (" + text.Substring(0, text.Length - 1) + ")";
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)]
