@@ -658,7 +658,7 @@ namespace الماس
         {
             grdCode.Tip = clsGeneralModule.Tip;
             sdaCode.SelectCommand.CommandText = "select Melbudja.*, kind_name from melbudja, "
-            + "kind where mel_hcodekind = kind_code and " + _whereCluse;
+            + "kind where mel_hcodekind = kind_code" + (string.IsNullOrEmpty(_whereCluse) ? "" : " and " + _whereCluse);
             grdCode.CaptionText = "بودجه تصويبي";
             sdaCode.Fill(DataSet1, "Kl_Code");
             dv = DataSet1.Tables[0].DefaultView;
