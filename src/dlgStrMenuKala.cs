@@ -130,13 +130,13 @@ namespace الماس
 				switch (_BnkName)
 				{
 				case BankName.Kala:
-					sdaKala.SelectCommand.CommandText = "SELECT * FROM KALA";
+					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA";
 					indx = 1;
 					grdKala.SetColumnSize = indx;
 					break;
 				case BankName.KalaMoj:
 					string codeText = (_code ?? "").Replace("'", "''");
-					sdaKala.SelectCommand.CommandText = Conversions.ToString(RuntimeHelpers.GetObjectValue(Interaction.IIf(Operators.CompareString(_code, "", false) == 0, RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" + _codeLen + " ORDER BY KCODE")), RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KCODE LIKE '" + codeText, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" + _codeLen + " AND KCODE LIKE '" + codeText)))));
+					sdaKala.SelectCommand.CommandText = Conversions.ToString(RuntimeHelpers.GetObjectValue(Interaction.IIf(Operators.CompareString(_code, "", false) == 0, RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" + _codeLen)), RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KCODE LIKE '" + codeText + "%'", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" + _codeLen + " AND KCODE LIKE '" + codeText + "%'")))));
 					indx = 1;
 					grdKala.SetColumnSize = indx;
 					GroupBox2.Visible = false;
@@ -198,7 +198,7 @@ namespace الماس
 				colCode.HeaderText = "کد";
 				colName.HeaderText = "شرح";
 				colFani.HeaderText = "کالای فنی";
-				// Load later reads Tables[1] for the group list, so the command text must return a
+				// Load later reads Tables[1] for the group list only when the command text returns a
 				// second result set; the single SELECTs shown here yield only one table.
 				sdaKala.Fill(DataSet1, "KALA");
 				clsCalendar.DataSet_kala = DataSet1;
@@ -216,10 +216,11 @@ namespace الماس
 			// (with stock), and 0 uses the first. The mapping name must match the filled table
 			// name "KALA" for the columns to show.
 			grdKala.TableStyles[indx].MappingName = dv.Table.TableName;
-			foreach (DataRow dataRow in DataSet1.Tables[1].Rows)
-			{
-				cmbGoroh.AddItem(RuntimeHelpers.GetObjectValue(dataRow["GTITLE"]), Conversions.ToString(dataRow["GCODE"]));
-			}
+			if (DataSet1.Tables.Count > 1)
+				foreach (DataRow dataRow in DataSet1.Tables[1].Rows)
+				{
+					cmbGoroh.AddItem(RuntimeHelpers.GetObjectValue(dataRow["GTITLE"]), Conversions.ToString(dataRow["GCODE"]));
+				}
 			cm = (CurrencyManager)BindingContext[dv];
 			Load_SearchInfo();
 			// Called with null so the price labels, notes and picture reflect the first row before
@@ -260,11 +261,11 @@ namespace الماس
 				clsGeneralModule.frmMain.picFentedor.Image = clsGeneralModule.frmMain.ImgFentedor;
 				ProjectData.ClearProjectError();
 			}
-			// Price and note fields are cleared together if any column is missing, which the
+			// Price fields are cleared together if any of their columns is missing, which the
 			// HaveAnaliz queries can cause.
 			try
 			{
-				txtShrh.Text = dv[cm.Position]["KAYAZ"].ToString();
+				txtShrh.Text = dv.Table.Columns.Contains("KAYAZ") ? dv[cm.Position]["KAYAZ"].ToString() : "";
 				txtOmde.Text = Class_Library.Functions.Float2Money(dv[cm.Position]["KOMDE"].ToString());
 				txtNghd.Text = Class_Library.Functions.Float2Money(dv[cm.Position]["KMOTFRS"].ToString());
 				txtModt.Text = Class_Library.Functions.Float2Money(dv[cm.Position]["KMOTVASET"].ToString());
@@ -406,13 +407,13 @@ namespace الماس
 				text = Conversions.ToString(Operators.AddObject(Operators.AddObject(objectValue + "='", txtValue.Text.Replace("'", "''")), "'"));
 			}
 			// Without the filter, repeated F3 presses step through the matches using field i. When
-			// i+1 reaches the match count, i resets to 0 and the next press starts over. With the
+			// i reaches the match count, i resets to 0 and the next press starts over. With the
 			// filter, the view is narrowed instead.
 			if (!chlFilter.Checked)
 			{
 				DataTable dataTable = DataSet1.Tables[0];
 				DataRow[] array = dataTable.Select(text);
-				if (array.Length > 0 & i + 1 < array.Length)
+				if (array.Length > 0 & i < array.Length)
 				{
 					grdKala.UnSelect(grdKala.CurrentRowIndex);
 					cm.Position = dataTable.DefaultView.Find(RuntimeHelpers.GetObjectValue(array[i][objectValue]));
@@ -489,7 +490,7 @@ namespace الماس
 					if (array.Length > 0)
 					{
 						grdKala.UnSelect(grdKala.CurrentRowIndex);
-						cm.Position = dataTable.DefaultView.Find(RuntimeHelpers.GetObjectValue(array[i][objectValue]));
+						cm.Position = dataTable.DefaultView.Find(RuntimeHelpers.GetObjectValue(array[i < array.Length ? i : 0][objectValue]));
 						grdKala.Select(cm.Position);
 						// Typing jumps to the match at index i and then resets i, so the next F3
 						// starts again from the first match.
