@@ -10,6 +10,8 @@ namespace midevio
 {
 	public partial class misGrpHsbPrsn : clsForm
 	{
+		private Dictionary<DataRow, long> childDiff = new Dictionary<DataRow, long>();
+
 		private void strlistPrsnPeriod_Load(object sender, EventArgs e)
 		{
 			this.WindowState = FormWindowState.Maximized;
@@ -162,6 +164,7 @@ namespace midevio
 				// field so the DataSourceChanged handler can show it again when the user returns
 				// from a child view.
 				Mande = 0;
+				childDiff.Clear();
 				foreach (DataRow dr in dtGrpPrsn.Rows) {
 					dr["ردیف"] = row;
 					row++;
@@ -183,6 +186,7 @@ namespace midevio
 					dr["ردیف"] = row;
 					row++;
 					object diff = Operators.SubtractObject(dr["بدهکار"], dr["بستانکار"]);
+					childDiff[dr] = Conversions.ToLong(diff);
 					dr["بد"] = Operators.ConditionalCompareObjectGreater(diff, 0, false) ? "" : (Operators.ConditionalCompareObjectEqual(diff, 0, false) ? "" : "");
 					dr["بس"] = Functions.Float2Money(Conversions.ToString(Math.Abs(clsGeneralModule.SetMoneyNumeric(Conversions.ToDouble(diff)))));
 					dr["بدهکار"] = Functions.Float2Money(Conversions.ToString(dr["بدهکار"]));
@@ -213,9 +217,12 @@ namespace midevio
 				// the child rows.
 				string filter = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("", dtGrpPrsn.Rows[grdGrpHsb.CurrentRowIndex]["کد"]), ""));
 				foreach (DataRow dr in dtPrsn.Select(filter)) {
-					// This re-sums the raw debit minus credit of the child rows, which only works
-					// while those columns still hold plain numbers that Operators can subtract.
-					sum = Conversions.ToLong(Operators.AddObject(sum, Operators.SubtractObject(dr["بدهکار"], dr["بستانکار"])));
+					// This re-sums the raw debit minus credit of the child rows, as recorded during
+					// the refresh before those columns were formatted as money text.
+					long rowDiff;
+					if (childDiff.TryGetValue(dr, out rowDiff)) {
+						sum += rowDiff;
+					}
 				}
 				txtMande.Text = sum < 0 ? Functions.Float2Money(Conversion.Str(sum * -1)) + "" : (sum == 0 ? "0" : Functions.Float2Money(Conversions.ToString(sum)) + "");
 				btnOK.Text = "";
