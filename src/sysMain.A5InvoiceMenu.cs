@@ -13,7 +13,12 @@ namespace الماس
 		[MethodImpl(MethodImplOptions.NoInlining)]
 		private void A5ToolStripMenuItem1_Click(object sender, EventArgs e)
 		{
-			this.frmFactor = (strFactor)this.ActiveMdiChild;
+			strFactor activeFactor = this.ActiveMdiChild as strFactor;
+			if (activeFactor == null)
+			{
+				return;
+			}
+			this.frmFactor = activeFactor;
 			this.frmFactor.A5ToolStripMenuItem_Click();
 		}
 	}
