@@ -237,7 +237,11 @@ Partial Public Class accSanad
         Dim drRead As SqlClient.SqlDataReader = cmdSanad.ExecuteReader
 
         ' Read returns False when no row matches, and the read that follows throws. The empty
-        ' Catch swallows that, so the number, date and status labels keep their previous text.
+        ' Catch swallows that, so the number, date and status labels are cleared first and stay blank.
+        lblNo.Text = ""
+        txtDate.Text = ""
+        lblStatus.Text = ""
+        lblStatus.Tag = Nothing
         Try
             drRead.Read()
 
