@@ -30,7 +30,7 @@ Partial Public Class accSanad
             dtSanad.Rows(grdSanad.CurrentRowIndex)("shrh") = PopupShrh.returnTitle
             colShrh.txt = PopupShrh.returnTitle
             ' The empty-title guard above keeps this index at zero or more.
-            colShrh.TextBox.SelectionStart = colShrh.txt.Length - 1
+            colShrh.TextBox.SelectionStart = colShrh.txt.Length
             colShrh.TextBox.Focus()
         End If
         PopupShrh.Dispose()
@@ -67,7 +67,7 @@ Partial Public Class accSanad
         Catch ex As Exception
             codeACC = ""
         Finally
-            rd.Close()
+            If rd IsNot Nothing Then rd.Close()
         End Try
         Return codeACC
     End Function
