@@ -49,7 +49,7 @@ Partial Public Class accSanad
     Private Sub WriteNameKind(ByVal acc As String)
         Dim dbCommand As New SqlCommand("select NoKind from LetterHead where Acc=@acc", DBYear)
         dbCommand.Parameters.AddWithValue("@acc", acc)
-        Dim dbReader As SqlDataReader
+        Dim dbReader As SqlDataReader = Nothing
         Dim kind As String
 
         Try
@@ -108,8 +108,11 @@ Partial Public Class accSanad
             End Select
 
         Catch ex As Exception
+            dtSanad.Rows(grdSanad.CurrentRowIndex).Item("NoKind") = ""
+            dtSanad.Rows(grdSanad.CurrentRowIndex).Item("NameKind") = ""
+            lblKindName.Text = ""
         Finally
-            dbReader.Close()
+            If dbReader IsNot Nothing Then dbReader.Close()
         End Try
     End Sub
 
