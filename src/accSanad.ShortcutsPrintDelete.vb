@@ -82,7 +82,11 @@ Partial Public Class accSanad
             da.Fill(ds)
             aParamValues = New ParameterValues
             aParamValue = New ParameterDiscreteValue
-            rpt = IIf(Prn_Msg.rowAcc(63), New مالی.rptAccSanadMon, New مالی.rptAccSanad)
+            If Prn_Msg.rowAcc(63) Then
+                rpt = New مالی.rptAccSanadMon
+            Else
+                rpt = New مالی.rptAccSanad
+            End If
             ' The query must return at least two result sets, and their order must match the
             ' report's table order.
             rpt.Database.Tables(0).SetDataSource(ds.Tables(0))
@@ -93,24 +97,29 @@ Partial Public Class accSanad
             rpt.DataDefinition.ParameterFields(rsm.GetString("str591")).ApplyCurrentValues(aParamValues)
 
             aParamValue.Value = Prn_Msg.rowAcc(63)
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str580")).ApplyCurrentValues(aParamValues)
             'آماده کردن پارامترهای مهم
             aParamValue.Value = S_Sanad
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str581")).ApplyCurrentValues(aParamValues)
 
             aParamValue.Value = lblNo.Text
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str582")).ApplyCurrentValues(aParamValues)
 
             aParamValue.Value = txtDate.Text
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str583")).ApplyCurrentValues(aParamValues)
 
             ' When setting 40 is off, the parameter still gets an empty string, so the report
             ' never prompts for it.
             aParamValue.Value = IIf(Prn_Msg.rowAcc(40), sysLogin.CompanyName, "")
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str558")).ApplyCurrentValues(aParamValues)
 
@@ -123,6 +132,7 @@ Partial Public Class accSanad
                 aParamValue.Value = ""
             End If
 
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str560")).ApplyCurrentValues(aParamValues)
 
@@ -133,6 +143,7 @@ Partial Public Class accSanad
                 aParamValue.Value = ""
             End If
 
+            aParamValues.Clear()
             aParamValues.Add(aParamValue)
             rpt.DataDefinition.ParameterFields(rsm.GetString("str561")).ApplyCurrentValues(aParamValues)
 
@@ -144,6 +155,7 @@ Partial Public Class accSanad
             frmView.ShowDialog()
             frmView.Dispose()
             frmView = Nothing
+            rpt.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, rsm.GetString("str345"))
         End Try

@@ -64,6 +64,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
             WriteOut("PrintToPrinter copies=" & nCopies & " collated=" & collated & " pages=" & startPageN & "-" & endPageN)
         End Sub
 
+        ''' <summary>Close and Dispose release nothing: the stand-in holds no report file or engine.</summary>
+        Public Sub Close()
+        End Sub
+
+        Public Sub Dispose()
+        End Sub
+
         ''' <summary>
         ''' Writes one text file: a "print:" line saying how it was printed, then the report, its
         ''' parameters, its tables and its subreports (see AppendTo).

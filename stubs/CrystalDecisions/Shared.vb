@@ -14,6 +14,10 @@ Namespace CrystalDecisions.Shared
             mList.Add(value)
         End Sub
 
+        Public Sub Clear()
+            mList.Clear()
+        End Sub
+
         ''' <summary>The Value of the last entry as it is now; Nothing when there is none.</summary>
         Friend Function LastValue() As Object
             If mList.Count = 0 Then Return Nothing
