@@ -29,8 +29,8 @@ Namespace الماس
             End If
 
             Dim Trans As SqlClient.SqlTransaction = Nothing
+            Dim Cn As SqlClient.SqlConnection = Nothing
             Try
-                Dim Cn As SqlClient.SqlConnection
                 If S_Sanad = -3 Then
                     Cn = New SqlClient.SqlConnection
                     Cn.ConnectionString = ConnString & defDBName & mYear.ToString & mDaftar.ToString
@@ -187,6 +187,7 @@ Namespace الماس
                 End Select
             Finally
                 If Trans IsNot Nothing Then Trans.Dispose()
+                If Cn IsNot Nothing AndAlso Cn.State = ConnectionState.Open Then Cn.Close()
             End Try
         End Sub
 
@@ -250,7 +251,7 @@ Namespace الماس
                     EnableForm(inEdit)
                     EnableBtn(accSanad.FormStatus.Show)
                 End If
-                If Me.edtSanadEf Then
+                If Me.edtSanadEf And Me.inEdit Then
                     Me.lblTitle.Text = Resources_Lbl.Title_EditSanad & CStr(Me.S_Sanad)
                 ElseIf Me.inEdit Then
                     Me.lblTitle.Text = Resources_Lbl.Title_EditSanadUnEf & CStr(Me.S_Sanad)
@@ -260,6 +261,8 @@ Namespace الماس
             Catch ex As SqlClient.SqlException
                 If ex.Number = 50000 Then
                     MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Warning)
+                Else
+                    MsgBox(CStr(ex.Number) & " - " & ex.Message)
                 End If
             Finally
                 dr.Close()
