@@ -177,7 +177,7 @@ Partial Public Class cbnCheckDP
                     "," & IsNullTextInt(dr("CodeZimanat_ChekBaloon_Dh").ToString) & _
                     "," & dr("Sood_Tanzil") & _
                     "," & IIf(dr("CodeAcc_Dh") = 0, "", _
-                    "@Acc2," & dr("Ref_Dh") & IIf(dr("Ref_Dh") = 0 Or dr("Ref_Dh") = 3 _
+                    "@Acc2,'" & dr("Ref_Dh") & "'" & IIf(dr("Ref_Dh") = 0 Or dr("Ref_Dh") = 3 _
                     Or dr("Ref_Dh") = 5 Or dr("Ref_Dh") = 7 Or dr("Ref_Dh") = 8 _
                     , " + @Date", "") & ",0,0,''," & dr("BedMab"))
                 k += 1
