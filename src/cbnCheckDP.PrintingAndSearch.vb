@@ -59,7 +59,7 @@ Namespace الماس
                 End If
             Catch ex As Exception
             Finally
-                R.Close()
+                If R IsNot Nothing Then R.Close()
             End Try
             Return False
         End Function
@@ -89,6 +89,7 @@ Namespace الماس
             Dim AccName As String = f.txtName.Text.Trim
             printDaryafti = _printDaryafti.Vagozari2Bank
             OpenReport(f.txtNumber.Text.Trim, f.txtName.Text.Trim)
+            f.Dispose()
         End Sub
 
 
@@ -110,12 +111,16 @@ Namespace الماس
 
         Sub OpenReport(ByVal txtNumber As String, ByVal txtName As String)
 
+            Dim rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
             Try
 
                 Dim ds As New DataSet
-                ' IIf evaluates both arms, so both report objects are constructed and only one is
-                ' used.
-                Dim rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = IIf(printDaryafti = _printDaryafti.Vagozari2Bank, New نقد_و_بانک.rptCbnCheckDBank, New نقد_و_بانک.rptCbnCheckDP)
+                ' Only the report object for the chosen slip is constructed.
+                If printDaryafti = _printDaryafti.Vagozari2Bank Then
+                    rpt = New نقد_و_بانک.rptCbnCheckDBank
+                Else
+                    rpt = New نقد_و_بانک.rptCbnCheckDP
+                End If
                 Dim crParameterVlues As New CrystalDecisions.Shared.ParameterValues
                 Dim crParameterDiscreteValue As New CrystalDecisions.Shared.ParameterDiscreteValue
                 ' P_No and kind are numeric, and both are joined into the query text.
@@ -189,6 +194,8 @@ Namespace الماس
                 frm.ShowDialog() : frm.Dispose() : frm = Nothing
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "پیغام سیستم")
+            Finally
+                If rpt IsNot Nothing Then rpt.Close() : rpt.Dispose()
             End Try
 
         End Sub
@@ -271,7 +278,7 @@ Namespace الماس
                 Select Case MessageBox.ShowMessage(records.SaveDocument, MessageBox.MessageDlgType.YesNoCancel)
                     Case vbYes
                         If Not CheckInformation() Then
-                            e.Cancel = True
+                            e.Cancel = True : Exit Sub
                         Else
                             btnSave_Click(Nothing, Nothing)
                         End If
