@@ -92,6 +92,7 @@ Partial Public Class cbnDP
                             cmdDelNgdBnkRow.Parameters.AddWithValue("@CodePeygiri", Rowrdr("No").ToString)
                             cmdDelNgdBnkRow.ExecuteNonQuery()
                         Catch exp As Exception
+                            Throw
 
                         End Try
 
