@@ -123,6 +123,7 @@ Partial Public Class cbnDP
             Try
                 If KindVahed.K_Auto = True Then btnSanad_Click(Nothing, Nothing)
             Catch ex As Exception
+                MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Warning)
             Finally
                 EnableForm(False)
                 EnableBtn(FormStatus.Show)
