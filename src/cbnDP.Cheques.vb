@@ -66,6 +66,7 @@ Partial Public Class cbnDP
                 WriteLineInfo()
             End If
         End With
+        f.Dispose()
     End Sub
 
     Private Function IsUniqCheck(ByVal check As String, ByVal row As Integer) As Boolean
@@ -107,6 +108,7 @@ Partial Public Class cbnDP
 
 
         Catch ex As Exception
+            checkMsg = False
         End Try
         Return True
     End Function
@@ -175,8 +177,11 @@ Partial Public Class cbnDP
         ' popup list skips the duplicate checks while colCheck_txtLeave fills the row. The flag is
         ' reset right after the call.
         checkPopup = True
-        Me.colCheck_txtLeave(Nothing, Nothing)
-        checkPopup = False
+        Try
+            Me.colCheck_txtLeave(Nothing, Nothing)
+        Finally
+            checkPopup = False
+        End Try
     End Sub
     Private Sub colCheck_txtLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles colCheck.txtLeave
         If colCheck.ReadOnly Or grdNghdBnk.ReadOnly Or checkMsg Then Exit Sub
@@ -255,7 +260,7 @@ Partial Public Class cbnDP
                 End Try
                 ' CodeC is cleared so the next leave event does not repeat the lookup.
                 CodeC = ""
-                rowView.Item("TitleH") = Me.Title(CStr(rowView.Item("NoHsb")))
+                rowView.Item("TitleH") = Me.Title(rowView.Item("NoHsb").ToString())
             Else
                 ' Clearing the cell with no picked code also clears the row's cheque details.
                 If colCheck.txt = "" Then
