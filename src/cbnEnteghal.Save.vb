@@ -76,22 +76,22 @@ Partial Public Class cbnEnteghal
                 If dr.Item(StringDecryptor.Decrypt(126320)).ToString = "" Then
                     R = StringDecryptor.Decrypt(3716)
                 Else
-                    R = dr.Item(StringDecryptor.Decrypt(126320))
+                    R = SqlText(dr.Item(StringDecryptor.Decrypt(126320)))
                 End If
                 If dr.Item(StringDecryptor.Decrypt(73320)).ToString = "" Then
                     M = StringDecryptor.Decrypt(3716)
                 Else
-                    M = dr.Item(StringDecryptor.Decrypt(73320))
+                    M = SqlText(dr.Item(StringDecryptor.Decrypt(73320)))
                 End If
 
-                cmdIns.CommandText = StringDecryptor.Decrypt(130280) & CStr(insertedID) & StringDecryptor.Decrypt(2472) & CStr(kind) & StringDecryptor.Decrypt(2472) & dr.Item(StringDecryptor.Decrypt(18864)) & StringDecryptor.Decrypt(130570) & dr.Item(StringDecryptor.Decrypt(34700)) & StringDecryptor.Decrypt(34482) & Money2Float(dr.Item(StringDecryptor.Decrypt(107200))) & StringDecryptor.Decrypt(2480) & dr.Item(StringDecryptor.Decrypt(125874)) & StringDecryptor.Decrypt(60840) & dr.Item(StringDecryptor.Decrypt(125944)) & StringDecryptor.Decrypt(34482) & IIf(dr.Item(StringDecryptor.Decrypt(126304)) Is System.DBNull.Value, StringDecryptor.Decrypt(3716), dr.Item(StringDecryptor.Decrypt(126304))) & StringDecryptor.Decrypt(2472) & dr.Item(StringDecryptor.Decrypt(108496)) & StringDecryptor.Decrypt(2472) & R & StringDecryptor.Decrypt(2472) & M & StringDecryptor.Decrypt(99776)
+                cmdIns.CommandText = StringDecryptor.Decrypt(130280) & CStr(insertedID) & StringDecryptor.Decrypt(2472) & CStr(kind) & StringDecryptor.Decrypt(2472) & SqlText(dr.Item(StringDecryptor.Decrypt(18864))) & StringDecryptor.Decrypt(130570) & SqlText(dr.Item(StringDecryptor.Decrypt(34700))) & StringDecryptor.Decrypt(34482) & Money2Float(dr.Item(StringDecryptor.Decrypt(107200))) & StringDecryptor.Decrypt(2480) & SqlText(dr.Item(StringDecryptor.Decrypt(125874))) & StringDecryptor.Decrypt(60840) & SqlText(dr.Item(StringDecryptor.Decrypt(125944))) & StringDecryptor.Decrypt(34482) & IIf(dr.Item(StringDecryptor.Decrypt(126304)) Is System.DBNull.Value, StringDecryptor.Decrypt(3716), SqlText(dr.Item(StringDecryptor.Decrypt(126304)))) & StringDecryptor.Decrypt(2472) & SqlText(dr.Item(StringDecryptor.Decrypt(108496))) & StringDecryptor.Decrypt(2472) & R & StringDecryptor.Decrypt(2472) & M & StringDecryptor.Decrypt(99776)
                 cmdIns.ExecuteNonQuery()
                 cmdIns.CommandText = ""
                 If IIf(dr.Item(StringDecryptor.Decrypt(73320)) Is System.DBNull.Value, "", dr.Item(StringDecryptor.Decrypt(73320))) <> "" Then
                     If dr.Item(StringDecryptor.Decrypt(96426)) = StringDecryptor.Decrypt(2548) Or dr.Item(StringDecryptor.Decrypt(96426)) = StringDecryptor.Decrypt(79952) Or dr.Item(StringDecryptor.Decrypt(96426)) = StringDecryptor.Decrypt(62194) Or dr.Item(StringDecryptor.Decrypt(96426)) = StringDecryptor.Decrypt(79970) Then
-                        cmdIns.CommandText = StringDecryptor.Decrypt(130588) & txtDate.Text & StringDecryptor.Decrypt(130652) & dr.Item(StringDecryptor.Decrypt(73320)) & StringDecryptor.Decrypt(4382)
+                        cmdIns.CommandText = StringDecryptor.Decrypt(130588) & SqlText(txtDate.Text) & StringDecryptor.Decrypt(130652) & SqlText(dr.Item(StringDecryptor.Decrypt(73320))) & StringDecryptor.Decrypt(4382)
                     End If
-                    cmdIns.CommandText += StringDecryptor.Decrypt(102218) & dr.Item(StringDecryptor.Decrypt(125944)) & StringDecryptor.Decrypt(102282) & dr.Item(StringDecryptor.Decrypt(96426)) & StringDecryptor.Decrypt(102310) & dr.Item(StringDecryptor.Decrypt(73320))
+                    cmdIns.CommandText += StringDecryptor.Decrypt(102218) & SqlText(dr.Item(StringDecryptor.Decrypt(125944))) & StringDecryptor.Decrypt(102282) & SqlText(dr.Item(StringDecryptor.Decrypt(96426))) & StringDecryptor.Decrypt(102310) & SqlText(dr.Item(StringDecryptor.Decrypt(73320)))
                     cmdIns.ExecuteNonQuery()
                 End If
             Next
@@ -140,6 +140,10 @@ Partial Public Class cbnEnteghal
             MySqlTrans.Dispose()
         End Try
     End Sub
+
+    Private Function SqlText(ByVal value As Object) As String
+        Return Convert.ToString(value).Replace("'", "''")
+    End Function
 
     Private Function CheckInformation() As Boolean
         colMab_txtLeave(Nothing, Nothing)
