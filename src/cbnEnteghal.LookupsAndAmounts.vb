@@ -32,11 +32,11 @@ Partial Public Class cbnEnteghal
             Dim dr As SqlDataReader = cmd.ExecuteReader
 
             Try
-                ' If no row matches, Read returns False and dr(0) throws, so the catch blanks both
-                ' cells.
+                ' If no row matches, Read returns False and reading a column throws, so the catch
+                ' blanks both cells.
                 dr.Read()
-                dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeTaf") = dr(0)
-                dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName") = dr(1)
+                If dr.FieldCount > 1 Then dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeTaf") = dr(0)
+                dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName") = dr(dr.FieldCount - 1)
             Catch ex As Exception
                 dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeTaf") = ""
                 dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName") = ""
@@ -46,8 +46,9 @@ Partial Public Class cbnEnteghal
             ' Cleared so the lookup runs only once after each code change.
             codeP1 = ""
         End If
-        ' An empty code always leaves an empty name, even when no lookup ran.
-        If dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeTaf").ToString = "" Then
+        ' With Ashkhas an empty code always leaves an empty name, even when no lookup ran; the
+        ' other forms' lookup gives no code.
+        If mformName = frmName.Ashkhas And dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeTaf").ToString = "" Then
             dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName") = ""
         End If
     End Sub
@@ -62,9 +63,9 @@ Partial Public Class cbnEnteghal
 
             Try
                 dr.Read()
-                dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeCodeTaf") = dr(0)
-                dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName2") = dr(1)
-                colCodeName2.txt = dr(1)
+                If dr.FieldCount > 1 Then dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeCodeTaf") = dr(0)
+                dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName2") = dr(dr.FieldCount - 1)
+                colCodeName2.txt = dr(dr.FieldCount - 1)
             Catch ex As Exception
                 dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeCodeTaf") = ""
                 dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName2") = ""
@@ -73,7 +74,7 @@ Partial Public Class cbnEnteghal
             End Try
             codeP2 = ""
         End If
-        If dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeCodeTaf").ToString = "" Then
+        If mformName = frmName.Ashkhas And dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("CodeCodeTaf").ToString = "" Then
             dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex).Item("TafsiliName2") = ""
         End If
     End Sub
