@@ -170,7 +170,7 @@ Partial Public Class cbnKhadamat
     End Sub
     Private Sub txtOjrat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtOjrat.KeyDown
         If e.KeyCode = Keys.Enter AndAlso txtShrh2.Enabled Then
-            txtOjrat.Focus()
+            txtShrh2.Focus()
         End If
     End Sub
 #End Region
