@@ -48,7 +48,7 @@ Partial Public Class cbnKhadamat
          " values (" & s_sanad & "," & _
         radif & ",'" & Replace(acc, "'", "''") & "','" & Replace(shrh, "'", "''") & "'," & _
         Class_Library.Functions.Money2Float(mabBed) & "," & _
-        Class_Library.Functions.Money2Int(mabBes) & "," & _
+        Class_Library.Functions.Money2Float(mabBes) & "," & _
         Kh_No & "," & SqlNumber(ArzBed) & "," & SqlNumber(ArzBes) & "," & _
         IIf(ArzType = "", "Null", "'" & Replace(ArzType, "'", "''") & "'") & ")"
     End Function
@@ -304,6 +304,7 @@ Partial Public Class cbnKhadamat
                     ' not dropped.
                     If Not CheckInformation() Then
                         e.Cancel = True
+                        Exit Sub
                     Else
                         btnSave_Click(Nothing, Nothing)
 
