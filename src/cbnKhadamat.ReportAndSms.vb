@@ -36,14 +36,16 @@ Partial Public Class cbnKhadamat
                 IIf(Prn_Msg.rowStr.Item("ShowDateTime") Or Prn_Msg.rowStr.Item("showTarikh"), "ساعت چاپ: " & clsGeneralModule.DateTime(), "")
             crParameterValues.Add(CrParameterDiscreteValue)
             ' The same value and collection objects are reused for every parameter below, so each
-            ' block sets Value before adding and applying.
+            ' block clears the collection and sets Value before adding and applying.
             rpt.DataDefinition.ParameterFields.Item("prmDateTime").ApplyCurrentValues(crParameterValues)
 
             CrParameterDiscreteValue.Value = IIf(Prn_Msg.rowCbn.Item("ShowHead"), sysLogin.CompanyName, "")
+            crParameterValues.Clear()
             crParameterValues.Add(CrParameterDiscreteValue)
             rpt.DataDefinition.ParameterFields.Item("prmTitle").ApplyCurrentValues(crParameterValues)
 
             CrParameterDiscreteValue.Value = KindVahed.K_Float
+            crParameterValues.Clear()
             crParameterValues.Add(CrParameterDiscreteValue)
             rpt.DataDefinition.ParameterFields.Item("prmKindVahed").ApplyCurrentValues(crParameterValues)
 
@@ -52,6 +54,7 @@ Partial Public Class cbnKhadamat
             Else
                 CrParameterDiscreteValue.Value = ""
             End If
+            crParameterValues.Clear()
             crParameterValues.Add(CrParameterDiscreteValue)
             rpt.DataDefinition.ParameterFields.Item("prmCaptionLabel").ApplyCurrentValues(crParameterValues)
 
@@ -60,6 +63,7 @@ Partial Public Class cbnKhadamat
             Else
                 CrParameterDiscreteValue.Value = ""
             End If
+            crParameterValues.Clear()
             crParameterValues.Add(CrParameterDiscreteValue)
             rpt.DataDefinition.ParameterFields.Item("prmCaptionEName").ApplyCurrentValues(crParameterValues)
 
@@ -105,7 +109,7 @@ Partial Public Class cbnKhadamat
             Dim strDate As String = clsGeneralModule.sysInfo.today.Substring(0, 10) & "/" & Date.Now.Hour & "/"
             Dim cmmnd As New SqlCommand("exec spi_SMS @Info", DBYear)
             cmmnd.Parameters.AddWithValue("@Info", strDate & Date.Now.Minute & "/" & ds1.Tables(1).Rows(0).Item(0).ToString & "/" & Message & "/" & _
-                                                      IIf(("لغو دریافت کالا می باشد" & txtDate.Text) > clsGeneralModule.sysInfo.today, "0", "2") & "/" & txtDate.Text & "/" & _
+                                                      IIf(txtDate.Text > clsGeneralModule.sysInfo.today, "0", "2") & "/" & txtDate.Text & "/" & _
                                                     ds1.Tables(0).Rows(0).Item("DocNo") & "/7")
             cmmnd.ExecuteNonQuery()
             MessageBox.ShowMessage("پیام ارسالی برای مشتری موفقیت آمیز بود.", MessageBox.MessageDlgType.Infomation)
