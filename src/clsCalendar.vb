@@ -34,11 +34,11 @@ Public Module clsCalendar
             End While
             ' With no matching notes Str_M is empty, Substring throws, and the catch returns an
             ' empty string.
-            Ret = Str_M.Substring(0, Str_M.Length - 3)
+            Ret = Str_M.Substring(0, Str_M.Length - 2)
         Catch ex As Exception
             Ret = ""
         Finally
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
         Return Ret
     End Function
