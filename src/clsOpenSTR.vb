@@ -26,6 +26,7 @@ Module clsOpenSTR
     Public WithEvents frmSabtSefaresh As انبار.strSabtSefaresh
     Private WithEvents frmAnalizTolid As انبار.strAnalizTolid
     Private WithEvents frmVahed As انبار.strParamtrVorodi
+    Private WithEvents frmMoshakhasatKala As انبار.strParamtrVorodi
     Private WithEvents frmTshKala As انبار.strTshKala
     Public WithEvents frmAnbarGardani As انبار.strListAnbarGardani
     Public WithEvents frmCalcMojEnd As انبار.strCalcMojEnd
@@ -139,12 +140,12 @@ Module clsOpenSTR
                     frmVahed.Activate()
                 End If
             Case r_Strings(1192) 'مشخصات کالا
-                If frmVahed Is Nothing Then
-                    frmVahed = New انبار.strParamtrVorodi(انبار.strParamtrVorodi.frmName.Kala)
-                    frmVahed.MdiParent = frmMain
-                    frmVahed.Show()
+                If frmMoshakhasatKala Is Nothing Then
+                    frmMoshakhasatKala = New انبار.strParamtrVorodi(انبار.strParamtrVorodi.frmName.Kala)
+                    frmMoshakhasatKala.MdiParent = frmMain
+                    frmMoshakhasatKala.Show()
                 Else
-                    frmVahed.Activate()
+                    frmMoshakhasatKala.Activate()
                 End If
             Case r_Strings(1216) 'مشخصات انبار
                 If frmAnbar Is Nothing Then
@@ -181,9 +182,11 @@ Module clsOpenSTR
                 ' copies one after another.
                 Dim All As New انبار.rptfrmStrAnbarGardani()
                 All.ShowDialog()
+                All.Dispose()
             Case r_Strings(1410)  'Anbar List Rpt
                 Dim List As New انبار.rptfrmStrAnbarList()
                 List.ShowDialog()
+                List.Dispose()
             Case r_Strings(1450) 'Factor Z amn
                 If frmRFactorShow Is Nothing Then
                     frmRFactorShow = New strFactorShow(frmMain, True)
@@ -197,39 +200,51 @@ Module clsOpenSTR
                 ' picks the report.
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.MoreHormoojodi)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(1558)  'MIS 4 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.NotOrdered)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(1598) 'MIS 5 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.CantMoveTime)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(1832) 'MIS 8 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.SalesDetailMojodi)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(1912) 'MIS 9 Rpt
                 Dim MIS9 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.AnbardariDetailFactor)
                 MIS9.ShowDialog()
+                MIS9.Dispose()
             Case r_Strings(1979) 'MIS 10 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.FaliData)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(2011) 'MIS 11 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMISForoshPrsn(انبار.rptfrmStrMISForoshPrsn.RptName.FactoeHayeSadereh)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(2044) 'MIS 11 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.TolidDirect)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(2106) 'MIS 12 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.MojodiMafroz)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(2175) 'ANALYZ_STR Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.ANALIZ_STR)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(2261) 'MIS_MAZAYA_STR Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.MAZAYA_STR)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             Case r_Strings(2381) 'MIS 15 Rpt
                 Dim MIS1 As New انبار.rptfrmStrMIS(انبار.rptfrmStrMIS.RptName.SandoghArz)
                 MIS1.ShowDialog()
+                MIS1.Dispose()
             ' Any name without a matching case shows the error text from r_Strings(1092) and opens
             ' nothing.
             Case Else
@@ -241,7 +256,7 @@ Module clsOpenSTR
     ''' assigned a new form. Clearing the field after Dispose is what lets the next OpenForms call
     ''' build a fresh copy instead of activating a disposed one.
     ''' </summary>
-    Sub MdiChild_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles frmMojodi.Closing, frmFactorsShow.Closing, frmSefaresh.Closing, frmSabtSefaresh.Closing, frmKAFactor.Closing, frmKala.Closing, frmMoshtari.Closing, frmCalcMojEnd.Closing, frmAnalizTolid.Closing, frmAnbarGardani.Closing, frmAnbar.Closing, frmVahed.Closing, frmGrpKala.Closing, frmGrpMoshtari.Closing, frmTshKala.Closing, frmRFactorShow.Closing, frmMoveMojodi.Closing
+    Sub MdiChild_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles frmMojodi.Closing, frmFactorsShow.Closing, frmSefaresh.Closing, frmSabtSefaresh.Closing, frmKAFactor.Closing, frmKala.Closing, frmMoshtari.Closing, frmCalcMojEnd.Closing, frmAnalizTolid.Closing, frmAnbarGardani.Closing, frmAnbar.Closing, frmVahed.Closing, frmGrpKala.Closing, frmGrpMoshtari.Closing, frmTshKala.Closing, frmRFactorShow.Closing, frmMoveMojodi.Closing, frmMoshakhasatKala.Closing
         ' A handler that runs earlier can cancel the close. The form then stays open, so its
         ' reference has to stay too. Disposing it here would leave a dead form on screen and a
         ' field that OpenForms would still try to activate.
@@ -287,6 +302,9 @@ Module clsOpenSTR
         ElseIf sender Is frmVahed Then
             frmVahed.Dispose()
             frmVahed = Nothing
+        ElseIf sender Is frmMoshakhasatKala Then
+            frmMoshakhasatKala.Dispose()
+            frmMoshakhasatKala = Nothing
         ElseIf sender Is frmGrpKala Then
             frmGrpKala.Dispose()
             frmGrpKala = Nothing
