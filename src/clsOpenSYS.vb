@@ -139,6 +139,7 @@ Module clsOpenSYS
                 If LockSystemFrm.DialogResult <> DialogResult.OK Then
                     Windows.Forms.Application.Exit()
                 End If
+                LockSystemFrm.Dispose()
             Case "تنظیمات عمومي سيستم"
                 Dim Options As New الماس.سیستمی.sysOptions
                 Options.ShowDialog()
@@ -199,9 +200,11 @@ Module clsOpenSYS
                         ' The year is taken only when the dialog returns OK. The status bar is
                         ' then refreshed to show it.
                         clsGeneralModule.DBYear = ChoseYear.DBYear
+                        ChoseYear.Dispose()
                         ChoseYear = Nothing
                         clsGeneralModule.frmMain.SetStatusBar()
                     End If
+                    If ChoseYear IsNot Nothing Then ChoseYear.Dispose()
                 End If
             Case "بررسي خطاهاي سرفصلهاي حسابداري"
                 If frmFixCoding Is Nothing Then
