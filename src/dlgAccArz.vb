@@ -91,10 +91,23 @@ Public Class dlgAccArz
         ' btnNew is designed with DialogResult Cancel, so clicking it would close this dialog;
         ' resetting to None keeps it open.
         Me.DialogResult = Windows.Forms.DialogResult.None
+        Dim DA As New SqlDataAdapter("select * from ArzType", DBBase)
+        Dim ds As New DataSet
+        Dim DR As DataRow
+        cmbArzType.Items.Clear()
+        aryEzual.Clear()
+        arySymbol.Clear()
+        DA.Fill(ds)
+        For Each DR In ds.Tables(0).Rows
+            aryEzual.Add(DR("Equal"))
+            arySymbol.Add(DR("Symbol"))
+            cmbArzType.AddItem(DR("Name"), CStr(DR("ID")))
+        Next
         dlgAccArz_Load(Nothing, Nothing)
     End Sub
 
     Private Sub cmbArzType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbArzType.SelectedIndexChanged
+        If cmbArzType.SelectedIndex < 0 Then Exit Sub
         txtEqual.Text = CStr(aryEzual(cmbArzType.SelectedIndex))
     End Sub
 
