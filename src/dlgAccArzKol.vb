@@ -96,13 +96,30 @@ Public Class dlgAccArzKol
             .ShowDialog()
             .Dispose()
         End With
+        LoadArzTypes()
         ' btnNew has DialogResult Cancel in the designer, so without this reset the click would
         ' close the dialog.
         Me.DialogResult = Windows.Forms.DialogResult.None
 
         dlgAccArz_Load(Nothing, Nothing)
     End Sub
+    Private Sub LoadArzTypes()
+        Dim adap As New SqlDataAdapter(AccArzSelectSql, DBBase)
+        Dim row As DataRow
+        Dim Ds As New DataSet
+        cmbArzType.Items.Clear()
+        aryEzual.Clear()
+        arySymbol.Clear()
+
+        adap.Fill(Ds)
+        For Each row In Ds.Tables(0).Rows
+            aryEzual.Add(row(Field_scheme_arzi_ezafi))
+            arySymbol.Add(row(Field_scheme_arzi_symbol))
+            cmbArzType.AddItem(row(Field_scheme_arzi_type), CStr(row(Field_arz_id)))
+        Next
+    End Sub
     Private Sub cmbArzType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbArzType.SelectedIndexChanged
+        If cmbArzType.SelectedIndex < 0 Then Exit Sub
         txtEqual.Text = CStr(aryEzual.Item(cmbArzType.SelectedIndex))
     End Sub
     Private Sub txtArz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArz.TextChanged
