@@ -59,6 +59,9 @@ Public Class dlgAccGetSanad
             End If
             rdrSanad.Close()
             Return False
+        Finally
+            rdrSanad.Close()
+            cmdSanadCheck.Dispose()
         End Try
     End Function
 
