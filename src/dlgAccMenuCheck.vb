@@ -193,7 +193,7 @@ Public Class dlgAccMenuCheck
                     ' dv.Find searches on the view's sort key, which cmbField sets to the same
                     ' field as _fieldName. With duplicate key values it lands on one of the
                     ' matching rows.
-                    cm.Position = dv.Find(drSATRS(h)(_fieldName))
+                    cm.Position = dv.Find(drSATRS(0)(_fieldName))
                     grdCode.[Select](cm.Position)
                     ' Resetting h lets the next F3 step on from the first match.
                     h = 0
