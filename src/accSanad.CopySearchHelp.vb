@@ -47,7 +47,7 @@ Partial Public Class accSanad
     Private Sub txtSanad_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtSanad.Leave
 
         ' Runs only when the typed number differs from the one kept in Tag.
-        If txtSanad.Text <> txtSanad.Tag And S_Sanad >= -1 Then
+        If txtSanad.Text <> txtSanad.Tag And S_Sanad >= -1 AndAlso ExistPayment(txtSanad.Text) Then
 
             ' An empty number or one without a bank payment leaves the form as it is.
             If ExistPayment(txtSanad.Text) = False Then
