@@ -44,8 +44,10 @@ Partial Public Class cbnEnteghal
             .cmbHsb.Text = curRow.Item("fld_Hesab").ToString
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 With Me
-                    If Not .IsUniqCheck(frmCheck.txtCheck.Text, Me.grdNghdBnk.CurrentCell.RowNumber) Then _
+                    If Not .IsUniqCheck(frmCheck.txtCheck.Text, Me.grdNghdBnk.CurrentCell.RowNumber) Then
+                        frmCheck.Dispose()
                         Exit Sub
+                    End If
                 End With
                 curRow.Item("fld_Code") = frmCheck.txtCheck.Text
                 curRow.Item("fld_Date") = frmCheck.txtDateC.Text
@@ -63,6 +65,7 @@ Partial Public Class cbnEnteghal
                 grdNghdBnk_CurrentRowChange(Nothing)
             End If
         End With
+        frmCheck.Dispose()
     End Sub
 
     ''' <summary>
@@ -85,7 +88,7 @@ Partial Public Class cbnEnteghal
         ElseIf (grdNghdBnk.CurrentCell.ColumnNumber = 1 AndAlso (e.KeyCode = Keys.F10 Or e.KeyCode = Keys.Space)) And Not grdNghdBnk.ReadOnly And Not colCode1.ReadOnly Then
             colCode1_btnClick(Nothing, Nothing)
 
-        ElseIf (grdNghdBnk.CurrentCell.ColumnNumber = 4 AndAlso (e.KeyCode = Keys.F10 Or e.KeyCode = Keys.Space)) And Not grdNghdBnk.ReadOnly And Not colCode1.ReadOnly Then
+        ElseIf (grdNghdBnk.CurrentCell.ColumnNumber = 4 AndAlso (e.KeyCode = Keys.F10 Or e.KeyCode = Keys.Space)) And Not grdNghdBnk.ReadOnly And Not colCode2.ReadOnly Then
             colCode2_btnClick(Nothing, Nothing)
 
         ElseIf e.KeyCode = Keys.F11 AndAlso mformName <> frmName.Ashkhas AndAlso Not grdNghdBnk.ReadOnly Then
@@ -113,12 +116,12 @@ Partial Public Class cbnEnteghal
         ElseIf e.Control And e.KeyCode = Keys.Delete And btnDelete.Visible Then
             btnDelete_Click(Nothing, Nothing)
 
-        ElseIf (Not colCode1.ReadOnly And grdNghdBnk.CurrentCell.ColumnNumber = 1 AndAlso Functions.KeyIsNumber(e.KeyValue)) Or _
-            e.KeyValue = 8 Or e.KeyValue = 13 Or e.KeyValue = 46 Then
+        ElseIf (Not colCode1.ReadOnly And grdNghdBnk.CurrentCell.ColumnNumber = 1) AndAlso (Functions.KeyIsNumber(e.KeyValue) Or _
+            e.KeyValue = 8 Or e.KeyValue = 13 Or e.KeyValue = 46) Then
             '8 BackSpace, 13 Enter, 46 Delete
             codeP1 &= e.KeyValue - 48
-        ElseIf (Not colCode2.ReadOnly And grdNghdBnk.CurrentCell.ColumnNumber = 4 AndAlso Functions.KeyIsNumber(e.KeyValue)) Or _
-            e.KeyValue = 8 Or e.KeyValue = 13 Or e.KeyValue = 46 Then
+        ElseIf (Not colCode2.ReadOnly And grdNghdBnk.CurrentCell.ColumnNumber = 4) AndAlso (Functions.KeyIsNumber(e.KeyValue) Or _
+            e.KeyValue = 8 Or e.KeyValue = 13 Or e.KeyValue = 46) Then
             '8 BackSpace, 13 Enter, 46 Delete
             codeP2 &= e.KeyValue - 48
         End If
