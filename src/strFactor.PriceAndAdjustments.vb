@@ -73,7 +73,7 @@ Partial Public Class strFactor
                 If KindVahed.K_Vahed = 2 Then
                     cntC += IIf(R.Item(C_CountC).ToString = "", 0, R.Item(C_CountC))
                 End If
-                If R.Item(C_Vazn).ToString = "" Or R.Item(C_Count).ToString Then weight += R.Item(C_Count) * IIf(R.Item(C_Vazn).ToString = "", 0, R.Item(C_Vazn))
+                If R.Item(C_Count).ToString <> "" Then weight += R.Item(C_Count) * IIf(R.Item(C_Vazn).ToString = "", 0, R.Item(C_Vazn))
             Next
             tslCount.Text = cntR & "·Ùí"
             tslCount2.Text = cntC & "·Ùí"
