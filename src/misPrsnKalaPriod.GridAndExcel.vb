@@ -25,43 +25,43 @@ Partial Public Class misPrsnKalaPriod
             If dtCbtPrsn.Rows.Count = 0 Then Exit Sub
 
             ' TypeF chooses which document form opens. Any other value opens nothing.
-            If dvCbtPrsn.Table.Rows(cm.Position)("TypeF") = "Factor" Then
+            If dvCbtPrsn(cm.Position)("TypeF") = "Factor" Then
                 With frmMain
                     .frmFactor = New strFactor(KindOfFactor)
                     .frmFactor.MdiParent = frmMain
-                    .frmFactor.F_Factor = dvCbtPrsn.Table.Rows(cm.Position)("F_F")
+                    .frmFactor.F_Factor = dvCbtPrsn(cm.Position)("F_F")
                     .frmFactor.Show()
                 End With
 
-            ElseIf dvCbtPrsn.Table.Rows(cm.Position)("TypeF") = "Sanad" Then
+            ElseIf dvCbtPrsn(cm.Position)("TypeF") = "Sanad" Then
                 With frmMain
                     .frmSanad = New accSanad
                     .frmSanad.MdiParent = frmMain
-                    .frmSanad.S_Sanad = dvCbtPrsn.Table.Rows(cm.Position)("S_No")
+                    .frmSanad.S_Sanad = dvCbtPrsn(cm.Position)("S_No")
                     .frmSanad.Show()
                 End With
 
-            ElseIf dvCbtPrsn.Table.Rows(cm.Position)("TypeF") = "Daryaft" Then
+            ElseIf dvCbtPrsn(cm.Position)("TypeF") = "Daryaft" Then
                 With frmMain
                     .frmD = New cbnDP(cbnDP.frmName.Daryaft)
                     .frmD.MdiParent = frmMain
-                    .frmD.P_No = dvCbtPrsn.Table.Rows(cm.Position)("S_No")
+                    .frmD.P_No = dvCbtPrsn(cm.Position)("S_No")
                     .frmD.Show()
                 End With
 
-            ElseIf dvCbtPrsn.Table.Rows(cm.Position)("TypeF") = "Pardakht" Then
+            ElseIf dvCbtPrsn(cm.Position)("TypeF") = "Pardakht" Then
                 With frmMain
                     .frmP = New cbnDP(cbnDP.frmName.Pardakht)
                     .frmP.MdiParent = frmMain
-                    .frmP.P_No = dvCbtPrsn.Table.Rows(cm.Position)("S_No")
+                    .frmP.P_No = dvCbtPrsn(cm.Position)("S_No")
                     .frmP.Show()
                 End With
 
-            ElseIf dvCbtPrsn.Table.Rows(cm.Position)("TypeF") = "Khadamat" Then
+            ElseIf dvCbtPrsn(cm.Position)("TypeF") = "Khadamat" Then
                 With frmMain
                     .frmKh = New cbnKhadamat(cbnKhadamat.frmName.Khadamat)
                     .frmKh.MdiParent = frmMain
-                    .frmKh.Kh_No = dvCbtPrsn.Table.Rows(cm.Position)("S_No")
+                    .frmKh.Kh_No = dvCbtPrsn(cm.Position)("S_No")
                     .frmKh.Show()
                 End With
             End If
@@ -75,7 +75,7 @@ Partial Public Class misPrsnKalaPriod
     ''' that enum's default value, 0.
     ''' </summary>
     Private Function KindOfFactor() As strFactor.FactorKinds
-        Select Case dvCbtPrsn.Table.Rows(cm.Position)("Factor")
+        Select Case dvCbtPrsn(cm.Position)("Factor")
             Case enuFactorKind.KharidKala
                 Return strFactor.FactorKinds.KharidKala
             Case enuFactorKind.RasidEnteghali
@@ -121,10 +121,10 @@ Partial Public Class misPrsnKalaPriod
             If e.KeyCode = Keys.Space Then
                 ' Space toggles ch between 0 and 1. Errors are swallowed, so a key press on an
                 ' empty grid does nothing.
-                If dvCbtPrsn.Table.Rows(grdCbtPrsn.CurrentRowIndex)("ch") = 0 Then
-                    dvCbtPrsn.Table.Rows(grdCbtPrsn.CurrentRowIndex)("ch") = 1
+                If dvCbtPrsn(grdCbtPrsn.CurrentRowIndex)("ch") = 0 Then
+                    dvCbtPrsn(grdCbtPrsn.CurrentRowIndex)("ch") = 1
                 Else
-                    dvCbtPrsn.Table.Rows(grdCbtPrsn.CurrentRowIndex)("ch") = 0
+                    dvCbtPrsn(grdCbtPrsn.CurrentRowIndex)("ch") = 0
                 End If
             End If
         Catch ex As Exception
