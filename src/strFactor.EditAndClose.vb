@@ -8,17 +8,14 @@ Partial Public Class strFactor
 
     Private Sub strFactor_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim res As DialogResult
-        ' An empty table skips the save prompt, the lock or reservation release, and the saved
-        ' combo setting.
-        If dtFactor.Rows.Count = 0 Then Exit Sub
-
-        If Not grdFactor.ReadOnly Then
+        ' An empty table skips the save prompt.
+        If Not grdFactor.ReadOnly AndAlso dtFactor.Rows.Count > 0 Then
             ' The save prompt appears only when the first row has a value in column 1.
             If dtFactor.Rows(0)(1).ToString <> "" Then
                 res = Class_Library.MessageBox.ShowMessage(Mess_TosaveData, Class_Library.MessageBox.MessageDlgType.YesNoCancel)
                 Select Case res
                     Case Windows.Forms.DialogResult.Yes
-                        If Not CheckInformation() Then e.Cancel = True Else btnSave_Click(Nothing, Nothing)
+                        If Not CheckInformation() Then e.Cancel = True : Exit Sub Else btnSave_Click(Nothing, Nothing)
                     Case Windows.Forms.DialogResult.No
                     Case Windows.Forms.DialogResult.Cancel : e.Cancel = True : Exit Sub
                 End Select
