@@ -67,7 +67,7 @@ Partial Public Class strFactor
                                                     ",'" & sAnbar & _
                                                     "','" & sTadil & _
                                                     "','" & sTadilK & _
-                                                    "','" & sTadilE, DBYear)
+                                                    "','" & sTadilE & "'", DBYear)
             adp.SelectCommand.Parameters.AddWithValue("@Acc1", txtAcc1.Text)
             adp.SelectCommand.Transaction = dbTran
             adp.Fill(dt_temp)
