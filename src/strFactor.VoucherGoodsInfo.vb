@@ -20,8 +20,8 @@ Partial Public Class strFactor
         accBed = "'" & (accBed & "").Replace("'", "''") & "'"
         accBes = "'" & (accBes & "").Replace("'", "''") & "'"
         Return "Insert Into Sanad (S_Sanad,RadifSanad,AccBed,AccBes,Shrh,Mab)" & _
-                            "Values(" & s_sanad & "," & radif & "," & accBed & ",'" & shrh & "'," & SetMoneyNumeric(Money2Float(mab)) & "," & F_Factor & _
-                            ");Insert Into Sanad (S_Sanad,RadifSanad,AccBes,AccBed,Shrh,Bes)Values(" & s_sanad & "," & radif + 1 & "," & accBes & ",'" & shrh & "'," & SetMoneyNumeric(Money2Float(mab)) & "," & F_Factor & ");"
+                            "Values(" & s_sanad & "," & radif & "," & accBed & "," & accBes & ",'" & shrh & "'," & SetMoneyNumeric(Money2Float(mab)) & _
+                            ");Insert Into Sanad (S_Sanad,RadifSanad,AccBes,AccBed,Shrh,Bes)Values(" & s_sanad & "," & radif + 1 & "," & accBes & "," & accBed & ",'" & shrh & "'," & SetMoneyNumeric(Money2Float(mab)) & ");"
     End Function
 
     ''' <summary>
@@ -132,21 +132,21 @@ Partial Public Class strFactor
                     ElseIf Factor = FactorKinds.KharidKala Or Factor = FactorKinds.MarjoKharid Or Factor = FactorKinds.RasidAnbar Then
                         lblLastdateforosh.Text = "تاريخ آخرين خريد"
                         txtLastForosh.Text = IIf(dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh") Is DBNull.Value, CalcLastKharidM(Kalacode, txtAcc2.Text, txtDate.Text), dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh"))
-                        txtLastdateForosh.Text = IIf(dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh") Is DBNull.Value, CalcLastdateKharid(Kalacode, txtAcc1.Text, txtDate.Text), dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh"))
+                        txtLastdateForosh.Text = CalcLastdateKharid(Kalacode, txtAcc1.Text, txtDate.Text)
                         ' A blank account is passed as 0. The last argument is 1 here and 10 in
                         ' the sales branch.
                         txtLastdarsad.Text = CalcLastdatedarsad(Kalacode, IIf(txtAcc2.Text.Trim() = "", 0, txtAcc2.Text), 1)
                     Else
                         lblLastdateforosh.Text = "تاريخ آخرين فروش"
                         txtLastForosh.Text = IIf(dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh") Is DBNull.Value, CalcLastForoshM(Kalacode, txtAcc2.Text, txtDate.Text), dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh"))
-                        txtLastdateForosh.Text = IIf(dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh") Is DBNull.Value, CalcLastdateForosh(Kalacode, txtAcc2.Text, txtDate.Text), dtFactor.Rows(grdFactor.CurrentRowIndex)("LastForosh"))
+                        txtLastdateForosh.Text = CalcLastdateForosh(Kalacode, txtAcc2.Text, txtDate.Text)
                         txtLastdarsad.Text = CalcLastdatedarsad(Kalacode, IIf(txtAcc2.Text.Trim() = "", 0, txtAcc2.Text), 10)
                     End If
                 End If
 
                 If txtLastKharid.Visible = True Then
                     txtLastKharid.Text = IIf(dtFactor.Rows(grdFactor.CurrentRowIndex)("LastKharid") Is DBNull.Value, CalcLastKharid(Kalacode, txtAcc1.Text, txtDate.Text), dtFactor.Rows(grdFactor.CurrentRowIndex)("LastKharid"))
-                    txtLastdateKharid.Text = IIf(dtFactor.Rows(grdFactor.CurrentRowIndex)("LastKharid") Is DBNull.Value, CalcLastdateKharid(Kalacode, txtAcc1.Text, txtDate.Text), dtFactor.Rows(grdFactor.CurrentRowIndex)("LastKharid"))
+                    txtLastdateKharid.Text = CalcLastdateKharid(Kalacode, txtAcc1.Text, txtDate.Text)
                 End If
             Catch
             End Try
