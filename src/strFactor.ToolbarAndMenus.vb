@@ -76,8 +76,8 @@ Partial Public Class strFactor
         If txtNo.Text = "" And txtNo.Tag = "" Then Exit Sub
         If txtNo.Text = "" Then txtNo.Text = txtNo.Tag
         Dim dr As SqlDataReader
-        Dim Sqls As New SqlCommand("Select Min(no) From Factor_A Where no < " + fKind.ToString + _
-                        " And code = @no", DBYear)
+        Dim Sqls As New SqlCommand("Select Max(no) From Factor_A Where code = " + fKind.ToString + _
+                        " And no < @no", DBYear)
         Sqls.Parameters.AddWithValue("@no", txtNo.Text)
         dr = Sqls.ExecuteReader
         Try
@@ -108,8 +108,8 @@ Partial Public Class strFactor
         If txtNo.Text = "" And txtNo.Tag = "" Then Exit Sub
         If txtNo.Text = "" Then txtNo.Text = txtNo.Tag
         Dim dr As SqlDataReader
-        Dim Sqls As New SqlCommand("Select Max(no) From Factor_A Where no > " + fKind.ToString + _
-                         " And code = @no", DBYear)
+        Dim Sqls As New SqlCommand("Select Min(no) From Factor_A Where code = " + fKind.ToString + _
+                         " And no > @no", DBYear)
         Sqls.Parameters.AddWithValue("@no", txtNo.Text)
         dr = Sqls.ExecuteReader
         Try
@@ -171,7 +171,7 @@ Partial Public Class strFactor
             If CBool(dr(0)) Then Return True
         Catch ex As Exception
         Finally
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
         Return False
     End Function
