@@ -11,7 +11,7 @@ Partial Public Class strFactor
         Try
             ' Uses the same MoavenBarname flag as the report choice below, so the procedure and
             ' the report layout stay paired.
-            Dim cmd As New SqlDataAdapter("EXEC " & IIf(Prn_Msg.rowStr("MoavenBarname()"), "@Sh_HavaleFani", "@Sh_Havale") & " " & "6" & "," & "11" & "," & F_Factor & "," & "'" & IIf(isArz, "HavaleArz", "HavaleFani") & "','" & "Str_TotalCount" & "','" & F_Factor & "','" & "Str_Info" & F_Factor & "'," & F_Factor & "," & "0" & F_Factor & "," & sysLogin.CompanyID, DBYear)
+            Dim cmd As New SqlDataAdapter("EXEC " & IIf(Prn_Msg.rowStr("MoavenBarname()"), "Sh_HavaleFani", "Sh_Havale") & " " & "6" & "," & "11" & "," & F_Factor & "," & "'" & IIf(isArz, "HavaleArz", "HavaleFani") & "','" & "Str_TotalCount" & "','" & F_Factor & "','" & "Str_Info" & F_Factor & "'," & F_Factor & "," & "0" & F_Factor & "," & sysLogin.CompanyID, DBYear)
             Dim ds As New DataSet, filter As String = ""
             Dim x As Integer = 0
 
@@ -21,9 +21,9 @@ Partial Public Class strFactor
             Dim paramvalue As New ParameterDiscreteValue
             ' K_Vahed 1 picks a layout by MoavenBarname, 2 picks the two-unit layout, and any
             ' other value falls through to rptStr3VHavale.
-            Dim rpt As ReportDocument = IIf(KindVahed.K_Vahed = 1, _
-                                            IIf(Prn_Msg.rowStr("MoavenBarname()"), New انبار.rptStr1VHavaleFani, New انبار.rptStr1VHavale), _
-                                            IIf(KindVahed.K_Vahed = 2, New انبار.rptStr2VHavale, New انبار.rptStr3VHavale))
+            Dim rpt As ReportDocument = If(KindVahed.K_Vahed = 1, _
+                                            If(Prn_Msg.rowStr("MoavenBarname()"), CType(New انبار.rptStr1VHavaleFani, ReportDocument), New انبار.rptStr1VHavale), _
+                                            If(KindVahed.K_Vahed = 2, CType(New انبار.rptStr2VHavale, ReportDocument), New انبار.rptStr3VHavale))
 
             ' The result sets are crossed: report table 0 takes the procedure's second result set
             ' and report table 1 takes the first. The procedure's output order must match this.
@@ -96,12 +96,16 @@ Partial Public Class strFactor
             If Prn_Msg.rowStr("ChkPrnFa") Then
                 ' One copy, collated, pages 1 to 1.
                 rpt.PrintToPrinter(1, True, 1, 1)
+                TempFrmHavale.Dispose()
+                TempFrmHavale = Nothing
             Else
-                TempFrmHavale.Text = IIf(Factor = FactorKinds.KharidKala, "فاکتور فروش کالا", IIf(Factor = FactorKinds.HavaleAnbar Or Factor = FactorKinds.HavaleMasraf, "", "چاپ سند ")) & factorName & " " & txtNo.Text
+                TempFrmHavale.Text = IIf(Factor = FactorKinds.KharidKala, "فاکتور خرید کالا", IIf(Factor = FactorKinds.HavaleAnbar Or Factor = FactorKinds.HavaleMasraf, "", "چاپ سند ")) & factorName & " " & txtNo.Text
                 TempFrmHavale.ShowDialog()
                 TempFrmHavale.Dispose()
                 TempFrmHavale = Nothing
             End If
+            rpt.Close()
+            rpt.Dispose()
         Catch ex As Exception
             ' Any failure only ends the loading indicator. No message is shown.
             frmMain.EndLoadReport(hIndxRpt)
