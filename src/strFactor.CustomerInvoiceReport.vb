@@ -185,6 +185,8 @@ Partial Public Class strFactor
                 Catch ex As Exception
 
                 End Try
+                frmReport.Dispose()
+                frmReport = Nothing
             Else
                 frmReport.Text = factorName & "-" & txtNo.Text
                 frmReport.ShowDialog()
