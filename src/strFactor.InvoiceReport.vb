@@ -13,6 +13,7 @@ Partial Public Class strFactor
         Dim dst As DataSet
         Dim dp As SqlClient.SqlDataAdapter
         Dim ShowCommand As String
+        Dim rpt As ReportDocument = Nothing
 
         Try
             If is8Estandard Then
@@ -128,23 +129,21 @@ Partial Public Class strFactor
                         End If
                     End If
             End Select
-            Dim rpt As ReportDocument
             Dim params As CrystalDecisions.Shared.ParameterValues = New CrystalDecisions.Shared.ParameterValues
             Dim pDisVal As CrystalDecisions.Shared.ParameterDiscreteValue = New CrystalDecisions.Shared.ParameterDiscreteValue
-            ' IIf evaluates all of its arguments, so every report object named in this expression
-            ' is constructed on each call. Only the selected one is kept.
-            rpt = IIf(isA5, New انبار.rptStr1V_A5, _
-                    IIf(is8Estandard, _
-                        IIf(Prn_Msg.rowStr("BarCode"), IIf(Prn_Msg.rowStr("Tozihat"), New انبار.rptStr8cmEstandardLeftt, New انبار.rptStr8cmEstandardLeft), IIf(Prn_Msg.rowStr("Tozihat"), New انبار.rptStr8cmEstandardt, New انبار.rptStr8cmEstandard)), _
-                        IIf(isEstandard, IIf(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard, IIf(KindVahed.K_Vahed = 3, New انبار.rptStr3VEstandard, New انبار.rptStr2VEstandard)), _
-                            IIf(isEstandard2, IIf(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard2, IIf(KindVahed.K_Vahed = 3, New انبار.rptStr3VEstandard2, New انبار.rptStr2VEstandard2)), _
-                                IIf(isArz, IIf(KindVahed.K_Vahed = 1, New انبار.rptStr1VArz, New انبار.rptStr2VArz), _
-                                    IIf(Prn_Msg.rowStr("Tozihat"), IIf(Prn_Msg.rowStr("BarCode"), New انبار.rptStr8cmEstandardLeft, New انبار.rptStr8cmEstandard), _
-                                        IIf(KindVahed.K_Vahed = 1, _
-                                            IIf(Prn_Msg.rowStr("KiloGram") And Prn_Msg.rowStr("Tozihat") = False, New انبار.rptStr1VFani, _
-                                                IIf(Prn_Msg.rowStr("Tozihat") And Prn_Msg.rowStr("KiloGram") = False, New انبار.rptStr1VDrsd, _
-                                                    IIf(Prn_Msg.rowStr("Tozihat") And Prn_Msg.rowStr("KiloGram"), New انبار.rptStr1VFani_drsad, New انبار.rptStr1V))), _
-                                            IIf(KindVahed.K_Vahed = 2, IIf(Prn_Msg.rowStr("Tozihat"), New انبار.rptStr2VDrsd, New انبار.rptStr2V), New انبار.rptStr3V))))))))
+            ' If evaluates only the chosen branch, so only the selected report object in this
+            ' expression is constructed on each call.
+            rpt = If(isA5, New انبار.rptStr1V_A5, _
+                    If(is8Estandard, _
+                        If(Prn_Msg.rowStr("BarCode"), If(Prn_Msg.rowStr("Tozihat"), New انبار.rptStr8cmEstandardLeftt, New انبار.rptStr8cmEstandardLeft), If(Prn_Msg.rowStr("Tozihat"), New انبار.rptStr8cmEstandardt, New انبار.rptStr8cmEstandard)), _
+                        If(isEstandard, If(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard, If(KindVahed.K_Vahed = 3, New انبار.rptStr3VEstandard, New انبار.rptStr2VEstandard)), _
+                            If(isEstandard2, If(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard2, If(KindVahed.K_Vahed = 3, New انبار.rptStr3VEstandard2, New انبار.rptStr2VEstandard2)), _
+                                If(isArz, If(KindVahed.K_Vahed = 1, New انبار.rptStr1VArz, New انبار.rptStr2VArz), _
+                                        If(KindVahed.K_Vahed = 1, _
+                                            If(Prn_Msg.rowStr("KiloGram") And Prn_Msg.rowStr("Tozihat") = False, New انبار.rptStr1VFani, _
+                                                If(Prn_Msg.rowStr("Tozihat") And Prn_Msg.rowStr("KiloGram") = False, New انبار.rptStr1VDrsd, _
+                                                    If(Prn_Msg.rowStr("Tozihat") And Prn_Msg.rowStr("KiloGram"), New انبار.rptStr1VFani_drsad, New انبار.rptStr1V))), _
+                                            If(KindVahed.K_Vahed = 2, If(Prn_Msg.rowStr("Tozihat"), New انبار.rptStr2VDrsd, New انبار.rptStr2V), New انبار.rptStr3V)))))))
 
             ' The balance is computed only for a voucher with a client code that is neither
             ' currency nor PishFactor. It is written into the header row before that row is bound.
@@ -191,7 +190,7 @@ Partial Public Class strFactor
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Shnase_Eqtesadi").ApplyCurrentValues(params)
 
-            pDisVal.Value = IIf(sysLogin.Economy <> "", "شماره ثبت:" & sysLogin.sabt, "")
+            pDisVal.Value = IIf(sysLogin.sabt <> "", "شماره ثبت:" & sysLogin.sabt, "")
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Shomare_sabt").ApplyCurrentValues(params)
 
@@ -260,9 +259,9 @@ Partial Public Class strFactor
             frmMain.EndLoadReport(indxRpt)
             indxRpt = Nothing
             If Prn_Msg.rowStr("Print") Or Prn_Msg.rowStr("printall") Then
-                ' Prints 2 collated copies when FaktorMotefaregeh is set, otherwise 1. The last
-                ' page printed equals the subreport count.
-                rpt.PrintToPrinter(IIf(Prn_Msg.rowStr("FaktorMotefaregeh"), 2, 1), True, 1, rpt.Subreports.Count)
+                ' Prints 2 collated copies when FaktorMotefaregeh is set, otherwise 1. All pages
+                ' are printed.
+                rpt.PrintToPrinter(IIf(Prn_Msg.rowStr("FaktorMotefaregeh"), 2, 1), True, 0, 0)
                 Try
                     ' A failure of this command is ignored, so the printout is not followed by an
                     ' error message.
@@ -284,6 +283,11 @@ Partial Public Class strFactor
             frmMain.EndLoadReport(indxRpt)
             indxRpt = Nothing
             MsgBox(Ex.Message, MsgBoxStyle.Critical, "خطا")
+        Finally
+            If rpt IsNot Nothing Then
+                rpt.Close()
+                rpt.Dispose()
+            End If
         End Try
     End Sub
 End Class
