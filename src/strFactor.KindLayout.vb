@@ -270,12 +270,12 @@ Partial Public Class strFactor
         ' The currency invoice menu is shown only when K_Vahed is below 3.
         frmMain.فاکتورارزیToolStripMenuItem.Visible = IIf(KindVahed.K_Vahed < 3, True, False)
         If Not Prn_Msg.rowStr("AvailableForosh") Then
+            ' Built from factorName, so the menu caption follows whatever title lblTitle ended up
+            ' with.
+            frmMain.فاکتورفروشToolStripMenuItem.Text = "توليد - " & factorName
         Else
             frmMain.فاکتورفروشToolStripMenuItem.Text = "پیش فاکتور فروش"
         End If
-        ' Built from factorName, so the menu caption follows whatever title lblTitle ended up
-        ' with.
-        frmMain.فاکتورفروشToolStripMenuItem.Text = "توليد - " & factorName
 
 
         Me.tslTitleCnt.Visible = Prn_Msg.rowStr("AvailableTedad")
