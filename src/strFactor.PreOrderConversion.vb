@@ -32,7 +32,7 @@ Partial Public Class strFactor
         End Try
         dr.Close()
         Try
-            cmd.CommandText = "insert into Anbar_PishSefaresh (Serial, SefareshSerial,Number,TarikhTahvil_Shamsi,Year,Date,Accept) values (" & Sefaresh & "," & Pish & ",@Number," & F_Factor & ",1,0,0)"
+            cmd.CommandText = "insert into Anbar_PishSefaresh (Serial, SefareshSerial,Number,TarikhTahvil_Shamsi,Year,Date,Accept) values (" & Pish & "," & Sefaresh & ",@Number," & F_Factor & ",1,0,0)"
             cmd.Parameters.AddWithValue("@Number", txtNo.Text)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -60,7 +60,7 @@ Partial Public Class strFactor
                     ' ValueTotal is column 1 times the invoice quantity over column 3; for
                     ' example, 10 / (5 / 2) = 4 when column 1 is 10, column 3 is 5 and the
                     ' quantity is 2.
-                    sqlstr += "(" & Sefaresh & "," & i & "," & dr2.Item(0) & "," & (dr2.Item(1) / (dr2.Item(3) / vahed)) & "," & dr2.Item(2) & "," & ",0,0),"
+                    sqlstr += "(" & Sefaresh & "," & i & "," & dr2.Item(0) & "," & (dr2.Item(1) / (dr2.Item(3) / vahed)) & "," & dr2.Item(2) & "," & "NULL,0,0),"
                     i += 1
                     sqlstr &= " "
                     ' The running total is ValueTotal times column 2 summed over every line, and
@@ -68,6 +68,7 @@ Partial Public Class strFactor
                     SumTedadPish += ((dr2.Item(1) / (dr2.Item(3) / vahed)) * dr2.Item(2))
                 End While
             Catch ex As Exception
+                dr2.Close()
                 Class_Library.MessageBox.ShowMessage("ذخیره سازی با مشکل رو به رو شده است", Class_Library.MessageBox.MessageDlgType.Error)
                 Exit Sub
             End Try
@@ -76,11 +77,12 @@ Partial Public Class strFactor
         Next
         Try
             ' All product lines go into one multi-row insert, so any error drops every line at
-            ' once, and the empty catch lets the success message below show regardless.
-            cmd.CommandText = sqlstr.Substring(0, Len(sqlstr) - 3)
+            ' once, and the error is reported instead of the success message below.
+            cmd.CommandText = sqlstr.Substring(0, Len(sqlstr) - 2)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            Class_Library.MessageBox.ShowMessage("ذخیره سازی با مشکل رو به رو شده است", Class_Library.MessageBox.MessageDlgType.Error)
+            Exit Sub
         End Try
         Try
             cmd.CommandText = "update Anbar_PishSefaresh set DeliveredValue=" & SumTedadPish & ", CancelValue=" & SumTedadPish & " where Serial=" & Pish
@@ -114,13 +116,17 @@ Partial Public Class strFactor
                 Dim Pish As Integer
                 Try
                     Dr.Read()
-                    ' A missing row or a NULL sanad leaves Pish at 0, and the rebuild below then
-                    ' runs under serial 0.
+                    ' A missing row or a NULL sanad leaves Pish at 0, and a new pre-order is then
+                    ' made by havalemasraf instead of a rebuild.
                     Pish = Dr.Item(0)
                 Catch
                     Pish = 0
                 End Try
                 Dr.Close()
+                If Pish = 0 Then
+                    Call havalemasraf()
+                    Exit Sub
+                End If
 
                 ' cmdDelFactor runs with the stored pre-order serial and the current user before
                 ' the rows are inserted again under that same serial.
@@ -152,7 +158,7 @@ Partial Public Class strFactor
                     Dim dr4 As SqlClient.SqlDataReader = cmd2.ExecuteReader
                     Try
                         While dr4.Read
-                            sqlstr += "(" & Pish & "," & Pish2 & "," & dr4.Item(0) & "," & (dr4.Item(1) / (dr4.Item(3) / tedadKala)) & "," & dr4.Item(2) & "," & ",0,0),"
+                            sqlstr += "(" & Pish & "," & Pish2 & "," & dr4.Item(0) & "," & (dr4.Item(1) / (dr4.Item(3) / tedadKala)) & "," & dr4.Item(2) & "," & "NULL,0,0),"
                             Pish2 += 1
                             sqlstr &= " "
                             SumTedadPish += ((dr4.Item(1) / (dr4.Item(3) / tedadKala)) * dr4.Item(2))
@@ -162,12 +168,12 @@ Partial Public Class strFactor
                     dr4.Close()
                 Next
                 Try
-                    cmd3.CommandText = sqlstr.Substring(0, Len(sqlstr) - 3)
+                    cmd3.CommandText = sqlstr.Substring(0, Len(sqlstr) - 2)
                     cmd3.ExecuteNonQuery()
                 Catch ex As Exception
                 End Try
                 Try
-                    cmd3.CommandText = "update Anbar_PishSefaresh set DeliveredValue=" & SumTedadPish & ", CancelValue=" & SumTedadPish & " where Serial=@Serial"
+                    cmd3.CommandText = "update Anbar_PishSefaresh set DeliveredValue=" & SumTedadPish & ", CancelValue=" & SumTedadPish & " where Serial=" & Pish
                     cmd3.ExecuteNonQuery()
                 Catch ex As Exception
 
@@ -201,7 +207,7 @@ Partial Public Class strFactor
         If Class_Library.MessageBox.ShowMessage("در صورت تائيد  و سند بشماره هاي ز  سنوات در حال تبديل هستند آيا با تبديل  اين سند موافق هستيد ؟", Class_Library.MessageBox.MessageDlgType.Confirmation) = DialogResult.Cancel Then
             str = "insert into offline_Factor select D_Item0, D_Item1, D_Item2 ,D_Item3, D_Item4 ,D_Item5 ,D_Item6 ,D_Item7 ,D_Item8 ,D_Item9 , " & (ComNo).ToString & ", " & ComCode.ToString & ", " & F_Factor & ", D_Item13, D_Item14, D_Item15, D_Item16 from Anbar_factorD Where H_Serial=" & F_Factor
         Else
-            str = "insert into Anbar_Factor select " & ComCode & ", " & ComNo & ", S_Item2, S_Item3, S_Item4, S_Item5, S_Item6, S_Item7, S_Item8, S_Item9, S_Item10 Where S_Serial=" & F_Factor
+            str = "insert into Anbar_Factor select " & ComCode & ", " & ComNo & ", S_Item2, S_Item3, S_Item4, S_Item5, S_Item6, S_Item7, S_Item8, S_Item9, S_Item10 from Anbar_Factor Where S_Serial=" & F_Factor
         End If
         Dim odrcmd As New SqlClient.SqlCommand(str, clsGeneralModule.DBYear)
         ' The reservation is released before the insert runs, so it is freed even when the insert
