@@ -126,13 +126,13 @@ Partial Public Class strFactor
             ' One batch returns three result sets, read below by position: 0 is TBL_SaveID, 1 is
             ' the account view and 2 is the phone lookup. The view name is built from fKind, so a
             ' view must exist for each kind this form is opened with.
-            Dim da As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("SELECT * FROM TBL_SaveID ; SELECT *,Acc02NewName FROM VIW_ACCS_" & fKind & " ; SELECT PhoneNos FROM VIW_ACCS_" & fKind & " Where Porsant_NO=@PorsantNo And Acc01=@Acc01", DBYear)
+            Dim da As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("SELECT * FROM TBL_SaveID ; SELECT *,Acc02NewName FROM VIW_ACCS_" & fKind & " Where Porsant_NO=@PorsantNo And Acc01=@Acc01 ; SELECT PhoneNos FROM VIW_ACCS_" & fKind & " Where Porsant_NO=@PorsantNo And Acc01=@Acc01", DBYear)
             da.SelectCommand.Parameters.AddWithValue("@PorsantNo", txtNo.Text)
             da.SelectCommand.Parameters.AddWithValue("@Acc01", txtAcc2.Text)
             da.Fill(dc)
 
             ' A blank phone number stops here, before anything is written to TBL_SMS.
-            If dc.Tables(2).Rows(0)(0).ToString = "" Then
+            If dc.Tables(2).Rows.Count = 0 OrElse dc.Tables(2).Rows(0)(0).ToString = "" Then
                 Class_Library.MessageBox.ShowMessage("شماره تلفن معتبر نمی باشد", Class_Library.MessageBox.MessageDlgType.Error)
 
                 Exit Sub
