@@ -241,10 +241,10 @@ Partial Public Class strFactor
         Dim fs As System.IO.FileStream
         If System.IO.File.Exists(Application.StartupPath & "\steelseries.jpg") Then
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\steelseries.jpg", IO.FileMode.Open)
+            fs = New System.IO.FileStream(Application.StartupPath & "\steelseries.jpg", IO.FileMode.Open, IO.FileAccess.Read)
 
         Else
-            fs = New System.IO.FileStream(Application.StartupPath & "\Fentedor.jpg", IO.FileMode.Open)
+            fs = New System.IO.FileStream(Application.StartupPath & "\Fentedor.jpg", IO.FileMode.Open, IO.FileAccess.Read)
         End If
         Dim br As New System.IO.BinaryReader(fs)
         Dim bytes(fs.Length) As Byte
