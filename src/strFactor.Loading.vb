@@ -228,7 +228,7 @@ Partial Public Class strFactor
     Function MaxSerial(ByVal WhereFiled As String, ByVal WhereVaue As String, ByVal DB As SqlClient.SqlConnection) As Integer
         Dim cmd As New SqlClient.SqlCommand(" SElect iSNUll(Max(Cast(Serial AS INT)),0) from F1" & 2 & " WHERE " & WhereFiled & "=@WhereValue" & _
                     " and Serial like ('%'+CAST((SELECT MAX(Cast(Serial AS INT)) FROM F1" & 2 & " WHERE " & WhereFiled & "=@WhereValue" & _
-            ") AS NVARCHAR(50))+'%' ) ORDER BY No ", DB)
+            ") AS NVARCHAR(50))+'%' ) ", DB)
         cmd.Parameters.AddWithValue("@WhereValue", WhereVaue)
 
         Dim dr As SqlClient.SqlDataReader = Nothing
