@@ -12,7 +12,7 @@ Partial Public Class strFactor : Inherits clsForm
 #Region "部分 Visual Basic 窗体中的变量的事件处理程序"
     ''' <summary>
     ''' When the popup returns a title, fills the current grid row from the Kala record; the popup
-    ''' is disposed on every path except the early exit for an item already in the grid.
+    ''' is disposed on every path, including the early exit for an item already in the grid.
     ''' </summary>
     Private Sub PopupKala_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupKala.Closed
 
@@ -22,7 +22,10 @@ Partial Public Class strFactor : Inherits clsForm
             End If
             ' An item already in another row stops the pick here, so the current row keeps its old
             ' values.
-            If ExistKala(PopupKala.returnCode, grdFactor.CurrentRowIndex) Then Exit Sub
+            If ExistKala(PopupKala.returnCode, grdFactor.CurrentRowIndex) Then
+                PopupKala.Dispose()
+                Exit Sub
+            End If
             dtFactor.Rows(grdFactor.CurrentRowIndex).Item("Kala_Code") = PopupKala.returnCode
             dtFactor.Rows(grdFactor.CurrentRowIndex).Item("Kala_Name") = PopupKala.returnTitle
             Dim myCmd1 As New SqlCommand("Select * From Kala Where Code= @Code", DBYear)
@@ -96,7 +99,7 @@ Partial Public Class strFactor : Inherits clsForm
         If txtAcc1.Text = "" Then
             txtAccName1.Text = ""
         Else
-            Dim myCmd1 As New SqlCommand("Select Acc From Account Where Acc= @Acc", DBYear)
+            Dim myCmd1 As New SqlCommand("Select Sanadname, En_Padid2 From Account Where Acc= @Acc", DBYear)
             myCmd1.Parameters.AddWithValue("@Acc", txtAcc1.Text)
             Dim myReader1 As SqlDataReader = myCmd1.ExecuteReader
             Try
@@ -245,7 +248,7 @@ Partial Public Class strFactor : Inherits clsForm
     End Sub
 
     ''' <summary>
-    ''' On a match, column 0 (Code) goes into txtPorsantName and column 1 (Name) into
+    ''' On a match, column 1 (Name) goes into txtPorsantName and column 0 (Code) into
     ''' txtPorsant.Tag; txtPorsantMab is cleared only when the code is empty.
     ''' </summary>
     Private Sub txtPorsant_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPorsant.Leave
@@ -263,8 +266,8 @@ Partial Public Class strFactor : Inherits clsForm
                 txtPorsantName.Tag = ""
                 txtPorsant.Tag = ""
                 myReader1.Read()
-                txtPorsantName.Text = myReader1(0)
-                txtPorsant.Tag = myReader1(1)
+                txtPorsantName.Text = myReader1(1)
+                txtPorsant.Tag = myReader1(0)
             Catch
             End Try
             myReader1.Close()
