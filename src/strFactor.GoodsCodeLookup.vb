@@ -39,14 +39,14 @@ Partial Public Class strFactor
             End If
             ' This exit comes before codeKala is cleared, so the entered code is kept for the next
             ' leave.
-            If ExistKala(colKala.txt, grdFactor.CurrentRowIndex) Then Exit Sub
+            If ExistKala(CStr(IIf(find, codeKala, colKala.txt)), grdFactor.CurrentRowIndex) Then Exit Sub
 
             ' Purchase, purchase-return and warehouse-receipt documents read from KalaTbl; sales,
             ' sales-return and warehouse-issue documents read from vwKalaMande.
             Dim readKaladig As New SqlCommand("SELECT * FROM " & IIf(Factor = FactorKinds.KharidKala Or Factor = FactorKinds.MarjoKharid Or Factor = FactorKinds.RasidAnbar, "KalaTbl", IIf(Factor = FactorKinds.ForoshKala Or Factor = FactorKinds.MarjoForosh Or Factor = FactorKinds.HavaleAnbar, "vwKalaMande", "")) & " WHERE CodeKala=@CodeKala OR Barcode=@CodeKala", DBYear)
             ' One parameter matches either the item code or the barcode; only the first returned
             ' row is used.
-            readKaladig.Parameters.AddWithValue("@CodeKala", colKala.txt)
+            readKaladig.Parameters.AddWithValue("@CodeKala", CStr(IIf(find, codeKala, colKala.txt)))
             Dim readKala As SqlDataReader = readKaladig.ExecuteReader
             Try
                 ' When nothing matches, Read returns False and the first column access throws, so
