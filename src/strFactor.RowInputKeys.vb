@@ -63,7 +63,7 @@ Partial Public Class strFactor
         ArrayData = Split(txtDarsad.Text, ".")
         Try
             ' A percentage such as "150.0" has integer part 150 and is reset to "0".
-            If Int(ArrayData(0)) >= 100 And Int(ArrayData(1)) >= 0 Then
+            If Int(ArrayData(0)) >= 100 And (ArrayData.Length = 1 OrElse Int(ArrayData(1)) >= 0) Then
                 txtDarsad.Text = "0"
 
             End If
@@ -255,7 +255,9 @@ Partial Public Class strFactor
                 ' Chr of the OemMinus key value is not "-", so the dash is added explicitly.
                 Case Keys.OemMinus
                     codeKala = codeKala & "-"
-                Case Keys.ShiftKey, Keys.Delete, Keys.Back
+                Case Keys.NumPad0 To Keys.NumPad9
+                    codeKala = codeKala & CStr(CInt(e.KeyCode) - CInt(Keys.NumPad0))
+                Case Keys.ShiftKey, Keys.Delete, Keys.Back, Keys.Enter, Keys.Tab, Keys.Left, Keys.Right, Keys.Up, Keys.Down
                 Case Else
                     codeKala = codeKala & Chr(e.KeyValue)
             End Select
