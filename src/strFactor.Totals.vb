@@ -133,7 +133,7 @@ Partial Public Class strFactor
                 End If
             End If
 
-            lblMabKol.Text = Functions.Float2Money(SetMoneyNumeric(SumMabKol) + Functions.Float2Money(lblEzafat.Text) - Functions.Float2Money(lblKosorat.Text) + Functions.Float2Money(lblAvarez.Text) + Functions.Float2Money(lblMaliat.Text))
+            lblMabKol.Text = Functions.Float2Money(SetMoneyNumeric(SumMabKol) + Functions.Money2Float(lblEzafat.Text) - Functions.Money2Float(lblKosorat.Text) + Functions.Money2Float(lblAvarez.Text) + Functions.Money2Float(lblMaliat.Text))
             WriteKalaMab()
         Catch ex As Exception
         End Try
