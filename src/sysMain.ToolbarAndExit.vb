@@ -192,9 +192,9 @@ Partial Public Class sysMain
             Try
 
 
-                ' Only the folder of the temp file name is used. GetTempFileName also creates a
-                ' zero-byte file there.
-                Dim strTempFolder As String = Path.GetDirectoryName(My.Computer.FileSystem.GetTempFileName()) + "\"
+                ' Only the temp folder is used. GetTempPath already ends with a backslash and
+                ' creates no file there.
+                Dim strTempFolder As String = Path.GetTempPath()
                 ' Slashes are not allowed in a folder name, so a date like "yyyy/mm/dd" becomes
                 ' the subfolder "yyyy_mm_dd". This gives one backup folder per day.
                 Dim strTempBackupFolder As String = sysInfo.backupPath + "\" + sysInfo.today.Replace("/", "_")
