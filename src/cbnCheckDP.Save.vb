@@ -171,7 +171,7 @@ Partial Public Class cbnCheckDP
             Dim k As Integer = 1
             For Each dr In dt2.Rows
                 ' When CodeAcc_Dh is 0, the account part is empty. Ref_Dh 0, 3, 5, 7 or 8 appends
-                ' @Date, so Ref_Dh 3 yields "@Acc2,3 + @Date".
+                ' @Date, so Ref_Dh 3 yields "@Acc2,'3' + @Date".
                 MyCommand.CommandText = "insert into Acc_VGhesab select " & k & "," & i & "," & kind & "," & dr("BedMab") & _
                     "," & dr("Ref_Dh") & "," & dr("MabNet_Dh") & "," & dr("Ghabel_TahvilBank_Dh") & _
                     "," & IsNullTextInt(dr("CodeZimanat_ChekBaloon_Dh").ToString) & _
