@@ -192,7 +192,7 @@ Partial Public Class sysMain
             Try
 
 
-                ' Only the temp folder is used. GetTempPath already ends with a backslash and
+                ' Only the temp folder is used. GetTempPath already ends with a directory separator and
                 ' creates no file there.
                 Dim strTempFolder As String = Path.GetTempPath()
                 ' Slashes are not allowed in a folder name, so a date like "yyyy/mm/dd" becomes
