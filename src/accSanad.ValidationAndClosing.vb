@@ -29,7 +29,6 @@ Partial Public Class accSanad
         If PopupShrh.returnTitle <> "" Then
             dtSanad.Rows(grdSanad.CurrentRowIndex)("shrh") = PopupShrh.returnTitle
             colShrh.txt = PopupShrh.returnTitle
-            ' The empty-title guard above keeps this index at zero or more.
             colShrh.TextBox.SelectionStart = colShrh.txt.Length
             colShrh.TextBox.Focus()
         End If
