@@ -133,39 +133,47 @@ Namespace الماس
                 rpt.DataDefinition.ParameterFields("F_P_No").ApplyCurrentValues(crParameterVlues)
 
                 crParameterDiscreteValue.Value = txtDate.Text
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("F_t_Date").ApplyCurrentValues(crParameterVlues)
 
 
                 crParameterDiscreteValue.Value = txtMarkaz.Text
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("F_t_Values").ApplyCurrentValues(crParameterVlues)
 
                 crParameterDiscreteValue.Value = txtNumber
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("F_AccID").ApplyCurrentValues(crParameterVlues)
 
 
                 crParameterDiscreteValue.Value = txtName
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("F_AccName").ApplyCurrentValues(crParameterVlues)
 
                 ' The company name is printed only when the print settings row enables it.
                 ' Otherwise an empty string is passed.
                 crParameterDiscreteValue.Value = IIf(Prn_Msg.rowCbn("F_CompanyName"), sysLogin.CompanyName, "")
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("CompanyName").ApplyCurrentValues(crParameterVlues)
 
                 crParameterDiscreteValue.Value = KindVahed.K_Float
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("KV").ApplyCurrentValues(crParameterVlues)
 
                 '-----------------------------------------------------------------------
                 crParameterDiscreteValue.Value = IIf(mformName = frmName.Pardakhti, "فرم پیش پرداخت", IIf(printDaryafti = _printDaryafti.VosolVagozari, "برگه وصول و واگزاری", "فرم دریافت "))
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("t_Where").ApplyCurrentValues(crParameterVlues)
                 '----------------------------------------------------------------------
                 crParameterDiscreteValue.Value = clsGeneralModule.DateTime()
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("Time1").ApplyCurrentValues(crParameterVlues)
 
@@ -176,6 +184,7 @@ Namespace الماس
                 Else
                     crParameterDiscreteValue.Value = ""
                 End If
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("HHeader").ApplyCurrentValues(crParameterVlues)
                 If Prn_Msg.rowCbn("F_Footer") Then
@@ -183,6 +192,7 @@ Namespace الماس
                 Else
                     crParameterDiscreteValue.Value = ""
                 End If
+                crParameterVlues.Clear()
                 crParameterVlues.Add(crParameterDiscreteValue)
                 rpt.DataDefinition.ParameterFields("HFooter").ApplyCurrentValues(crParameterVlues)
 

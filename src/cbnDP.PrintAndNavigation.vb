@@ -125,12 +125,15 @@ Partial Public Class cbnDP
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("DayaftPardakhtNo").ApplyCurrentValues(PValue)
             ParValue.Value = txtDate.Text
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("SanadDate").ApplyCurrentValues(PValue)
             ParValue.Value = txtMarkaz.Text
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("Markaz").ApplyCurrentValues(PValue)
             ParValue.Value = txtMoshtariTitle.Text
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("moshtari").ApplyCurrentValues(PValue)
 
@@ -140,9 +143,11 @@ Partial Public Class cbnDP
             ParValue.Value = CStr(IIf(Prn_Msg.rowStr("ShowSanadDate"), ShToMi(GetDate), "") _
                         & IIf(Prn_Msg.rowStr("ShowMachine") Or Prn_Msg.rowStr("ShowSanadDate"), _
                                 "   " & DateTime, ""))
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("DateMachine").ApplyCurrentValues(PValue)
             ParValue.Value = IIf(Prn_Msg.rowCbn("ShowCompanyName"), sysLogin.CompanyName, "")
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("CompanyName").ApplyCurrentValues(PValue)
 
@@ -150,6 +155,7 @@ Partial Public Class cbnDP
 
             ' ... set main report :
             ParValue.Value = KindVahed.K_Float
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("KMain").ApplyCurrentValues(PValue)
             ' When a currency is not selected for printing, the Riyal and Dinar titles are
@@ -159,6 +165,7 @@ Partial Public Class cbnDP
             Else
                 ParValue.Value = UVahed.Riyal_Title
             End If
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("Currency").ApplyCurrentValues(PValue)
             If CBool(Prn_Msg.rowCbn("ShowSubCurrency")) Then
@@ -166,6 +173,7 @@ Partial Public Class cbnDP
             Else
                 ParValue.Value = UVahed.Dinar_Title
             End If
+            PValue.Clear()
             PValue.Add(ParValue)
             mRpt.DataDefinition.ParameterFields("SubCurrency").ApplyCurrentValues(PValue)
 

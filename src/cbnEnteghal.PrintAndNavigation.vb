@@ -177,35 +177,43 @@ Partial Public Class cbnEnteghal
             rpt.DataDefinition.ParameterFields("No").ApplyCurrentValues(Values)
 
             pvalue.Value = txtDate.Text
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("Date").ApplyCurrentValues(Values)
 
             pvalue.Value = KindVahed.K_Float
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("Company").ApplyCurrentValues(Values)
 
             pvalue.Value = txtMarkaz.Text
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("Markaz").ApplyCurrentValues(Values)
 
             pvalue.Value = IIf(Me.mformName = frmName.Ashkhas, "کارت", IIf(Me.mformName = frmName.PCheckM, "نقدی بانکی حقوق", "نقدی بازیافت"))
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("Title").ApplyCurrentValues(Values)
 
 
             pvalue.Value = colCodeName1.HeaderText
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("colCode1").ApplyCurrentValues(Values)
 
             pvalue.Value = colCodeName2.HeaderText
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("colCode2").ApplyCurrentValues(Values)
 
             pvalue.Value = IIf(Prn_Msg.rowStr("PRINT_DATE"), clsDate.ShToMi(GetDate()), "") & IIf(Prn_Msg.rowStr("MESSAGE_B") Or Prn_Msg.rowStr("PRINT_DATE"), "   " & clsGeneralModule.DateTime(), "")
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("fild_msg").ApplyCurrentValues(Values)
 
             pvalue.Value = IIf(Prn_Msg.rowCbn("COMPANY"), sysLogin.CompanyName, "")
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("fild_company").ApplyCurrentValues(Values)
 
@@ -214,6 +222,7 @@ Partial Public Class cbnEnteghal
             Else
                 pvalue.Value = " "
             End If
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("defin_b").ApplyCurrentValues(Values)
 
@@ -222,6 +231,7 @@ Partial Public Class cbnEnteghal
             Else
                 pvalue.Value = " "
             End If
+            Values.Clear()
             Values.Add(pvalue)
             rpt.DataDefinition.ParameterFields("defin_h").ApplyCurrentValues(Values)
 

@@ -296,26 +296,33 @@ Public Class misTarazPrsn
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(4).ApplyCurrentValues(pv)
             pdv.Value = ""
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(5).ApplyCurrentValues(pv)
             pdv.Value = ""
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(6).ApplyCurrentValues(pv)
             pdv.Value = clsGeneralModule.KindVahed.K_Float
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(1).ApplyCurrentValues(pv)
             pdv.Value = "تــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــــ  را  ز ما بــــــــــــــخـــــــــــــــــــــــــریـــد ..........!"
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(9).ApplyCurrentValues(pv)
             ' The report's end date follows the same rule as the filter: a value containing "/" is
             ' sent as blank.
             pdv.Value = IIf(InStr(txtDateTo.Text, "/") = 0, txtDateTo.Text, "")
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(10).ApplyCurrentValues(pv)
             pdv.Value = Prn_Msg.rowStr(_msg_.ChapBaHead)
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(8).ApplyCurrentValues(pv)
             pdv.Value = IIf(Prn_Msg.rowAcc(_acc_.Manager) = True, sysLogin.CompanyName, "")
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(30).ApplyCurrentValues(pv)
             If Prn_Msg.rowAcc(_acc_.Signer1) = True Then
@@ -323,6 +330,7 @@ Public Class misTarazPrsn
             Else
                 pdv.Value = ""
             End If
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(31).ApplyCurrentValues(pv)
             If Prn_Msg.rowAcc(_acc_.Signer2) = True Then
@@ -330,6 +338,7 @@ Public Class misTarazPrsn
             Else
                 pdv.Value = ""
             End If
+            pv.Clear()
             pv.Add(pdv)
             crBank.DataDefinition.ParameterFields.Item(32).ApplyCurrentValues(pv)
 

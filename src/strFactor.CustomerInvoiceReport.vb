@@ -99,6 +99,7 @@ Partial Public Class strFactor
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("BalaySar").ApplyCurrentValues(ParameterValues)
             ParameterDiscreteValue.Value = KindVahed.K_Float
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("Float").ApplyCurrentValues(ParameterValues)
             ' A failure on PinSize alone is ignored, so the remaining parameters still get set.
@@ -106,38 +107,47 @@ Partial Public Class strFactor
             ' the outer Catch.
             Try
                 ParameterDiscreteValue.Value = Prn_Msg.rowStr("PinSize")
+                ParameterValues.Clear()
                 ParameterValues.Add(ParameterDiscreteValue)
                 ReportType.DataDefinition.ParameterFields("PinSize").ApplyCurrentValues(ParameterValues)
             Catch ex As Exception
                 'ÇÍÊãÇáÇ ÊÚÑíÝ äÔÏå
             End Try
             ParameterDiscreteValue.Value = KindVahed.K_RGHM
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("RGHM").ApplyCurrentValues(ParameterValues)
             ParameterDiscreteValue.Value = IIf(sysLogin.Economy <> "", "ˆì ÇÞÊÕÇÏ ÕæÑÊ ÇãÑæÒ ÎæÏÏÇÑí ÇÒ ÎÑíÏÇÑ ãáí ÇÞÊÕÇÏ ˆÇÒÇÑ ÌãåæÑí ÇÓáÇãí ÈÑ ÇÓÇÓ ŞæÇäíä æ ŞæÑÑÇÊ ÏáÊ ÈæÏå ÇÓÊˆÏÇá ÇÓÊ." & sysLogin.Economy, "")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("Economy").ApplyCurrentValues(ParameterValues)
             ParameterDiscreteValue.Value = IIf(sysLogin.Economy <> "", "Ìåä ÊáÇÔ æ ÊæÓÚå ÕäÚÊ ÏÑ ˆÇÒÇÑ ÇíÑÇä <img src='Media\Image\Economy.gif'>" & sysLogin.sabt, "")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("IranEcono").ApplyCurrentValues(ParameterValues)
             ' Foreign-currency and proforma invoices always pass 0 for IsFax and IsEmail, whatever
             ' the print settings say.
             ParameterDiscreteValue.Value = IIf(isArz Or Factor = FactorKinds.PishFactor, 0, Prn_Msg.rowStr("IsFax"))
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("IsFax").ApplyCurrentValues(ParameterValues)
             ParameterDiscreteValue.Value = IIf(isArz Or Factor = FactorKinds.PishFactor, 0, Prn_Msg.rowStr("IsEmail"))
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("IsEmail").ApplyCurrentValues(ParameterValues)
             ParameterDiscreteValue.Value = Prn_Msg.rowStr("Header1")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("Header1").ApplyCurrentValues(ParameterValues)
             ParameterDiscreteValue.Value = Prn_Msg.rowStr("Header2")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ' Header2 feeds the report's Footer parameter.
             ReportType.DataDefinition.ParameterFields("Footer").ApplyCurrentValues(ParameterValues)
 
 
             ParameterDiscreteValue.Value = AddressTxt
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("AddressTxt").ApplyCurrentValues(ParameterValues)
 
@@ -145,10 +155,12 @@ Partial Public Class strFactor
             ' With both date flags set, the result is "shamsi#gregorian#time". With only one flag,
             ' it is "date#time". With neither, it is empty.
             ParameterDiscreteValue.Value = IIf(Prn_Msg.rowStr("IsDate"), clsDate.ShamsiFullDate(DtSt.Tables(0).Rows(0).Item("F_Date").ToString), "") & IIf(Prn_Msg.rowStr("IsDate") And Prn_Msg.rowStr("EnDate"), "#", "") & IIf(Prn_Msg.rowStr("EnDate"), clsDate.ShToMi(DtSt.Tables(0).Rows(0).Item("F_Date").ToString), "") & IIf(Prn_Msg.rowStr("IsDate") Or Prn_Msg.rowStr("EnDate"), "#" + DtSt.Tables(0).Rows(0).Item("F_Time").ToString, "")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("F_Date").ApplyCurrentValues(ParameterValues)
 
             ParameterDiscreteValue.Value = IIf(Prn_Msg.rowStr("IsCopyWrite"), sysLogin.CompanyName, "")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("CopyRight").ApplyCurrentValues(ParameterValues)
             If Prn_Msg.rowStr("TmOtherDesign") Then
@@ -156,12 +168,14 @@ Partial Public Class strFactor
             Else
                 ParameterDiscreteValue.Value = "-"
             End If
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("OtherRight").ApplyCurrentValues(ParameterValues)
 
             '--------Qr Bar Code&Other Title
             ParameterDiscreteValue.Value = ""
             If Prn_Msg.rowStr("CaptionQr") Then ParameterDiscreteValue.Value = Prn_Msg.rowStr("CaptionQr1")
+            ParameterValues.Clear()
             ParameterValues.Add(ParameterDiscreteValue)
             ReportType.DataDefinition.ParameterFields("QRBARCODE").ApplyCurrentValues(ParameterValues)
 

@@ -171,48 +171,58 @@ Partial Public Class strFactor
             rpt.DataDefinition.ParameterFields("Dar_Attention").ApplyCurrentValues(params)
 
             pDisVal.Value = KindVahed.K_Float
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Txt_TedadMavad").ApplyCurrentValues(params)
             ' Layouts without a Tedad_Mavad parameter throw here. The error is ignored so the
             ' remaining parameters still get set.
             Try
                 pDisVal.Value = Prn_Msg.rowStr("Tedad_Mavad")
+                params.Clear()
                 params.Add(pDisVal)
                 rpt.DataDefinition.ParameterFields("Tedad_Mavad").ApplyCurrentValues(params)
             Catch ex1 As Exception
             End Try
 
             pDisVal.Value = KindVahed.K_RGHM
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Txt_Vaziat").ApplyCurrentValues(params)
 
             pDisVal.Value = IIf(sysLogin.Economy <> "", "شناسه اقتصادي:" & sysLogin.Economy, "")
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Shnase_Eqtesadi").ApplyCurrentValues(params)
 
             pDisVal.Value = IIf(sysLogin.sabt <> "", "شماره ثبت:" & sysLogin.sabt, "")
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Shomare_sabt").ApplyCurrentValues(params)
 
             ' GheymateKol takes the KiloGram setting and ShowPrice takes the Tozihat setting. Both
             ' are forced to 0 for currency vouchers and PishFactor.
             pDisVal.Value = IIf(isArz Or Factor = FactorKinds.PishFactor, 0, Prn_Msg.rowStr("KiloGram"))
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("GheymateKol").ApplyCurrentValues(params)
 
             pDisVal.Value = IIf(isArz Or Factor = FactorKinds.PishFactor, 0, Prn_Msg.rowStr("Tozihat"))
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("ShowPrice").ApplyCurrentValues(params)
 
             pDisVal.Value = Prn_Msg.rowStr("Title")
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Txt_Title").ApplyCurrentValues(params)
 
             pDisVal.Value = Prn_Msg.rowStr("TitleDown")
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Titledown").ApplyCurrentValues(params)
 
             pDisVal.Value = Tozihat2
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Tozihat2").ApplyCurrentValues(params)
 
@@ -223,10 +233,12 @@ Partial Public Class strFactor
                             & IIf(Prn_Msg.rowStr("Date") And Prn_Msg.rowStr("Time"), " ", "") _
                             & IIf(Prn_Msg.rowStr("Time"), clsDate.ShToMi(dst.Tables(0).Rows(0).Item("Tarikh").ToString), "") _
                             & IIf(Prn_Msg.rowStr("Date") Or Prn_Msg.rowStr("Time"), " " & dst.Tables(0).Rows(0).Item("Saat").ToString, "")
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("ShowDate").ApplyCurrentValues(params)
 
             pDisVal.Value = IIf(Prn_Msg.rowStr("ShowCompany"), sysLogin.CompanyName, "")
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Spr").ApplyCurrentValues(params)
 
@@ -235,6 +247,7 @@ Partial Public Class strFactor
             Else
                 pDisVal.Value = " شماره "
             End If
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Txt_Note").ApplyCurrentValues(params)
 
@@ -242,6 +255,7 @@ Partial Public Class strFactor
             If Prn_Msg.rowStr("ShowAttention") Then
                 pDisVal.Value = Prn_Msg.rowStr("Attention")
             End If
+            params.Clear()
             params.Add(pDisVal)
             rpt.DataDefinition.ParameterFields("Txt_Attention").ApplyCurrentValues(params)
 

@@ -35,20 +35,25 @@ Partial Public Class strFactor
             rpt.DataDefinition.ParameterFields("PARA_EconomyCode").ApplyCurrentValues(paramvalues)
 
             paramvalue.Value = IIf(sysLogin.Economy <> "", "ثبت : " & sysLogin.sabt, "")
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_Sabt").ApplyCurrentValues(paramvalues)
 
             paramvalue.Value = Prn_Msg.rowStr("StrExtraInfo")
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("strExtraInfo").ApplyCurrentValues(paramvalues)
 
             paramvalue.Value = Prn_Msg.rowStr("StrVahed")
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_VAHED").ApplyCurrentValues(paramvalues)
             paramvalue.Value = KindVahed.K_RGHM
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_RGHM").ApplyCurrentValues(paramvalues)
             paramvalue.Value = Prn_Msg.rowStr("StrVahedFa")
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_FormName").ApplyCurrentValues(paramvalues)
 
@@ -63,10 +68,12 @@ Partial Public Class strFactor
                IIf(Prn_Msg.rowStr("StrFromDate"), clsDate.ShToMi(ds.Tables(0).Rows(0)("DAT_FromDate").ToString), "") & _
                IIf(Prn_Msg.rowStr("StrBarname") _
                Or Prn_Msg.rowStr("StrFromDate"), ChrW(13) & "     " & ds.Tables(0).Rows(0)("VCR_Barname").ToString, "")
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_Barname").ApplyCurrentValues(paramvalues)
 
             paramvalue.Value = IIf(Prn_Msg.rowStr("StrNameSherkat"), sysLogin.CompanyName, "")
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_NameSherkat").ApplyCurrentValues(paramvalues)
 
@@ -75,6 +82,7 @@ Partial Public Class strFactor
             Else
                 paramvalue.Value = " "
             End If
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_BrkTanzim").ApplyCurrentValues(paramvalues)
 
@@ -82,6 +90,7 @@ Partial Public Class strFactor
             If Prn_Msg.rowStr("StrTanzimKonandeFa") Then
                 paramvalue.Value = Prn_Msg.rowStr("StrTanzimKonandeVa")
             End If
+            paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_TanzimKonandeFa").ApplyCurrentValues(paramvalues)
 
