@@ -183,6 +183,7 @@ Partial Public Class cbnDP
             frm.ShowDialog()
             frm.Dispose()
             frm = Nothing
+            mRpt.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, r_Message(47554))
         End Try

@@ -247,6 +247,7 @@ Partial Public Class cbnEnteghal
             frm.ShowDialog()
             frm.Dispose()
             frm = Nothing
+            rpt.Dispose()
         Catch ex As Exception
             frmMain.EndLoadReport(indxRpt)
             indxRpt = Nothing

@@ -77,6 +77,7 @@ Partial Public Class cbnKhadamat
             FView.ShowDialog()
             FView.Dispose()
             FView = Nothing
+            rpt.Dispose()
         Catch ex As Exception
             frmMain.EndLoadReport(indxRpt)
             indxRpt = Nothing

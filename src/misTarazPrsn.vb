@@ -354,6 +354,7 @@ Public Class misTarazPrsn
             x.ShowDialog()
             x.Dispose()
             x = Nothing
+            crBank.Dispose()
         Catch ex As Exception
             frmMain.EndLoadReport(indxRpt)
             indxRpt = Nothing

@@ -65,17 +65,17 @@ Partial Public Class strFactor
             Dim ReportType As ReportDocument
             Dim ParameterValues As New ParameterValues
             Dim ParameterDiscreteValue As New ParameterDiscreteValue
-            ' IIf evaluates every argument, so each report class in this expression is
-            ' instantiated on every call. Only the selected one is kept.
-            ReportType = IIf(is8Estandard, IIf(Prn_Msg.rowStr("PrintMoeen"), New انبار.rptStr8cmEstandardLeft, New انبار.rptStr8cmEstandard),
-                             IIf(isEstandard, IIf(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard, New انبار.rptStr2VEstandard),
-                                 IIf(isEstandard2, IIf(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard, New انبار.rptStr2VEstandard),
-                             IIf(isArz, IIf(KindVahed.K_Vahed = 1, New انبار.rptStr1VArz, New انبار.rptStr2VArz),
-                             IIf(Prn_Msg.rowStr("IsAddresPrn") And is8Estandard, IIf(Prn_Msg.rowStr("PrintMoeen"), New انبار.rptStr8cmEstandardLeft, New انبار.rptStr8cmEstandard),
-                         IIf(KindVahed.K_Vahed = 1, IIf(Prn_Msg.rowStr("IsFani") And Prn_Msg.rowStr("MovaghatBar") = False, New انبار.rptStr1VFani,
-                         IIf(Prn_Msg.rowStr("MovaghatBar") And Prn_Msg.rowStr("IsFani") = False, New انبار.rptStr1VDrsd,
-                         IIf(Prn_Msg.rowStr("MovaghatBar") And Prn_Msg.rowStr("IsFani"), New انبار.rptStr1VFani_drsad,
-                         New انبار.rptStr1V))), IIf(KindVahed.K_Vahed = 2, IIf(Prn_Msg.rowStr("MovaghatBar"), New انبار.rptStr2VDrsd, New انبار.rptStr2V), New انبار.rptStr3V)))))))
+            ' If evaluates only the chosen branch, so only the selected report class in this
+            ' expression is instantiated on each call.
+            ReportType = If(is8Estandard, If(Prn_Msg.rowStr("PrintMoeen"), New انبار.rptStr8cmEstandardLeft, New انبار.rptStr8cmEstandard),
+                             If(isEstandard, If(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard, New انبار.rptStr2VEstandard),
+                                 If(isEstandard2, If(KindVahed.K_Vahed = 1, New انبار.rptStr1VEstandard, New انبار.rptStr2VEstandard),
+                             If(isArz, If(KindVahed.K_Vahed = 1, New انبار.rptStr1VArz, New انبار.rptStr2VArz),
+                             If(Prn_Msg.rowStr("IsAddresPrn") And is8Estandard, If(Prn_Msg.rowStr("PrintMoeen"), New انبار.rptStr8cmEstandardLeft, New انبار.rptStr8cmEstandard),
+                         If(KindVahed.K_Vahed = 1, If(Prn_Msg.rowStr("IsFani") And Prn_Msg.rowStr("MovaghatBar") = False, New انبار.rptStr1VFani,
+                         If(Prn_Msg.rowStr("MovaghatBar") And Prn_Msg.rowStr("IsFani") = False, New انبار.rptStr1VDrsd,
+                         If(Prn_Msg.rowStr("MovaghatBar") And Prn_Msg.rowStr("IsFani"), New انبار.rptStr1VFani_drsad,
+                         New انبار.rptStr1V))), If(KindVahed.K_Vahed = 2, If(Prn_Msg.rowStr("MovaghatBar"), New انبار.rptStr2VDrsd, New انبار.rptStr2V), New انبار.rptStr3V)))))))
             ' The balance is computed only for invoices that have an account code and are neither
             ' foreign-currency nor proforma. It must be stored in Est before the table is bound
             ' below.
@@ -208,6 +208,8 @@ Partial Public Class strFactor
                 frmReport = Nothing
 
             End If
+            ReportType.Close()
+            ReportType.Dispose()
             ' EndLoadReport runs on both the success and the failure path.
             frmMain.EndLoadReport(indxRpt)
             indxRpt = Nothing
