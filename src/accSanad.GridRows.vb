@@ -173,7 +173,7 @@ Partial Public Class accSanad
                 lblTitleMon.Text = ""
                 lblTitleTaf.Text = ""
             Finally
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             lblMandeAcc.Text = ""
             lblMandeAcc.Tag = S_Code

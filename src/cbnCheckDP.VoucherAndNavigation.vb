@@ -98,7 +98,7 @@ Partial Public Class cbnCheckDP
             dis_no = dataReader(0)
         Catch ex As Exception
         Finally
-            dataReader.Close()
+            If dataReader IsNot Nothing Then dataReader.Close()
         End Try
         Return 0
     End Function

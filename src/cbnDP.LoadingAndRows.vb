@@ -303,7 +303,7 @@ Partial Public Class cbnDP
         Catch
             codeACC = ""
         Finally
-            drAcc.Close()
+            If drAcc IsNot Nothing Then drAcc.Close()
         End Try
         Return codeACC
     End Function

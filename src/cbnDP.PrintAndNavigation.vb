@@ -84,7 +84,7 @@ Partial Public Class cbnDP
             If dr(0) Then Return True
         Catch
         Finally
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Function
 

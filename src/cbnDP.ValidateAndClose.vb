@@ -180,7 +180,7 @@ Partial Public Class cbnDP
                 ' An unknown code leaves an empty title, which CheckInformation rejects.
                 dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)("HesabTitle") = ""
             Finally
-                dr.Close()
+                If dr IsNot Nothing Then dr.Close()
             End Try
             codeP = ""
             dtNghdBnk.Rows(grdNghdBnk.CurrentRowIndex)("Sharh") = DBNull.Value

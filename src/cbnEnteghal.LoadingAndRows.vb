@@ -330,7 +330,7 @@ Partial Public Class cbnEnteghal
         Catch
             codeACC = ""
         Finally
-            R.Close()
+            If R IsNot Nothing Then R.Close()
         End Try
         Return codeACC
     End Function

@@ -41,7 +41,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return 1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
     Public Function Max(ByVal ColumnName As String, ByVal TableName As String, ByVal Chr As String, ByVal User As String, Optional ByVal WhereFiled As String = "", Optional ByVal WhereVaue As String = "") As Integer
@@ -94,7 +94,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return 1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
 
@@ -111,7 +111,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return 1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
             ConnectString.Close()
         End Try
     End Function
@@ -126,7 +126,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return 1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
     Public Function Max(ByVal ColumnName As String, ByVal TableName As String, ByVal Where As String, ByVal DB As SqlConnection) As Integer
@@ -139,7 +139,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return 1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
 
@@ -154,7 +154,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return -1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
     Public Function Set_C_sabt()
@@ -168,7 +168,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return -1
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
     Public Function IsClosedYear() As Boolean
@@ -471,7 +471,7 @@ Public Module clsGeneralModule
         Catch ex As Exception
             Return MiToSh(Date.Today.Year, Date.Today.Month, Date.Today.Day)
         Finally
-            myReader.Close()
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Function
     Public Function GetDaySh(ByVal _DayM As Integer) As Integer

@@ -592,7 +592,7 @@ Module clsOpenEmp
         Catch ex As SqlClient.SqlException
             Class_Library.MessageBox.ShowMessage(ex.Message, Class_Library.MessageBox.MessageDlgType.eError)
         Finally
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
         If c <= 1 Then Exit Sub
 

@@ -149,7 +149,7 @@ Partial Public Class strFactor
         Catch ex As Exception
 
         Finally
-            dataReader.Close()
+            If dataReader IsNot Nothing Then dataReader.Close()
         End Try
     End Function
 

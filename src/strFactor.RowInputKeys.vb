@@ -50,7 +50,7 @@ Partial Public Class strFactor
             lblArzSymbol.Tag = rd.Item(2)
         Catch ex As Exception
         Finally
-            rd.Close()
+            If rd IsNot Nothing Then rd.Close()
         End Try
     End Function
 
