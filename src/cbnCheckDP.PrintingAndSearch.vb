@@ -27,7 +27,7 @@ Namespace الماس
         Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
             ' Acts only when the number differs from the one last loaded, which is kept in Tag. A
             ' number with no saved document leaves the form as it is.
-            If txtNo.Text <> txtNo.Tag And P_No >= -1 Then
+            If txtNo.Text <> txtNo.Tag And P_No >= -1 AndAlso ExistPayment(txtNo.Text) Then
                 If ExistPayment(txtNo.Text) = False Then Exit Sub
 
                 ' The edit lock and the reservation are released for the previous number, held in

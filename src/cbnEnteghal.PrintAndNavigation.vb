@@ -104,7 +104,7 @@ Partial Public Class cbnEnteghal
     End Sub
 
     Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
-        If txtNo.Text <> txtNo.Tag And P_No >= -1 Then
+        If txtNo.Text <> txtNo.Tag And P_No >= -1 AndAlso ExistPayment(txtNo.Text) Then
             If Not ExistPayment(txtNo.Text) Then
                 Exit Sub
             End If

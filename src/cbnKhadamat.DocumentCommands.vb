@@ -258,7 +258,7 @@ Partial Public Class cbnKhadamat
 
     Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
 
-        If txtNo.Text <> txtNo.Tag And Kh_No >= -1 Then
+        If txtNo.Text <> txtNo.Tag And Kh_No >= -1 AndAlso ExistKhadamat(txtNo.Text) Then
             'Check Exist Check
             If Not ExistKhadamat(txtNo.Text) Then Exit Sub
             ExitFromEditKhadamat()
