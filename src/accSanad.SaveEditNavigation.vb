@@ -4,7 +4,10 @@ Namespace الماس
     Partial Public Class accSanad
         Inherits clsForm
 
+        Private lastSaveSucceeded As Boolean
+
         Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+            lastSaveSucceeded = False
 
             If S_Sanad = -1 AndAlso Not sysAccess.U_ADD Then
                 MessageBox.ShowMessage(Resources_Messages.No_Access, MessageBox.MessageDlgType.Warning) : Exit Sub
@@ -135,9 +138,11 @@ Namespace الماس
                         cmdChk.ExecuteNonQuery()
                     End If
                     Trans.Commit()
+                    lastSaveSucceeded = True
                     MessageBox.ShowMessage(Resources_Messages.SanadReg1 & Me.txtSanad.Text & Resources_Messages.SanadReg2, MessageBox.MessageDlgType.Information)
                 Else
                     Trans.Commit()
+                    lastSaveSucceeded = True
                     MessageBox.ShowMessage(Resources_Messages.SanadNumberReg & Me.txtSanad.Text & Resources_Messages.SanadReg2, MessageBox.MessageDlgType.Information)
                 End If
 

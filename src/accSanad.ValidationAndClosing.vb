@@ -234,15 +234,16 @@ Partial Public Class accSanad
     End Function
 
     Private Sub accSanad_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If dtSanad.Rows.Count = 0 Then Exit Sub
-        ' The save prompt appears only when the form is editable and the first line has content.
+        ' The save prompt appears only when the form is editable and the first line has content;
+        ' an empty table skips it.
         ' Mended: the first line's account code is the grid's code column, FN.N_HesabCode.
-        If Not grdSanad.ReadOnly And dtSanad.Rows(0).Item(FN.N_HesabCode).ToString <> "" Then
+        If Not grdSanad.ReadOnly AndAlso dtSanad.Rows.Count > 0 AndAlso dtSanad.Rows(0).Item(FN.N_HesabCode).ToString <> "" Then
             Select Case ShowMessage("ایا اطلاعات ذخیره شود", MessageDlgType.YesNoCancel)
                 Case Windows.Forms.DialogResult.Yes
                     ' If validation fails, the form stays open so the user can correct it.
                     If Not CheckInformation() Then e.Cancel = True : Exit Sub
                     btnOK_Click(Nothing, Nothing)
+                    If Not lastSaveSucceeded Then e.Cancel = True : Exit Sub
                 Case Windows.Forms.DialogResult.No
 
                 Case Windows.Forms.DialogResult.Cancel

@@ -291,6 +291,7 @@ Namespace الماس
                             e.Cancel = True : Exit Sub
                         Else
                             btnSave_Click(Nothing, Nothing)
+                            If Not lastSaveSucceeded Then e.Cancel = True : Exit Sub
                         End If
                     Case vbNo
                     Case vbCancel

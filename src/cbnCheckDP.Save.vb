@@ -100,7 +100,10 @@ Partial Public Class cbnCheckDP
     End Function
 
 
+    Private lastSaveSucceeded As Boolean
+
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        lastSaveSucceeded = False
         ' A new document (P_No = -1) needs add permission, while an edit does not check it here.
         If P_No = -1 AndAlso sysAccess.U_ADD = False Then
             MessageBox.ShowMessage(AccessError, errState)
@@ -186,6 +189,7 @@ Partial Public Class cbnCheckDP
 
             ' The release steps after Commit run outside the transaction.
             dbtrans.Commit()
+            lastSaveSucceeded = True
 
 
             ExitFromEditPayment()

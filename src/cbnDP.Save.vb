@@ -3,7 +3,10 @@ Namespace الماس
 Partial Public Class cbnDP
     Inherits clsForm
 
+    Private lastSaveSucceeded As Boolean
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        lastSaveSucceeded = False
         If P_No = -1 AndAlso Not sysAccess.U_ADD Then
             MessageBox.ShowMessage(فاقد_اعتباری_برای_اضافه, MessageBox.MessageDlgType.Warning)
             Exit Sub
@@ -20,6 +23,7 @@ Partial Public Class cbnDP
                 Exit Sub
             End If
             DialogResult = Windows.Forms.DialogResult.OK
+            lastSaveSucceeded = True
             Exit Sub
         End If
         If Not btnSave.Enabled Or Not btnSave.Visible Then Exit Sub
@@ -118,6 +122,7 @@ Partial Public Class cbnDP
             End If
 
             trn.Commit()
+            lastSaveSucceeded = True
             ExitFromEditPayment()
             ExitFromReserv("N.Dp.Sched-" + SetCode(kind, 2), txtNo.Tag)
             Try

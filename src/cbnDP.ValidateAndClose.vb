@@ -100,8 +100,10 @@ Partial Public Class cbnDP
                 Case DialogResult.Yes
                     If CheckInformation() = False Then
                         e.Cancel = True
+                        Exit Sub
                     Else
                         Call btnSave_Click(Nothing, Nothing)
+                        If Not lastSaveSucceeded Then e.Cancel = True : Exit Sub
                     End If
                 Case DialogResult.No
                 ' Cancel leaves before the lock release below, so the record stays reserved while

@@ -17,7 +17,10 @@ Partial Public Class cbnEnteghal
 #Region " Windows Form Designer generated code "
 
 #End Region
+    Private lastSaveSucceeded As Boolean
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        lastSaveSucceeded = False
         If P_No = -1 AndAlso Not sysAccess.U_ADD Then
             MessageBox.ShowMessage(StringDecryptor.Decrypt(31070), MessageBox.MessageDlgType.Warning)
             Exit Sub
@@ -103,6 +106,7 @@ Partial Public Class cbnEnteghal
                 MessageBox.ShowMessage(StringDecryptor.Decrypt(130824) & txtNo.Text & StringDecryptor.Decrypt(31498), MessageBox.MessageDlgType.Information)
             End If
             MySqlTrans.Commit()
+            lastSaveSucceeded = True
             ExitFromEditPayment()
             ExitFromReserv(StringDecryptor.Decrypt(99538) & SetCode(kind, 2), txtNo.Tag)
 
@@ -215,6 +219,7 @@ Partial Public Class cbnEnteghal
                         Exit Sub
                     Else
                         btnSave_Click(Nothing, Nothing)
+                        If Not lastSaveSucceeded Then e.Cancel = True : Exit Sub
                     End If
                 Case Windows.Forms.DialogResult.No
                 Case Windows.Forms.DialogResult.Cancel

@@ -307,6 +307,7 @@ Partial Public Class cbnKhadamat
                         Exit Sub
                     Else
                         btnSave_Click(Nothing, Nothing)
+                        If Not lastSaveSucceeded Then e.Cancel = True : Exit Sub
 
                     End If
                 Case Windows.Forms.DialogResult.No
@@ -395,7 +396,10 @@ Partial Public Class cbnKhadamat
 
     End Sub
 
+    Private lastSaveSucceeded As Boolean
+
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        lastSaveSucceeded = False
         If Kh_No = -1 AndAlso Not sysAccess.U_ADD Then
             MessageBox.ShowMessage(clsMessages.NoAccessAdd, MessageBox.MessageDlgType.Info)
             Exit Sub
@@ -447,6 +451,7 @@ Partial Public Class cbnKhadamat
             cmdSave.ExecuteNonQuery()
 
             myTrans.Commit()
+            lastSaveSucceeded = True
 
             If Kh_No = -1 Then
                 MessageBox.ShowMessage("ثبت خدمات شماره " & txtNo.Text & " با موفقيت انجام شد.", MessageBox.MessageDlgType.Info)

@@ -16,6 +16,7 @@ Partial Public Class strFactor
                 Select Case res
                     Case Windows.Forms.DialogResult.Yes
                         If Not CheckInformation() Then e.Cancel = True : Exit Sub Else btnSave_Click(Nothing, Nothing)
+                        If Not lastSaveSucceeded Then e.Cancel = True : Exit Sub
                     Case Windows.Forms.DialogResult.No
                     Case Windows.Forms.DialogResult.Cancel : e.Cancel = True : Exit Sub
                 End Select

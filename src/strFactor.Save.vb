@@ -7,7 +7,10 @@ Partial Public Class strFactor
     ''' Saves the header and all item rows in one transaction. F_Factor = -1 means a new invoice;
     ''' any other value is the ID of the invoice being edited.
     ''' </summary>
+    Private lastSaveSucceeded As Boolean
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        lastSaveSucceeded = False
         ' Only adding a new invoice checks U_ADD here; the edit path has no access check in this
         ' method.
         If F_Factor = -1 AndAlso sysAccess.U_ADD = False Then MessageBox.ShowMessage(msgAccessAdd) : Exit Sub
@@ -190,6 +193,7 @@ Partial Public Class strFactor
                 txtNo.Tag = txtNo.Text
             End If
             TR.Commit()
+            lastSaveSucceeded = True
             ExitFromEditFactor()
             ' Reservation release and the registry setting run only after a successful commit.
             ExitFromReserv("factor-" & SetCode(fKind, 2), txtNo.Tag)
