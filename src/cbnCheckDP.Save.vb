@@ -205,13 +205,14 @@ Partial Public Class cbnCheckDP
                     "آيا مايليد سند صادر شود؟", Class_Library.MessageBox.MessageDlgType.Information)
             End If
 
-            ' Errors from automatic voucher issue are ignored, and the form returns to show mode
-            ' either way.
+            ' Errors from automatic voucher issue are shown as a warning, and the form returns to
+            ' show mode either way.
             Try
                 If KindVahed.K_Auto = True Then
                     btnSanad_Click(Nothing, Nothing)
                 End If
             Catch ex As Exception
+                MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Warning)
             Finally
                 EnableForm(False)
                 EnableBtn(FormStatus.Show)

@@ -113,7 +113,7 @@ Partial Public Class cbnEnteghal
             Try
                 If KindVahed.K_Auto Then btnSanad_Click(Nothing, Nothing)
             Catch ex As Exception
-
+                MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Warning)
             Finally
                 EnableForm(False)
                 EnableBtn(FormStatus.Show)

@@ -198,8 +198,8 @@ Partial Public Class strFactor
             ' Reservation release and the registry setting run only after a successful commit.
             ExitFromReserv("factor-" & SetCode(fKind, 2), txtNo.Tag)
             SaveSetting(ProgramRegEdit, SubKeyPrg, Key_Darsad, chkDarsad.Checked)
-            ' Errors from the automatic voucher are swallowed, so an already committed invoice is
-            ' not reported as failed. Finally still resets the form.
+            ' Errors from the automatic voucher are shown as a warning; the invoice is already
+            ' committed and stays saved. Finally still resets the form.
             Try
                 ' An automatic voucher is made only for the listed kinds and only when the amount
                 ' label is not cEmpty.
@@ -212,6 +212,7 @@ Partial Public Class strFactor
                     End If
                 End If
             Catch ex As Exception
+                MessageBox.ShowMessage(ex.Message, MessageBox.MessageDlgType.Warning)
             Finally
                 EnableForm(False)
                 EnableBtn(FormStatus.Show)
