@@ -27,7 +27,7 @@ Partial Public Class cbnDP
             AD.Fill(acc_DS)
             ' DBNull.ToString gives an empty string, so a null mobile also stops here before
             ' anything is queued.
-            If acc_DS.Tables(1).Rows(0)(0).ToString = "" Then
+            If acc_DS.Tables(1).Rows.Count = 0 OrElse acc_DS.Tables(1).Rows(0)(0).ToString = "" Then
                 ShowMessage("شماره تلفن همراه مشتری تعریف نشده است", MessageDlgType.Warning)
                 Exit Sub
             End If

@@ -346,7 +346,7 @@ Partial Public Class cbnDP
             Else
                 isNumber = 0
             End If
-            If isNumber Or e.KeyValue = System.Windows.Forms.Keys.Back Or e.KeyValue = System.Windows.Forms.Keys.Enter Or e.KeyValue = System.Windows.Forms.Keys.Delete Then
+            If isNumber Or (grdNghdBnk.CurrentCell.ColumnNumber = nCode AndAlso (e.KeyValue = System.Windows.Forms.Keys.Back Or e.KeyValue = System.Windows.Forms.Keys.Enter Or e.KeyValue = System.Windows.Forms.Keys.Delete)) Then
                 ' KeyValue - 48 turns a top-row digit key into its digit. Key 5 (KeyValue 53)
                 ' appends "5" to codeP.
                 codeP = codeP & e.KeyValue - 48
@@ -358,7 +358,7 @@ Partial Public Class cbnDP
                 Else
                     isNumber1 = 0
                 End If
-                If isNumber1 Or e.KeyValue = System.Windows.Forms.Keys.Back Or e.KeyValue = System.Windows.Forms.Keys.Enter Or e.KeyValue = System.Windows.Forms.Keys.Delete Then
+                If isNumber1 Or (grdNghdBnk.CurrentCell.ColumnNumber = nCheck AndAlso (e.KeyValue = System.Windows.Forms.Keys.Back Or e.KeyValue = System.Windows.Forms.Keys.Enter Or e.KeyValue = System.Windows.Forms.Keys.Delete)) Then
                     ' Typed check digits are gathered into CodeC in the same way.
                     CodeC = CodeC & e.KeyValue - 48
                 End If

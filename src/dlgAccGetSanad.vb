@@ -33,8 +33,9 @@ Public Class dlgAccGetSanad
                "select NumberLock from " & FromX(Doc.Sanad) & " where " & WhereX(Doc.Sanad, "Sanad") & " = @Sanad", _
                 clsGeneralModule.DBYear)
         cmdSanadCheck.Parameters.AddWithValue("@Sanad", txtSanad.Text)
-        Dim rdrSanad As SqlClient.SqlDataReader = cmdSanadCheck.ExecuteReader
+        Dim rdrSanad As SqlClient.SqlDataReader = Nothing
         Try
+            rdrSanad = cmdSanadCheck.ExecuteReader
             If rdrSanad.Read = False Then
                 Class_Library.MessageBox.ShowMessage("ﺳﻨﺪ ﺍﻳﻦ ﺷﻤﺎﺭﻩ ﻭﺟﻮﺩ ﻧﺪﺍﺭﺩ", Class_Library.MessageBox.MessageDlgType.Error)
                 rdrSanad.Close()
@@ -52,15 +53,17 @@ Public Class dlgAccGetSanad
                 Return True
             End If
         Catch objException As SqlClient.SqlException
-            ' 50000 is the SQL Server number for user-raised errors, so only those messages are
-            ' shown; any other SQL error just fails the check silently.
+            ' 50000 is the SQL Server number for user-raised errors, so their message is shown as
+            ' it stands; any other SQL error is shown with its number.
             If objException.Number = 50000 Then
                 Class_Library.MessageBox.ShowMessage(objException.Message, Class_Library.MessageBox.MessageDlgType.Error)
+            Else
+                MsgBox(CStr(objException.Number) & " - " & objException.Message)
             End If
-            rdrSanad.Close()
+            If rdrSanad IsNot Nothing Then rdrSanad.Close()
             Return False
         Finally
-            rdrSanad.Close()
+            If rdrSanad IsNot Nothing Then rdrSanad.Close()
             cmdSanadCheck.Dispose()
         End Try
     End Function

@@ -110,8 +110,8 @@ Public Class dlgStrMenuKala
                 Case BankName.KalaMoj
                     Dim codeText As String = If(_code, "").Replace("'", "''")
                     sdaKala.SelectCommand.CommandText = IIf(_code = "", _
-                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" & _codeLen & " ORDER BY KCODE"), _
-                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KCODE LIKE '" & codeText, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" & _codeLen & " AND KCODE LIKE '" & codeText))
+                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" & _codeLen), _
+                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KCODE LIKE '" & codeText & "%'", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" & _codeLen & " AND KCODE LIKE '" & codeText & "%'"))
                     indx = 1
                     grdKala.SetColumnSize = indx
                     GroupBox2.Visible = False
@@ -206,10 +206,10 @@ Public Class dlgStrMenuKala
         Catch ex As Exception
             frmMain.picFentedor.Image = frmMain.ImgFentedor
         End Try
-        ' Price and note fields are cleared together if any column is missing, which the
+        ' Price fields are cleared together if any of their columns is missing, which the
         ' HaveAnaliz queries can cause.
         Try
-            txtShrh.Text = dv(cm.Position)("KAYAZ").ToString
+            txtShrh.Text = If(dv.Table.Columns.Contains("KAYAZ"), dv(cm.Position)("KAYAZ").ToString, "")
             txtOmde.Text = Class_Library.Functions.Float2Money(dv(cm.Position)("KOMDE").ToString)
             txtNghd.Text = Class_Library.Functions.Float2Money(dv(cm.Position)("KMOTFRS").ToString)
             txtModt.Text = Class_Library.Functions.Float2Money(dv(cm.Position)("KMOTVASET").ToString)
@@ -305,12 +305,12 @@ Public Class dlgStrMenuKala
             text = objectValue & "='" & txtValue.Text.Replace("'", "''") & "'"
         End If
         ' Without the filter, repeated F3 presses step through the matches using field i. When
-        ' i+1 reaches the match count, i resets to 0 and the next press starts over. With the
+        ' i reaches the match count, i resets to 0 and the next press starts over. With the
         ' filter, the view is narrowed instead.
         If Not chlFilter.Checked Then
             Dim dataTable As DataTable = DataSet1.Tables(0)
             Dim array As DataRow() = dataTable.Select(text)
-            If array.Length > 0 And i + 1 < array.Length Then
+            If array.Length > 0 And i < array.Length Then
                 grdKala.UnSelect(grdKala.CurrentRowIndex)
                 cm.Position = dataTable.DefaultView.Find(array(i)(objectValue))
                 grdKala.Select(cm.Position)
@@ -355,7 +355,7 @@ Public Class dlgStrMenuKala
                 Dim array As DataRow() = dataTable.Select(text)
                 If array.Length > 0 Then
                     grdKala.UnSelect(grdKala.CurrentRowIndex)
-                    cm.Position = dataTable.DefaultView.Find(array(i)(objectValue))
+                    cm.Position = dataTable.DefaultView.Find(array(If(i < array.Length, i, 0))(objectValue))
                     grdKala.Select(cm.Position)
                     ' Typing jumps to the match at index i and then resets i, so the next F3
                     ' starts again from the first match.

@@ -242,7 +242,7 @@ Public Class misGrpHsbPrsn
             ' Sums debit minus credit over the accounts whose code starts with the current group's
             ' code. For group "12", codes "120" and "1205" both count.
             For Each drr In dtPrsn.Select("code like '" & dtGrpPrsn.Rows(grdGrpHsb.CurrentRowIndex).Item("کد") & "%'")
-                ToteBed += drr("bed") - drr("bes")
+                ToteBed += Money2Float(drr("bed")) - Money2Float(drr("bes"))
             Next
             txtMande.Text = IIf(ToteBed < 0, Float2Money(Str(ToteBed * -1)) & " بس", IIf(ToteBed = 0, " ", Float2Money(ToteBed) & " بد"))
             btnOK.Text = "بستن جزئیات"

@@ -284,6 +284,8 @@ Partial Public Class strFactor
                 Catch ex As Exception
 
                 End Try
+                FShow.Dispose()
+                FShow = Nothing
 
             Else
                 ' The preview is modal and is disposed when it closes.

@@ -171,6 +171,8 @@ Partial Public Class strFactor
                     cmd3.CommandText = sqlstr.Substring(0, Len(sqlstr) - 2)
                     cmd3.ExecuteNonQuery()
                 Catch ex As Exception
+                    Class_Library.MessageBox.ShowMessage("ذخیره سازی با مشکل رو به رو شده است", Class_Library.MessageBox.MessageDlgType.Error)
+                    Exit Sub
                 End Try
                 Try
                     cmd3.CommandText = "update Anbar_PishSefaresh set DeliveredValue=" & SumTedadPish & ", CancelValue=" & SumTedadPish & " where Serial=" & Pish

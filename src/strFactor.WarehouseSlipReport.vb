@@ -34,7 +34,7 @@ Partial Public Class strFactor
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_EconomyCode").ApplyCurrentValues(paramvalues)
 
-            paramvalue.Value = IIf(sysLogin.Economy <> "", "ثبت : " & sysLogin.sabt, "")
+            paramvalue.Value = IIf(sysLogin.sabt <> "", "ثبت : " & sysLogin.sabt, "")
             paramvalues.Clear()
             paramvalues.Add(paramvalue)
             rpt.DataDefinition.ParameterFields("PARA_Sabt").ApplyCurrentValues(paramvalues)

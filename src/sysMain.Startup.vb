@@ -67,6 +67,7 @@ Partial Public Class sysMain
             End
         Else
             clsGeneralModule.DBYear = frmChoseDBYEar.DBYear
+            frmChoseDBYEar.Dispose()
             frmChoseDBYEar = Nothing
         End If
         clsGeneralModule.sysInfo.today = clsGeneralModule.GetDate()
