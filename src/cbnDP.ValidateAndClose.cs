@@ -106,6 +106,7 @@ public partial class cbnDP : clsForm {
 				case System.Windows.Forms.DialogResult.Yes:
 					if (!(CheckInformation())) {
 						e.Cancel = true;
+						return;
 					} else {
 						btnSave_Click(null, null);
 					}

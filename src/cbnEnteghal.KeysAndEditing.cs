@@ -48,7 +48,7 @@ namespace الماس
             else if (e.KeyCode == Keys.Insert & btnNew.Visible & btnNew.Enabled) btnNew_Click(null, null);
             else if (e.Control & e.KeyCode == Keys.Delete & btnRowDel.Visible) btnRowDel_Click(null, null);
             else if (((grdNghdBnk.CurrentCell.ColumnNumber == 1)) & (e.KeyCode == Keys.F10 | e.KeyCode == Keys.Space) && !grdNghdBnk.ReadOnly && !colCode1.ReadOnly) colCode1_btnClick(null, null);
-            else if (((grdNghdBnk.CurrentCell.ColumnNumber == 4)) & (e.KeyCode == Keys.F10 | e.KeyCode == Keys.Space) && !grdNghdBnk.ReadOnly && !colCode1.ReadOnly) colCode2_btnClick(null, null);
+            else if (((grdNghdBnk.CurrentCell.ColumnNumber == 4)) & (e.KeyCode == Keys.F10 | e.KeyCode == Keys.Space) && !grdNghdBnk.ReadOnly && !colCode2.ReadOnly) colCode2_btnClick(null, null);
             else if (e.KeyCode == Keys.F11 && mformName != frmName.Ashkhas && !grdNghdBnk.ReadOnly)
             {
                     DataRow Row;
@@ -62,8 +62,8 @@ namespace الماس
             else if (e.Control & e.KeyCode == Keys.P) btnPrint_Click();
             else if (e.Control & e.KeyCode == Keys.V & btnEdit.Visible) btnEdit_Click(null, null);
             else if (e.Control & e.KeyCode == Keys.Delete & btnDelete.Visible) btnDelete_Click(null, null);
-            else if ((!colCode1.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == 1 && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46) { codeP1 = codeP1 + Conversions.ToString(e.KeyValue - 48); }
-            else if ((!colCode2.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == 4 && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46) { codeP2 = codeP2 + Conversions.ToString(e.KeyValue - 48); }
+            else if ((!colCode1.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == 1 && (Class_Library.Functions.KeyIsNumber(e.KeyValue) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46)) { codeP1 = codeP1 + Conversions.ToString(e.KeyValue - 48); }
+            else if ((!colCode2.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == 4 && (Class_Library.Functions.KeyIsNumber(e.KeyValue) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46)) { codeP2 = codeP2 + Conversions.ToString(e.KeyValue - 48); }
         }
 
         [MethodImpl(MethodImplOptions.NoInlining)] private void cbnEnteghal_KeyDown(object sender, KeyEventArgs e)

@@ -826,7 +826,7 @@ namespace الماس
                 if (strtiter.Length > 0)
                 {
                     grdCode.UnSelect(grdCode.CurrentRowIndex);
-                    cm.Position = dv.Find(RuntimeHelpers.GetObjectValue(strtiter[h][columnName]));
+                    cm.Position = dv.Find(RuntimeHelpers.GetObjectValue(strtiter[0][columnName]));
                     grdCode.Select(cm.Position);
                     h = 0;
                 }

@@ -321,7 +321,7 @@ namespace الماس
 					{
 						// The raw backup is written to the temp folder first. Only the compressed
 						// archive goes into the dated backup folder.
-						string text = Path.GetDirectoryName(MyProject.Computer.FileSystem.GetTempFileName()) + Resources.PathSeparator;
+						string text = Path.GetTempPath();
 						// Slashes in today's date become backslashes, so each date part becomes a
 						// nested folder. For example, "a/b/c" under the backup path becomes
 						// "a\b\c".
