@@ -455,6 +455,13 @@ Namespace الماس.Tests
                        Assert.Equal("ثبت صورت وضعیت شماره204با موفقيت انجام شد.", Save(f))
                        Assert.Equal(1, CInt(Scalar("SELECT [Type] FROM daryaft_nghd_bank WHERE kind = 2 AND No = 204 AND [NoCheck] = N'990022'")))
                        f.Close()
+
+                       ' the loaded line, whose account the save does not keep, takes a typed number too
+                       f = Load(Enter.BankPardakht, 204)
+                       UI.Click(f, "btnEdit")
+                       TypeCheque(f, 0, "990023")
+                       Assert.Equal("990023", Lines(f).Rows(0)("NoCheck"))
+                       CloseUnsaved(f)
                    End Sub)
         End Sub
 
@@ -466,6 +473,11 @@ Namespace الماس.Tests
                        Try
                            clsGeneralModule.sysLogin.Y_Flag = True
                            Assert.Contains("بسته می باشد", Save(f))
+                           ' the close's "yes" meets the same refusal and keeps the screen and its lines
+                           UI.Answer(Function(d) d.GetType.Name = "frmMessage" AndAlso d.Controls("lblText").Text = "2001",
+                                     Sub(d) d.DialogResult = DialogResult.Yes)
+                           f.Close()
+                           Assert.False(f.IsDisposed)
                        Finally
                            clsGeneralModule.sysLogin.Y_Flag = False
                        End Try

@@ -160,6 +160,16 @@ Namespace الماس.Tests
                        Assert.Equal(1700.0, CDbl(Scalar("SELECT Kh_Sum FROM Khadamat WHERE Kh_No = 31")))
                        Assert.False(CBool(Scalar("SELECT Kh_Reserv FROM Khadamat WHERE Kh_No = 31")))
 
+                       ' a close answered "yes" with a date outside the year keeps the screen and its lock
+                       UI.Click(f, "btnEdit")
+                       Ctl(f, "txtDate").Text = "1404/12/20"
+                       UI.AnswerMessage(DialogResult.Yes)
+                       f.Close()
+                       Assert.False(f.IsDisposed)
+                       Assert.True(CBool(Scalar("SELECT Kh_Reserv FROM Khadamat WHERE Kh_No = 31")))
+                       Ctl(f, "txtDate").Text = Date1
+                       UI.Click(f, "btnSave")
+
                        ' another user is editing it
                        Scalar("UPDATE Khadamat SET Kh_Reserv = 1, Kh_ReservUser = 99 WHERE Kh_No = 31")
                        UI.Click(f, "btnEdit")
