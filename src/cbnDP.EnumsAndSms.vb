@@ -25,8 +25,8 @@ Partial Public Class cbnDP
             Dim AD As New SqlClient.SqlDataAdapter("Select * From V_S_Customer where CusID=" & P_No & " AND BranchId=" & kind & " AND CusCode=@CusCode;select CusMobile from Customer_Info where CusCode=@CusCode;", DBYear)
             AD.SelectCommand.Parameters.AddWithValue("@CusCode", txtMoshtari.Text)
             AD.Fill(acc_DS)
-            ' DBNull.ToString gives an empty string, so a null mobile also stops here before
-            ' anything is queued.
+            ' DBNull.ToString gives an empty string, so a null mobile, like a missing one, also stops
+            ' here before anything is queued.
             If acc_DS.Tables(1).Rows.Count = 0 OrElse acc_DS.Tables(1).Rows(0)(0).ToString = "" Then
                 ShowMessage("شماره تلفن همراه مشتری تعریف نشده است", MessageDlgType.Warning)
                 Exit Sub

@@ -95,8 +95,8 @@ Partial Public Class cbnKhadamat
             da.SelectCommand.Parameters.AddWithValue("@KhNo", Kh_No)
             da.SelectCommand.Parameters.AddWithValue("@Moshtari", txtMoshtari.Text)
             da.Fill(ds1)
-            ' Table 1 row 0 holds the customer's mobile number, and an empty value stops here
-            ' before anything is queued.
+            ' Table 1 row 0 holds the customer's mobile number, and a missing or empty value stops
+            ' here before anything is queued.
             If ds1.Tables(1).Rows.Count = 0 OrElse ds1.Tables(1).Rows(0).Item(0).ToString = "" Then
                 MessageBox.ShowMessage("شماره همراه مشتری تعریف نشده است.", MessageBox.MessageDlgType.Alert)
                 Exit Sub
