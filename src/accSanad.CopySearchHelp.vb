@@ -46,13 +46,10 @@ Partial Public Class accSanad
 
     Private Sub txtSanad_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtSanad.Leave
 
-        ' Runs only when the typed number differs from the one kept in Tag.
+        ' Runs only when the typed number differs from the one kept in Tag. An empty number or one
+        ' without a bank payment leaves the form as it is.
         If txtSanad.Text <> txtSanad.Tag And S_Sanad >= -1 AndAlso ExistPayment(txtSanad.Text) Then
 
-            ' An empty number or one without a bank payment leaves the form as it is.
-            If ExistPayment(txtSanad.Text) = False Then
-                Exit Sub
-            End If
             ExitFromEditSanad()
             ExitFromReserv(0078720, txtSanad.Tag)
 

@@ -28,8 +28,6 @@ Namespace الماس
             ' Acts only when the number differs from the one last loaded, which is kept in Tag. A
             ' number with no saved document leaves the form as it is.
             If txtNo.Text <> txtNo.Tag And P_No >= -1 AndAlso ExistPayment(txtNo.Text) Then
-                If ExistPayment(txtNo.Text) = False Then Exit Sub
-
                 ' The edit lock and the reservation are released for the previous number, held in
                 ' Tag, before the new document is loaded.
                 ExitFromEditPayment()

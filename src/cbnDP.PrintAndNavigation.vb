@@ -58,9 +58,8 @@ Partial Public Class cbnDP
     End Sub
 
     Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
+        ' Typing a number that does not exist keeps the current voucher loaded.
         If txtNo.Text <> txtNo.Tag And P_No >= -1 AndAlso ExistPayment(txtNo.Text) Then
-            ' Typing a number that does not exist keeps the current voucher loaded.
-            If Not ExistPayment(txtNo.Text) Then Exit Sub
             ExitFromEditPayment()
             ExitFromReserv("Daryaft_Pardakht" & SetCode(kind, 2), txtNo.Tag)
             inEdit = False

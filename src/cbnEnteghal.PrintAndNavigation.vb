@@ -105,9 +105,6 @@ Partial Public Class cbnEnteghal
 
     Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
         If txtNo.Text <> txtNo.Tag And P_No >= -1 AndAlso ExistPayment(txtNo.Text) Then
-            If Not ExistPayment(txtNo.Text) Then
-                Exit Sub
-            End If
             ExitFromEditPayment()
             ExitFromReserv("PCheck" & Functions.SetCode(kind, 2), txtNo.Tag)
             inEdit = False

@@ -259,8 +259,6 @@ Partial Public Class cbnKhadamat
     Private Sub txtNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNo.Leave
 
         If txtNo.Text <> txtNo.Tag And Kh_No >= -1 AndAlso ExistKhadamat(txtNo.Text) Then
-            'Check Exist Check
-            If Not ExistKhadamat(txtNo.Text) Then Exit Sub
             ExitFromEditKhadamat()
             ExitFromReserv(clsDataBase.UpdateReserv & Class_Library.Functions.SetCode(kind, 2), txtNo.Tag)
             inEdit = False
