@@ -14,6 +14,11 @@ Public Class dlgAccArz
 
         ' Add any initialization after the InitializeComponent() call.
 
+        LoadArzTypes()
+
+    End Sub
+
+    Private Sub LoadArzTypes()
         Dim DA As New SqlDataAdapter("select * from ArzType", DBBase)
         Dim ds As New DataSet
 
@@ -91,18 +96,7 @@ Public Class dlgAccArz
         ' btnNew is designed with DialogResult Cancel, so clicking it would close this dialog;
         ' resetting to None keeps it open.
         Me.DialogResult = Windows.Forms.DialogResult.None
-        Dim DA As New SqlDataAdapter("select * from ArzType", DBBase)
-        Dim ds As New DataSet
-        Dim DR As DataRow
-        cmbArzType.Items.Clear()
-        aryEzual.Clear()
-        arySymbol.Clear()
-        DA.Fill(ds)
-        For Each DR In ds.Tables(0).Rows
-            aryEzual.Add(DR("Equal"))
-            arySymbol.Add(DR("Symbol"))
-            cmbArzType.AddItem(DR("Name"), CStr(DR("ID")))
-        Next
+        LoadArzTypes()
         dlgAccArz_Load(Nothing, Nothing)
     End Sub
 

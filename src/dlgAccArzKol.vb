@@ -21,20 +21,7 @@ Public Class dlgAccArzKol
 
         ' Add any initialization after the InitializeComponent() call.
 
-        Dim adap As New SqlDataAdapter(AccArzSelectSql, DBBase)
-        Dim row As DataRow
-        Dim Ds As New DataSet
-        Ds.Clear()
-        aryEzual.Clear()
-        arySymbol.Clear()
-        cmbArzType.Items.Clear()
-
-        adap.Fill(Ds)
-        For Each row In Ds.Tables(0).Rows
-            aryEzual.Add(row(Field_scheme_arzi_ezafi))
-            arySymbol.Add(row(Field_scheme_arzi_symbol))
-            cmbArzType.AddItem(row(Field_scheme_arzi_type), CStr(row(Field_arz_id)))
-        Next
+        LoadArzTypes()
 
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -107,9 +94,10 @@ Public Class dlgAccArzKol
         Dim adap As New SqlDataAdapter(AccArzSelectSql, DBBase)
         Dim row As DataRow
         Dim Ds As New DataSet
-        cmbArzType.Items.Clear()
+        Ds.Clear()
         aryEzual.Clear()
         arySymbol.Clear()
+        cmbArzType.Items.Clear()
 
         adap.Fill(Ds)
         For Each row In Ds.Tables(0).Rows
@@ -117,6 +105,7 @@ Public Class dlgAccArzKol
             arySymbol.Add(row(Field_scheme_arzi_symbol))
             cmbArzType.AddItem(row(Field_scheme_arzi_type), CStr(row(Field_arz_id)))
         Next
+
     End Sub
     Private Sub cmbArzType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbArzType.SelectedIndexChanged
         If cmbArzType.SelectedIndex < 0 Then Exit Sub
