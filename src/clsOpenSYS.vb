@@ -200,11 +200,9 @@ Module clsOpenSYS
                         ' The year is taken only when the dialog returns OK. The status bar is
                         ' then refreshed to show it.
                         clsGeneralModule.DBYear = ChoseYear.DBYear
-                        ChoseYear.Dispose()
-                        ChoseYear = Nothing
                         clsGeneralModule.frmMain.SetStatusBar()
                     End If
-                    If ChoseYear IsNot Nothing Then ChoseYear.Dispose()
+                    ChoseYear.Dispose()
                 End If
             Case "بررسي خطاهاي سرفصلهاي حسابداري"
                 If frmFixCoding Is Nothing Then
