@@ -86,15 +86,10 @@ Partial Public Class cbnDP
                     ' Only paperless rows with a tracking code have a NoPaperPays row to remove.
                     If Not Rowrdr("No").ToString = "" And Rowrdr("Kind").ToString = PAY_NoPaper Then
 
-                        Try
-                            cmdDelNgdBnkRow.CommandText = "delete from NoPaperPays where CodePeygiri = @CodePeygiri"
-                            cmdDelNgdBnkRow.Parameters.Clear()
-                            cmdDelNgdBnkRow.Parameters.AddWithValue("@CodePeygiri", Rowrdr("No").ToString)
-                            cmdDelNgdBnkRow.ExecuteNonQuery()
-                        Catch exp As Exception
-                            Throw
-
-                        End Try
+                        cmdDelNgdBnkRow.CommandText = "delete from NoPaperPays where CodePeygiri = @CodePeygiri"
+                        cmdDelNgdBnkRow.Parameters.Clear()
+                        cmdDelNgdBnkRow.Parameters.AddWithValue("@CodePeygiri", Rowrdr("No").ToString)
+                        cmdDelNgdBnkRow.ExecuteNonQuery()
 
                     End If
 
