@@ -232,11 +232,11 @@ Public Class accChecksShow
             dr = .Select(curSort & " = '" & t & "'")
 
             ' This moves to the next match and stops at the last one without wrapping around.
-            If dr.Length > 0 And h + 1 < dr.Length Then
+            If dr.Length > 0 AndAlso h + 1 < dv.FindRows(dr(0)(curSort)).Length Then
                 h = h + 1
 
                 grdHdr.UnSelect(grdHdr.CurrentRowIndex)
-                cm.Position = dv.Find(dr(h)(curSort))
+                cm.Position = dv.Find(dr(h)(curSort)) + h
                 grdHdr.Select(cm.Position)
             End If
         End With

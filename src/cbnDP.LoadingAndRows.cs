@@ -524,16 +524,15 @@ namespace الماس
 												{
 
 													// Digit keys in the code column are added to codeP
-													// as KeyValue-48, so key 53 adds 5. Because of the
-													// non-short-circuit | with the key tests, Backspace,
-													// Enter and Delete always get here, in any column
-													// and on read-only grids; Backspace (8) adds -40.
-													if ((!colCode.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == nCode && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46)
+													// as KeyValue-48, so key 53 adds 5. Backspace, Enter
+													// and Delete mark only the column they are pressed
+													// in, also on read-only grids; Backspace (8) adds -40.
+													if ((!colCode.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == nCode && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | (grdNghdBnk.CurrentCell.ColumnNumber == nCode && (e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46)))
 													{
 														codeP += Conversions.ToString(e.KeyValue - 48);
 													}
 													else
-														if ((!colCheck.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == nCheck && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46)
+														if ((!colCheck.ReadOnly && grdNghdBnk.CurrentCell.ColumnNumber == nCheck && Class_Library.Functions.KeyIsNumber(e.KeyValue)) | (grdNghdBnk.CurrentCell.ColumnNumber == nCheck && (e.KeyValue == 8 | e.KeyValue == 13 | e.KeyValue == 46)))
 														{
 															CodeC += Conversions.ToString(e.KeyValue - 48);
 														}

@@ -187,6 +187,8 @@ namespace الماس
 				}
 
 
+				tr.Commit();
+
 				if (P_No == -1)
 				{
 					MessageBox.ShowMessage("سند به شماره مدرک  " + txtNo.Text + " با موفقیت صادر شد", MessageBox.MessageDlgType.Information);
@@ -196,10 +198,6 @@ namespace الماس
 				{
 					MessageBox.ShowMessage("سند به شماره مدرک " + txtNo.Text + " با موفقیت بروز رسانی شد", MessageBox.MessageDlgType.Information);
 				}
-
-				// The success message is shown before Commit. Closing it does not end the
-				// transaction.
-				tr.Commit();
 
 				ExitFromEditPayment();
 

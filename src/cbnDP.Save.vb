@@ -112,6 +112,7 @@ Partial Public Class cbnDP
                     cmdinfc.ExecuteNonQuery()
                 End If
             Next
+            trn.Commit()
             If P_No = -1 Then
                 MessageBox.ShowMessage("ثبت صورت وضعیت شماره" + txtNo.Text _
                 + "با موفقيت انجام شد.", MessageBox.MessageDlgType.Information)
@@ -121,7 +122,6 @@ Partial Public Class cbnDP
                 + "با موفقيت انجام شد.", MessageBox.MessageDlgType.Information)
             End If
 
-            trn.Commit()
             lastSaveSucceeded = True
             ExitFromEditPayment()
             ExitFromReserv("N.Dp.Sched-" + SetCode(kind, 2), txtNo.Tag)

@@ -14,11 +14,12 @@ Partial Public Class cbnEnteghal
                                 ByVal ArzBed As String, ByVal ArzBes As String, _
                                 ByVal ArzType As String) As String
 
+        ' shrh goes in as the parameter @shrh, which the caller sets on its command.
         Return "INSERT INTO vw_PC_MoeinCheck_D (MoeinCheck_D_MoeinCheck_M_Sanad ,MoeinCheck_D_Id_mini" & _
                ",MoeinCheck_D_Acc ,MoeinCheck_D_Shrh ,MoeinCheck_D_mabBed,MoeinCheck_D_mabBes ,MoeinCheck_D_No" & _
                ",MoeinCheck_D_Kind,MoeinCheck_D_ArzBed,MoeinCheck_D_ArzBes,MoeinCheck_D_ArzType)" & _
                "VALUES(" & s_sanad & ", " & radif & ",'" & acc & _
-               "','" & shrh & "'," & Functions.Money2Float(mabBed) & ", " & Functions.Money2Float(mabBes) & _
+               "',@shrh," & Functions.Money2Float(mabBed) & ", " & Functions.Money2Float(mabBes) & _
                ", " & P_No & ", " & kind & ", " & ArzBed & ", " & ArzBes & ", " & IIf(ArzType = "", "NULL", "'" & ArzType & "'") & ")"
     End Function
 

@@ -151,6 +151,8 @@ namespace الماس
                     }
                 }
 
+                trans.Commit();
+
                 if (P_No == -1)
                 {
 
@@ -163,7 +165,6 @@ namespace الماس
                     Class_Library.MessageBox.ShowMessage("سند پرداخت به شماره " + ((TextBox)txtNo).Text + " با موفقیت ویرایش گردید", Class_Library.MessageBox.MessageDlgType.Information);
                 }
 
-                trans.Commit();
                 lastSaveSucceeded = true;
 
                 ExitFromEditPayment();

@@ -99,13 +99,13 @@ Partial Public Class cbnEnteghal
                 End If
             Next
 
+            MySqlTrans.Commit()
             If P_No = -1 Then
                 MessageBox.ShowMessage(StringDecryptor.Decrypt(130790) & txtNo.Text & StringDecryptor.Decrypt(31498), MessageBox.MessageDlgType.Information)
                 Me.P_No = insertedID
             Else
                 MessageBox.ShowMessage(StringDecryptor.Decrypt(130824) & txtNo.Text & StringDecryptor.Decrypt(31498), MessageBox.MessageDlgType.Information)
             End If
-            MySqlTrans.Commit()
             lastSaveSucceeded = True
             ExitFromEditPayment()
             ExitFromReserv(StringDecryptor.Decrypt(99538) & SetCode(kind, 2), txtNo.Tag)

@@ -32,6 +32,7 @@ Partial Public Class cbnEnteghal
             End With
             With mCmd
                 Dim sqlText As String
+                .Parameters.AddWithValue("@shrh", "")
                 For Each row As DataRow In dtNghdBnk.Rows
                     If row("bkDiscr") Is DBNull.Value Then row("bkDiscr") = ""
                     If row("bkValue") Is DBNull.Value Then row("bkValue") = 0
@@ -43,6 +44,7 @@ Partial Public Class cbnEnteghal
                         sqlText = "سند چک " & IIf(dis_no, "شماره " & txtNo.Text, "") & " سررسید " & row("cqTime") & IIf(row("PBankName").ToString = "", "", " بانک " & row("PBankName") & " به شماره " & row("cqSNo")) & IIf(Trim(row("cqANumber").ToString) = "", "", " به حساب شماره " & row("cqANumber"))
                     End If
                     If sqlText.Length > 250 Then sqlText = sqlText.Substring(0, 247) & "..."
+                    .Parameters("@shrh").Value = sqlText
                     If mformName = frmName.PCheckM Then
                         .CommandText = InsertInto(mNo, mRadif, row("cqSAccount"), sqlText, 0, row("cqValue"), row("bkValue"), 0, row("bkDiscr"))
                     Else
@@ -60,6 +62,7 @@ Partial Public Class cbnEnteghal
                         sqlText = "سند چک " & IIf(dis_no, "شماره " & txtNo.Text, "") & " مورخ " & row("bkDate") & IIf(row("PBankName").ToString = "", "", " بانک " & row("PBankName") & " به شماره " & row("cqSNo")) & IIf(Trim(row("cqANumber").ToString) = "", "", " به حساب شماره " & row("cqANumber"))
                     End If
                     If sqlText.Length > 250 Then sqlText = sqlText.Substring(0, 247) & "..."
+                    .Parameters("@shrh").Value = sqlText
                     If mformName = frmName.PCheckM Then
                         .CommandText = InsertInto(mNo, mRadif, row("bkSAccount"), sqlText, row("cqValue"), 0, 0, row("bkValue"), row("bkDiscr"))
                     Else

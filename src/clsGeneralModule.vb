@@ -537,7 +537,7 @@ Public Module clsGeneralModule
     End Property
     Public Function IsNullText(ByVal str As String) As String
         If LTrim(str) = "" Then Return "NULL"
-        Return "'" & str & "'"
+        Return "'" & str.Replace("'", "''") & "'"
     End Function
     Public Function IsNullTextInt(ByVal str As String) As String
         If LTrim(str) = "" Then Return "NULL"

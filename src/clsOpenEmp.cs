@@ -974,7 +974,7 @@ namespace الماس
                 }
             }
 
-            else if (string.Compare(tStr, "mnuKarkard_karkrd02", false) == 0)
+            else if (string.Compare(tStr, "mnuKarkard_karkrd01", false) == 0)
             { //کارکرد
                 if (frmKarkrd1 == null)
                 {

@@ -75,13 +75,14 @@ Namespace الماس.Tests
                        value.Text = "علامت الف"
                        Assert.Equal("611", CStr(Grid(f).CurrentItem(0)))
 
-                       ' by date, then F3 (the view finds a row by its sort key, so F3 stays on a cheque of
-                       ' that date)
+                       ' by date, then F3 goes on to the other cheque of that date
                        CType(Ctl(f, "cmbField"), ComboBox).SelectedIndex = 1
                        value.Text = "1405/03/01"
-                       Assert.Contains(CStr(Grid(f).CurrentItem(0)), {"611", "613"})
+                       Dim first = CStr(Grid(f).CurrentItem(0))
+                       Assert.Contains(first, {"611", "613"})
                        UI.Click(f, "btnSearch")
                        Assert.Equal("1405/03/01", CStr(Grid(f).CurrentItem(1)))
+                       Assert.NotEqual(first, CStr(Grid(f).CurrentItem(0)))
 
                        ' the status filter: within the fiscal year, outside it, all
                        Dim status = CType(Ctl(f, "cmdStatus"), ComboBox)

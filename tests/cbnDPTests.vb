@@ -200,7 +200,18 @@ Namespace الماس.Tests
                        NewLine(f, 1)
                        EnterLine(f, 1, Bank, "100000")
                        Assert.Equal("350,000", Text(f, "lblSum"))
+                       ' the message of success comes once the document is stored: another connection sees it
+                       Dim seen As Integer = -1
+                       UI.Answer(Function(d) d.GetType.Name = "frmMessage",
+                                 Sub(d)
+                                     Using other As New SqlConnection(clsGeneralModule.ConnString & clsGeneralModule.DBYear.Database)
+                                         other.Open()
+                                         seen = CInt(New SqlCommand("SELECT COUNT(*) FROM Daryaft WHERE kind = 1 AND No = 101", other).ExecuteScalar())
+                                     End Using
+                                     d.DialogResult = DialogResult.OK
+                                 End Sub)
                        Assert.Equal("ثبت صورت وضعیت شماره101با موفقيت انجام شد.", Save(f))
+                       Assert.Equal(1, seen)
                        Assert.Equal("صورتجلسه مطالبات ارائه شده شماره101", Text(f, "lblTitle"))
                        Assert.Equal(350000.0, CDbl(Scalar("SELECT Mablagh FROM Daryaft WHERE kind = 1 AND No = 101 AND Acc_Moshtari = @p0", Customer)))
                        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM daryaft_nghd_bank WHERE kind = 1 AND No = 101")))
