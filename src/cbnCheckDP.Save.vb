@@ -173,13 +173,13 @@ Partial Public Class cbnCheckDP
             ' k numbers the lines from 1 in dt2 order.
             Dim k As Integer = 1
             For Each dr In dt2.Rows
-                ' When CodeAcc_Dh is 0, the account part is empty. Ref_Dh 0, 3, 5, 7 or 8 appends
-                ' @Date, so Ref_Dh 3 yields "@Acc2,'3' + @Date".
+                ' When CodeAcc_Dh is 0, the six account columns are NULL. Ref_Dh 0, 3, 5, 7 or 8
+                ' appends @Date, so Ref_Dh 3 yields "@Acc2,'3' + @Date".
                 MyCommand.CommandText = "insert into Acc_VGhesab select " & k & "," & i & "," & kind & "," & dr("BedMab") & _
                     "," & dr("Ref_Dh") & "," & dr("MabNet_Dh") & "," & dr("Ghabel_TahvilBank_Dh") & _
                     "," & IsNullTextInt(dr("CodeZimanat_ChekBaloon_Dh").ToString) & _
                     "," & dr("Sood_Tanzil") & _
-                    "," & IIf(dr("CodeAcc_Dh") = 0, "", _
+                    "," & IIf(dr("CodeAcc_Dh") = 0, "NULL,NULL,NULL,NULL,NULL,NULL", _
                     "@Acc2,'" & dr("Ref_Dh") & "'" & IIf(dr("Ref_Dh") = 0 Or dr("Ref_Dh") = 3 _
                     Or dr("Ref_Dh") = 5 Or dr("Ref_Dh") = 7 Or dr("Ref_Dh") = 8 _
                     , " + @Date", "") & ",0,0,''," & dr("BedMab"))

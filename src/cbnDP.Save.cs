@@ -13,12 +13,15 @@ namespace الماس
 {
 	public partial class cbnDP : clsForm
 	{
+		private bool lastSaveSucceeded;
+
 		/// <summary>
 		/// Saves the voucher header and all cheque lines in one transaction on DBYear. P_No == -1
 		/// means a new voucher, otherwise P_No is the number being edited.
 		/// </summary>
 		private void btnSave_Click(object sender, EventArgs e)
 		{
+			lastSaveSucceeded = false;
 			if (P_No == -1 && ! clsGeneralModule.sysAccess.U_ADD)
 			{
 				MessageBox.ShowMessage("شما مجاز به ایجاد سند نمی باشید", MessageBox.MessageDlgType.Error);
@@ -43,6 +46,7 @@ namespace الماس
 				else
 				{
 					DialogResult = System.Windows.Forms.DialogResult.OK;
+					lastSaveSucceeded = true;
 					return;
 				}
 			}
@@ -188,6 +192,7 @@ namespace الماس
 
 
 				tr.Commit();
+				lastSaveSucceeded = true;
 
 				if (P_No == -1)
 				{

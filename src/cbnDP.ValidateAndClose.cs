@@ -109,6 +109,10 @@ public partial class cbnDP : clsForm {
 						return;
 					} else {
 						btnSave_Click(null, null);
+						if (!lastSaveSucceeded) {
+							e.Cancel = true;
+							return;
+						}
 					}
 					break;
 				case System.Windows.Forms.DialogResult.No:

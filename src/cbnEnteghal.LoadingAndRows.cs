@@ -83,7 +83,7 @@ namespace الماس
 					}
 					break;
 				}
-				cmdBnk = new SqlCommand("SELECT     TafsiliCode, CostsKindName, Code2, Moein2Title, Description, Mab, RadifBno, BnotHesabCheckKindTitle" + " FROM         vwS_Noghd_Bnotik_Recycle WHERE NoKind=" + Conversions.ToString(this.P_No) + " AND NoType =" + Conversions.ToString((int)this.kind) + " ORDER BY RadifBno", clsGeneralModule.DBYear);
+				cmdBnk = new SqlCommand("SELECT     TafsiliCode, CostsKindName, Code2, Moein2Title, Description, Mab, RadifBno, BnotHesabCheckKindTitle" + " FROM         vwS_Noghd_Bnotik WHERE NoKind=" + Conversions.ToString(this.P_No) + " AND NoType =" + Conversions.ToString((int)this.kind) + " ORDER BY RadifBno", clsGeneralModule.DBYear);
 				if (this.mformName == cbnEnteghal.frmName.Recycle)
 				{
 					cmdBnk.CommandText = "SELECT     TafsiliCode, CostsKindName, Code2, Moein2Title, Description, Mab, RadifBno, BnotHesabCheckKindTitle" + " FROM         vwS_Noghd_Bnotik_Recycle  WHERE NoKind=" + Conversions.ToString(this.R_No) + " ORDER BY RadifBno";

@@ -170,7 +170,7 @@ namespace الماس
         [MethodImpl(MethodImplOptions.NoInlining)]
         private void txtNo_Leave(object sender, EventArgs e)
         {
-            if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(txtNo.Text, txtNo.Tag, false), P_No >= -1)))
+            if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(txtNo.Text, txtNo.Tag, false), P_No >= -1)) && ExistPayment(txtNo.Text))
             {
                 if (!ExistPayment(txtNo.Text))
                 {

@@ -395,7 +395,7 @@ Public Module clsGeneralModule
             ElseIf Math.Round(myReader.Item(0)) < 0 Then
                 Dim x As String
                 x = SetMoneyNumeric(myReader.Item(0)) * -1
-                Return Float2Money(x) & " ب"
+                Return Float2Money(x) & " ط"
             Else
                 Return ""
             End If
@@ -551,7 +551,7 @@ Public Module clsGeneralModule
         If cmbName.Text = "" Then
             cmbName.Text = ""
             ttlName.Text = ""
-        ElseIf cmbName.Text <> cmbName.Text Then
+        ElseIf cmbName.Text <> cmbName.Tag Then
             Dim cmd As New SqlCommand(command, DBYear)
             Dim DR As SqlDataReader = cmd.ExecuteReader
             Try

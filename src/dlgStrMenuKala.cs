@@ -130,13 +130,13 @@ namespace الماس
 				switch (_BnkName)
 				{
 				case BankName.Kala:
-					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA";
+					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA";
 					indx = 1;
 					grdKala.SetColumnSize = indx;
 					break;
 				case BankName.KalaMoj:
 					string codeText = (_code ?? "").Replace("'", "''");
-					sdaKala.SelectCommand.CommandText = Conversions.ToString(RuntimeHelpers.GetObjectValue(Interaction.IIf(Operators.CompareString(_code, "", false) == 0, RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" + _codeLen)), RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KCODE LIKE '" + codeText + "%'", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" + _codeLen + " AND KCODE LIKE '" + codeText + "%'")))));
+					sdaKala.SelectCommand.CommandText = Conversions.ToString(RuntimeHelpers.GetObjectValue(Interaction.IIf(Operators.CompareString(_code, "", false) == 0, RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE LEN(KCODE)=" + _codeLen)), RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToDouble(_codeLen) == 0.0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE KCODE LIKE '" + codeText + "%'", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE LEN(KCODE)=" + _codeLen + " AND KCODE LIKE '" + codeText + "%'")))));
 					indx = 1;
 					grdKala.SetColumnSize = indx;
 					GroupBox2.Visible = false;
@@ -154,7 +154,7 @@ namespace الماس
 					}
 					else
 					{
-						sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA";
+						sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA";
 					}
 					break;
 				case BankName.KalaKhrid:
@@ -166,7 +166,7 @@ namespace الماس
 					}
 					else
 					{
-						sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KNOE<>1 AND KNOE<>2";
+						sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE KNOE<>1 AND KNOE<>2";
 					}
 					break;
 				case BankName.KalaForosh:
@@ -178,22 +178,22 @@ namespace الماس
 					}
 					else
 					{
-						sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KNOE<>1";
+						sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE KNOE<>1";
 					}
 					break;
 				case BankName.HaveAnaliz:
-					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN FROM       KALA_ANALYST_CODE";
+					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN,NULL AS CODEGROH FROM       KALA_ANALYST_CODE";
 					break;
 				case BankName.HaveNotAnaliz:
-					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN FROM       KALA WHERE KCODE NOT IN (SELECT KCODE FROM KALA_ANALYST_CODE)";
+					sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN,CODEGROH FROM       KALA WHERE KCODE NOT IN (SELECT KCODE FROM KALA_ANALYST_CODE)";
 					break;
 				}
 				SqlCommand sqlCommand = sdaKala.SelectCommand;
 				// Every query gets a blank row appended by UNION, so its column list must stay
-				// union-compatible: thirteen columns in the order
-				// KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,KKOD,KADDR,VAZN.
+				// union-compatible: fourteen columns in the order
+				// KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,KKOD,KADDR,VAZN,CODEGROH.
 				// Adding a column to one query means adding a placeholder here too.
-				sqlCommand.CommandText = sqlCommand.CommandText + " UNION SELECT 0,'', NULL,0,0,0,0,0,0,0,NULL,0,0";
+				sqlCommand.CommandText = sqlCommand.CommandText + " UNION SELECT 0,'', NULL,0,0,0,0,0,0,0,NULL,0,0,0";
 				grdKala.CaptionText = "لیست کالاها";
 				colCode.HeaderText = "کد";
 				colName.HeaderText = "شرح";
@@ -624,7 +624,7 @@ namespace الماس
 
 		private void cmbGoroh_SelectedIndexChanged(object sender, EventArgs e)
 		{
-			dv.RowFilter = "CODEGROH IN (SELECT GCODE FROM TGOROH WHERE  GF" + cmbGoroh.IteamTag(cmbGoroh.SelectedIndex);
+			dv.RowFilter = "CODEGROH = " + cmbGoroh.IteamTag(cmbGoroh.SelectedIndex);
 		}
 
 		private void StatusBar1_PanelClick(object sender, StatusBarPanelClickEventArgs e)

@@ -103,15 +103,15 @@ Public Class dlgStrMenuKala
         If Not clsCalendar.Dv_ok Then
             Select Case _BnkName
                 Case BankName.Kala
-                    ' The thirteen columns of the UNION below (a plain * would not match it).
-                    sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA"
+                    ' The fourteen columns of the UNION below (a plain * would not match it).
+                    sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA"
                     indx = 1
                     grdKala.SetColumnSize = indx
                 Case BankName.KalaMoj
                     Dim codeText As String = If(_code, "").Replace("'", "''")
                     sdaKala.SelectCommand.CommandText = IIf(_code = "", _
-                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" & _codeLen), _
-                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KCODE LIKE '" & codeText & "%'", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE LEN(KCODE)=" & _codeLen & " AND KCODE LIKE '" & codeText & "%'"))
+                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE LEN(KCODE)=" & _codeLen), _
+                        IIf(CDbl(_codeLen) = 0, "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE KCODE LIKE '" & codeText & "%'", "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE LEN(KCODE)=" & _codeLen & " AND KCODE LIKE '" & codeText & "%'"))
                     indx = 1
                     grdKala.SetColumnSize = indx
                     GroupBox2.Visible = False
@@ -125,7 +125,7 @@ Public Class dlgStrMenuKala
                         sdaKala.SelectCommand.Parameters.AddWithValue("@anbar", _anbar)
                         indx = 2
                     Else
-                        sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA"
+                        sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA"
                     End If
                 Case BankName.KalaKhrid
                     If _showMojodi Then
@@ -133,7 +133,7 @@ Public Class dlgStrMenuKala
                         sdaKala.SelectCommand.Parameters.AddWithValue("@anbar", _anbar)
                         indx = 2
                     Else
-                        sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KNOE<>1 AND KNOE<>2"
+                        sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE KNOE<>1 AND KNOE<>2"
                     End If
                 Case BankName.KalaForosh
                     If _showMojodi Then
@@ -141,18 +141,18 @@ Public Class dlgStrMenuKala
                         sdaKala.SelectCommand.Parameters.AddWithValue("@anbar", _anbar)
                         indx = 2
                     Else
-                        sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN FROM KALA WHERE KNOE<>1"
+                        sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,NULL AS KKOD,NULL AS KADDR,VAZN,CODEGROH FROM KALA WHERE KNOE<>1"
                     End If
                 Case BankName.HaveAnaliz
-                    sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN FROM       KALA_ANALYST_CODE"
+                    sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN,NULL AS CODEGROH FROM       KALA_ANALYST_CODE"
                 Case BankName.HaveNotAnaliz
-                    sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN FROM       KALA WHERE KCODE NOT IN (SELECT KCODE FROM KALA_ANALYST_CODE)"
+                    sdaKala.SelectCommand.CommandText = "SELECT KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,1 AS KEMTIAZ,NULL AS KKOD,NULL AS KADDR,1 AS VAZN,CODEGROH FROM       KALA WHERE KCODE NOT IN (SELECT KCODE FROM KALA_ANALYST_CODE)"
             End Select
             ' Every query gets a blank row appended by UNION, so its column list must stay
-            ' union-compatible: thirteen columns in the order
-            ' KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,KKOD,KADDR,VAZN.
+            ' union-compatible: fourteen columns in the order
+            ' KCODE,KNAME,KFANI,KMOTVASET,KOMDE,KMSRFNGH,KMOTMSRF,KMSRFFRS,KMOTFRS,KEMTIAZ,KKOD,KADDR,VAZN,CODEGROH.
             ' Adding a column to one query means adding a placeholder here too.
-            sdaKala.SelectCommand.CommandText &= " UNION SELECT 0,'', NULL,0,0,0,0,0,0,0,NULL,0,0"
+            sdaKala.SelectCommand.CommandText &= " UNION SELECT 0,'', NULL,0,0,0,0,0,0,0,NULL,0,0,0"
             grdKala.CaptionText = "لیست کالاها"
             colCode.HeaderText = "کد"
             colName.HeaderText = "شرح"
@@ -443,7 +443,7 @@ Public Class dlgStrMenuKala
     End Sub
 
     Private Sub cmbGoroh_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbGoroh.SelectedIndexChanged
-        dv.RowFilter = "CODEGROH IN (SELECT GCODE FROM TGOROH WHERE  GF" & cmbGoroh.IteamTag(cmbGoroh.SelectedIndex)
+        dv.RowFilter = "CODEGROH = " & cmbGoroh.IteamTag(cmbGoroh.SelectedIndex)
     End Sub
 
     Private Sub StatusBar1_PanelClick(ByVal sender As Object, ByVal e As StatusBarPanelClickEventArgs) Handles StatusBar1.PanelClick

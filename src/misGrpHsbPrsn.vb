@@ -51,7 +51,8 @@ Public Class misGrpHsbPrsn
         pdc = Me.BindingContext(myDataSet).GetItemProperties
         grdGrpHsb.SetDataBinding(Me.myDataSet, myDataSet.Tables(0).TableName)
         MyBase.btnRefreshEnabled = True
-        ' The search handlers move this manager's Position to select an account row.
+        ' The search handlers move the Position of the grid's manager of a group's accounts, which
+        ' replaces this one in cm once the grid shows them (grdGrpHsb_DataSourceChanged).
         cm = CType(Me.BindingContext(dtPrsn), CurrencyManager)
     End Sub
 
@@ -234,6 +235,7 @@ Public Class misGrpHsbPrsn
         ' style once the grid shows them.
         If Me.grdGrpHsb.DataMember.ToString = "daryaft.pardahtdaryaft" Then
             grdGrpHsb.TableStyles(1).MappingName = dtPrsn.TableName
+            cm = CType(Me.BindingContext(myDataSet, grdGrpHsb.DataMember), CurrencyManager)
 
             grdGrpHsb.SetColumnSize = Component_Library.DataGridControl.SetSizeType.RowHightSet1
             grdGrpHsb.Width -= 1
@@ -306,7 +308,7 @@ Public Class misGrpHsbPrsn
         Try
             ' Find below searches the sort column, so the sort must be set to the searched column
             ' first.
-            dtPrsn.DefaultView.Sort = Search
+            CType(cm.List, DataView).Sort = Search
             FindString1 = Search & " like '" & txtSearch.Text & "%'"
             FindString2 = Search & " like '%" & txtSearch.Text & "%'"
             FindString1 += IIf(cmbFGrp.Text = "", "", " and group1=" & cmbFGrp.Text)
@@ -323,7 +325,7 @@ Public Class misGrpHsbPrsn
                 End If
                 If drs.Length > 0 Then
                     grdGrpHsb.UnSelect(grdGrpHsb.CurrentRowIndex)
-                    cm.Position = .DefaultView.Find(drs(0)(Search))
+                    cm.Position = CType(cm.List, DataView).Find(drs(0)(Search))
                     grdGrpHsb.Select(cm.Position)
                 End If
             End With
@@ -352,7 +354,7 @@ Public Class misGrpHsbPrsn
         Dim FindString2 As String
         Dim drs() As System.Data.DataRow
         Try
-            dtPrsn.DefaultView.Sort = Search
+            CType(cm.List, DataView).Sort = Search
             FindString1 = Search & " like '" & txtSearch.Text & "%'"
             FindString2 = Search & " like '%" & txtSearch.Text & "%'"
             FindString1 += IIf(cmbFGrp.Text = "", "", " and group1=" & cmbFGrp.Text)
@@ -367,7 +369,7 @@ Public Class misGrpHsbPrsn
                 End If
                 If drs.Length > 0 Then
                     grdGrpHsb.UnSelect(grdGrpHsb.CurrentRowIndex)
-                    cm.Position = .DefaultView.Find(drs(0)(Search))
+                    cm.Position = CType(cm.List, DataView).Find(drs(0)(Search))
                     grdGrpHsb.Select(cm.Position)
                 End If
             End With

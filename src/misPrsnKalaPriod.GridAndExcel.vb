@@ -176,9 +176,9 @@ Partial Public Class misPrsnKalaPriod
         End If
 
         PopupMenu.Dispose()
-        ' The Tag holds the selected person, and 0 means none. The refresh runs even when the
-        ' popup returned no code.
-        If txtPrsnName.Tag <> 0 Then
+        ' The Tag holds the selected person, and an empty Tag means none. The refresh runs even
+        ' when the popup returned no code.
+        If txtPrsnName.Tag <> "" Then
             btnRefresh_Click()
         End If
     End Sub

@@ -53,7 +53,7 @@ Partial Public Class misPrsnKalaPriod
             txtPrsnName.Tag = cmbPrsn.Text
         End If
         PopupMenuKala.Dispose()
-        If txtPrsnName.Tag <> 0 Then btnRefresh_Click()
+        If txtPrsnName.Tag <> "" Then btnRefresh_Click()
     End Sub
 
     Private Sub PopupMenuAcc_Closed(ByVal sender As Object, _
@@ -64,7 +64,7 @@ Partial Public Class misPrsnKalaPriod
             txtPrsnName.Tag = cmbPrsn.Text
         End If
         PopupMenuAcc.Dispose()
-        If txtPrsnName.Tag <> 0 Then btnRefresh_Click()
+        If txtPrsnName.Tag <> "" Then btnRefresh_Click()
     End Sub
 
 #End Region

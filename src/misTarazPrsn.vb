@@ -180,10 +180,10 @@ Public Class misTarazPrsn
         If cmbMarkaz.Text = "" Then
             txtMarkaz.Text = ""
         Else
-            ' The lookup is by mehal_Id and then shows Code. A missing or inactive record clears
-            ' the title.
-            Dim cmd1 As New SqlClient.SqlCommand("select Code,Name1 from Mehal where mehal_Id=@mehal_Id AND Is_Active=1", clsGeneralModule.DBBase)
-            cmd1.Parameters.AddWithValue("@mehal_Id", cmbMarkaz.Text)
+            ' The lookup is by Code, as the popup and the filter take it. A missing or inactive
+            ' record clears the title.
+            Dim cmd1 As New SqlClient.SqlCommand("select Code,Name1 from Mehal where Code=@Code AND Is_Active=1", clsGeneralModule.DBBase)
+            cmd1.Parameters.AddWithValue("@Code", cmbMarkaz.Text)
             Dim cr As SqlDataReader = cmd1.ExecuteReader()
             Try
                 txtMarkaz.Text = ""

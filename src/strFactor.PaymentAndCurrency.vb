@@ -178,8 +178,8 @@ Partial Public Class strFactor
         If Me.btnSanad.Visible Or InStr(Me.txtDateTahvil.Text, "_") > 0 And Not Me.txtDateTahvil.Text = "    /  /  " Then Exit Sub
 
         Try
-            Dim myCmd_up As New SqlClient.SqlCommand("UPDATE [Tbl_doc_" & Me.txtDateTahvil.Text.Replace("]", "]]") & _
-               "] SET  DocNo_Fac=" & Me.F_Factor, clsGeneralModule.DBYear)
+            Dim myCmd_up As New SqlClient.SqlCommand("UPDATE Factor SET tarikh_tahvil=@tarikh_tahvil WHERE ID=" & Me.F_Factor, clsGeneralModule.DBYear)
+            myCmd_up.Parameters.AddWithValue("@tarikh_tahvil", Me.txtDateTahvil.Text)
             myCmd_up.ExecuteNonQuery()
         Catch ex As Exception
         End Try

@@ -102,6 +102,14 @@ Namespace الماس.Tests
                        UI.AnswerMessage(DialogResult.No)
                        g.Close()
                        f.Close()
+
+                       ' a cheque with no account code is stored without the account columns
+                       Dim h = NewOperation(23, 504)
+                       CType(Field(h, "dt2"), DataTable).Rows(0)("CodeAcc_Dh") = 0
+                       UI.Click(h, "btnSave")
+                       Assert.StartsWith(الماس.Messages.SaveOK & "23", UI.LastMessage)
+                       Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Acc_VGhesab WHERE Ref_Bank = 23 AND Kind = 4 AND VAcc IS NULL")))
+                       h.Close()
                    End Sub)
         End Sub
 

@@ -585,6 +585,10 @@ Namespace الماس.Tests
                        UI.Click(f, "btnMandeAcc")
                        Assert.StartsWith("40,000", Text(f, "lblMandeAcc"))
                        f.Close()
+                       ' the customer's balance beside a new receipt is the credit
+                       Dim g = NewDocument(Enter.BankDaryaft, 132, Customer)
+                       Assert.Equal("40,000 ط", Text(g, "txtMande"))
+                       CloseUnsaved(g)
                    End Sub)
         End Sub
 #End Region

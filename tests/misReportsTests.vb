@@ -366,6 +366,17 @@ Namespace الماس.Tests
                        Ctl(f, "cmbAnbar").Text = "9-9-9-9"
                        f.btnRefresh_Click()
                        Assert.Equal({"0"}, Column(f, "dtCbtPrsn", "Avg"))
+                       ' the goods picked from the list, the box emptied, then the list closed with no pick
+                       Dim dropDown = Ctl(f, "cmbPrsn").Controls.OfType(Of Button)().First()
+                       dropDown.PerformClick()
+                       CType(Member(f, "PopupMenuKala"), dlgStrMenuKala).returnCode = "1605"
+                       CType(Member(f, "PopupMenuKala"), dlgStrMenuKala).returnTitle = "کالای ۱۶۰۵"
+                       Application.OpenForms.OfType(Of Component_Library.Popup)().Single().Close()
+                       Assert.Equal("1605", Ctl(f, "cmbPrsn").Text)
+                       RunLedger(f, "", "", "")
+                       dropDown.PerformClick()
+                       Application.OpenForms.OfType(Of Component_Library.Popup)().Single().Close()
+                       Assert.Equal("", Ctl(f, "txtPrsnName").Text)
                        f.Close()
                    End Sub)
         End Sub
@@ -525,6 +536,14 @@ Namespace الماس.Tests
                        Assert.Equal("1607", Ctl(ledger, "cmbPrsn").Text)
                        Assert.Equal(Money(1900) & " ه", Ctl(ledger, "lblBed").Text)
                        ledger.Close()
+
+                       ' a centre typed by its code (as the list gives it) shows that centre's name
+                       Scalar("INSERT INTO BaseDB.dbo.Mehal (mehal_Id, Code, Name1, Is_Active) VALUES (7, N'3', N'مرکز فرعی', 1)")
+                       Ctl(f, "cmbMarkaz").Text = "3"
+                       Handler(f, "cmbMarkaz_Leave")
+                       Scalar("DELETE FROM BaseDB.dbo.Mehal WHERE mehal_Id = 7")
+                       Assert.Equal("3", Ctl(f, "cmbMarkaz").Text)
+                       Assert.Equal("مرکز فرعی", Ctl(f, "txtMarkaz").Text)
                        f.Close()
                    End Sub)
         End Sub

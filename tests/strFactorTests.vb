@@ -14,13 +14,15 @@ Namespace الماس.Tests
         ''' <summary>
         ''' The goods picker (dlgStrMenuKala) as the goods ledger opens it (misPrsnKalaPriod, goods mode:
         ''' the code box's drop-down button): it drops down under the box and lists the goods, with the
-        ''' blank row it adds (its Load reads the goods groups as a second result).
+        ''' blank row it adds (its Load reads the goods groups as a second result); choosing a group
+        ''' keeps that group's goods.
         ''' </summary>
         <Fact>
         Public Sub GoodsPickerListsTheGoods()
             UI.Run(Sub()
                        ProgramStart.Start()
-                       Dim cmd As New SqlCommand("INSERT INTO Kala (Code, KCODE, KNAME, KFANI, KOMDE) VALUES (@p0, @p0, @p1, N'F-209', 7000)", clsGeneralModule.DBYear)
+                       Call New SqlCommand("INSERT INTO TGOROH (GCODE, GTITLE) VALUES (5, N'گروه 5')", clsGeneralModule.DBYear).ExecuteNonQuery()
+                       Dim cmd As New SqlCommand("INSERT INTO Kala (Code, KCODE, KNAME, KFANI, KOMDE, CODEGROH) VALUES (@p0, @p0, @p1, N'F-209', 7000, 5)", clsGeneralModule.DBYear)
                        cmd.Parameters.AddWithValue("@p0", 209)
                        cmd.Parameters.AddWithValue("@p1", "کالای 209")
                        cmd.ExecuteNonQuery()
@@ -32,6 +34,9 @@ Namespace الماس.Tests
                        Dim goods = CType(CType(Find(picker, "grdKala"), DataGrid).DataSource, DataView)
                        Assert.Equal(1, goods.Table.Select("KCODE = 209 AND KNAME = 'کالای 209' AND KFANI = 'F-209'").Length)
                        Assert.Equal(1, goods.Table.Select("KCODE = 0 AND KNAME = ''").Length)
+                       CType(Find(picker, "cmbGoroh"), ComboBox).SelectedIndex = 0
+                       Assert.Equal(1, goods.Count)
+                       Assert.Equal(209, CInt(goods(0)("KCODE")))
                        Assert.Equal(Nothing, picker.returnCode)
                        popup.Dispose()
                        ledger.Close()
