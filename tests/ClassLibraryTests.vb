@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System.Reflection
 
 Namespace الماس.Tests
@@ -79,6 +79,7 @@ Namespace الماس.Tests
                            Assert.Equal(padded, row("cAcc"))
                            Assert.Equal(padded, row("شماره_کدحساب"))
                        Next
+                       UI.AnswerMessage(DialogResult.No)
                        f.Close()
                    End Sub)
         End Sub

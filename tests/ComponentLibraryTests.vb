@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System.Reflection
 
 Namespace الماس.Tests
@@ -80,6 +80,7 @@ Namespace الماس.Tests
                            Assert.Equal(1234567.89, f.txtOjrat.ValueOfMoney)
                            ' The screen adds the two amounts as it reads them back.
                            Assert.Equal("1,235,567.89", f.txtSum.Text)
+                           UI.AnswerMessage(DialogResult.No)
                            f.Close()
                        Finally
                            ConfigureMoneyDecimals(before)
@@ -104,6 +105,7 @@ Namespace الماس.Tests
                        GetType(DataGridView).GetMethod("OnCellDoubleClick", Flags).Invoke(list, New Object() {New DataGridViewCellEventArgs(1, chosen.Index)})
                        Assert.Equal("3000000102", f.txtAcc.Text)
                        Assert.Equal("درآمد تعمیرات", f.txtAccName.Text)
+                       UI.AnswerMessage(DialogResult.No)
                        f.Close()
                    End Sub)
         End Sub

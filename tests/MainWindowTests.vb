@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System.Reflection
 
 Namespace الماس.Tests
@@ -258,8 +258,11 @@ Namespace الماس.Tests
                            If (ProgramStart.Main.MdiChildren.Length = before AndAlso dialogs = 0) OrElse UI.Messages.Count > 0 Then
                                failures.Add(key & ": " & String.Join(" | ", UI.Messages))
                            End If
+                           ' A new document asks whether to save it; the answer is no, as a user leaving it gives.
                            For Each child In ProgramStart.Main.MdiChildren
+                               UI.AnswerMessage(DialogResult.No)
                                child.Close()
+                               UI.ClearAnswers()
                            Next
                        Next
                        Assert.Empty(failures)
