@@ -172,10 +172,6 @@ namespace الماس
         {
             if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectNotEqual(txtNo.Text, txtNo.Tag, false), P_No >= -1)) && ExistPayment(txtNo.Text))
             {
-                if (!ExistPayment(txtNo.Text))
-                {
-                    return;
-                }
                 ExitFromEditPayment();
                 clsGeneralModule.ExitFromReserv("P-" + Functions.SetCode(Conversions.ToString(kind), 2), Conversions.ToString(txtNo.Tag));
                 inEdit = false;
