@@ -79,7 +79,7 @@ namespace الماس
             {
                 txtNo.Text = Conversions.ToString(txtNo.Tag);
             }
-            SqlCommand sqlCommand = new SqlCommand("Select Nck_No from Namayandegi Where Nm_Kind = " + Conversions.ToString(kind) + "  and Nm_No = @No", clsGeneralModule.DBYear);
+            SqlCommand sqlCommand = new SqlCommand("Select Max(Nm_No) from Namayandegi Where Nm_Kind = " + Conversions.ToString(kind) + "  and Nm_No < @No", clsGeneralModule.DBYear);
             sqlCommand.Parameters.AddWithValue("@No", txtNo.Text);
             SqlDataReader sqlDataReader = sqlCommand.ExecuteReader();
             try
@@ -120,7 +120,7 @@ namespace الماس
             {
                 txtNo.Text = Conversions.ToString(txtNo.Tag);
             }
-            SqlCommand sqlCommand = new SqlCommand("Select Nck_No from Namayandegi Where Nm_Kind = " + Conversions.ToString(kind) + " and Nm_No = @No", clsGeneralModule.DBYear);
+            SqlCommand sqlCommand = new SqlCommand("Select Min(Nm_No) from Namayandegi Where Nm_Kind = " + Conversions.ToString(kind) + " and Nm_No > @No", clsGeneralModule.DBYear);
             sqlCommand.Parameters.AddWithValue("@No", txtNo.Text);
             SqlDataReader sqlDataReader = sqlCommand.ExecuteReader();
             try
@@ -261,30 +261,38 @@ namespace الماس
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["Nm_No"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = txtDate.Text;
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["NM_Date"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = clsGeneralModule.KindVahed.K_Float;
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["P_Vahed"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = txtMarkaz.Text;
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["Markaz_Name"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = RuntimeHelpers.GetObjectValue(Interaction.IIf(mformName == frmName.Ashkhas, "لیست حواله  های تعیین شبانی", RuntimeHelpers.GetObjectValue(Interaction.IIf(mformName == frmName.PCheckM, "گزارش خاص انتقال - جاری به مدت", "گزارش خاص انتقال - حواله به حواله در حساب"))));
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["R_Caption"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = colCodeName1.HeaderText;
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["Col1"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = colCodeName2.HeaderText;
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["Col2"].ApplyCurrentValues(parameterValues);
                 CrystalDecisions.Shared.ParameterDiscreteValue parameterDiscreteValue2 = parameterDiscreteValue;
                 bool project = Conversions.ToBoolean(clsGeneralModule.Prn_Msg.rowStr["prn_NikName"]);
                 string text = clsGeneralModule.GetDate();
                 parameterDiscreteValue2.Value = Operators.ConcatenateObject(RuntimeHelpers.GetObjectValue(Interaction.IIf(project, Class_Library.clsDate.ShToMi(ref text), "")), Interaction.IIf(Conversions.ToBoolean(Operators.OrObject(clsGeneralModule.Prn_Msg.rowStr["prn_Date"], clsGeneralModule.Prn_Msg.rowStr["prn_NikName"])), "   تاریخ چاپ  " + clsGeneralModule.DateTime(), ""));
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["PrintDate"].ApplyCurrentValues(parameterValues);
                 parameterDiscreteValue.Value = RuntimeHelpers.GetObjectValue(Interaction.IIf(Conversions.ToBoolean(clsGeneralModule.Prn_Msg.rowCbn["prn_Name"]), RuntimeHelpers.GetObjectValue(clsGeneralModule.sysLogin.CompanyName), ""));
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["PrintName"].ApplyCurrentValues(parameterValues);
                 if (Conversions.ToBoolean(clsGeneralModule.Prn_Msg.rowCbn["prn_Sanad"]))
@@ -295,6 +303,7 @@ namespace الماس
                 {
                     parameterDiscreteValue.Value = "";
                 }
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["PrintSanad"].ApplyCurrentValues(parameterValues);
                 if (Conversions.ToBoolean(clsGeneralModule.Prn_Msg.rowCbn["prn_Rator"]))
@@ -305,6 +314,7 @@ namespace الماس
                 {
                     parameterDiscreteValue.Value = "";
                 }
+                parameterValues.Clear();
                 parameterValues.Add(parameterDiscreteValue);
                 ((ReportDocument)rptCbnEnteghal).DataDefinition.ParameterFields["PrintRator"].ApplyCurrentValues(parameterValues);
                 sysViewReport = new sysViewReport("");
